@@ -1,0 +1,55 @@
+Partial Class frmInput
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents btnVypocti As System.Windows.Forms.Button
+    Public WithEvents picBox3 As System.Windows.Forms.PictureBox
+    Public WithEvents picBox2 As System.Windows.Forms.PictureBox
+    Public WithEvents picBox1 As System.Windows.Forms.PictureBox
+    Public WithEvents picBox4 As System.Windows.Forms.PictureBox
+    Public WithEvents picBox5 As System.Windows.Forms.PictureBox
+    Public WithEvents ObvivelInsulationDataSet As ObvivelInsulationDataSet
+    Public WithEvents IzolaceBindingSource As System.Windows.Forms.BindingSource
+    Public WithEvents IzolaceTableAdapter As ObvivelInsulationDataSetTableAdapters.IzolaceTableAdapter
+    Public WithEvents ObvivelInsulationTableAdapterManager As ObvivelInsulationDataSetTableAdapters.TableAdapterManager
+    Public WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Public WithEvents btnUloz As System.Windows.Forms.Button
+    Public WithEvents btnPrint As System.Windows.Forms.Button
+    Public WithEvents pbProjektUlohaName As System.Windows.Forms.PictureBox
+    Public WithEvents lblProjektUlohaName As System.Windows.Forms.Label
+    Public WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents pbIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents tcKonstrukce As System.Windows.Forms.TabControl
+    Friend WithEvents tpKlima As System.Windows.Forms.TabPage
+    Friend WithEvents tpKonstrukce As System.Windows.Forms.TabPage
+    Public WithEvents cbTypKonstrukce As MyControls.ComboBox
+    Friend WithEvents lblSkladbaKce As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents pbAddHomogenni As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents pbAddBodove_mosty As System.Windows.Forms.PictureBox
+    Friend WithEvents pbAddHmozdinky As System.Windows.Forms.PictureBox
+    Friend WithEvents pbAddKrokve As System.Windows.Forms.PictureBox
+    Friend WithEvents lblBodove As System.Windows.Forms.Label
+    Friend WithEvents lblLate As System.Windows.Forms.Label
+    Friend WithEvents lblKrokve As System.Windows.Forms.Label
+    Friend WithEvents lblHomogenni As System.Windows.Forms.Label
+    Friend WithEvents LblPridej As System.Windows.Forms.Label
+    Friend WithEvents pbAddKlimaPlus As System.Windows.Forms.PictureBox
+    Friend WithEvents pbAddStandardKlima As System.Windows.Forms.PictureBox
+    Friend WithEvents pbPlusKlima As System.Windows.Forms.PictureBox
+    Friend WithEvents pbAdd3DVrstvu As System.Windows.Forms.PictureBox
+    Friend WithEvents lbl3DVrstva As System.Windows.Forms.Label
+    Friend WithEvents lblKlimaPlus As System.Windows.Forms.Label
+    Friend WithEvents lblKlimaStandard As System.Windows.Forms.Label
+    Friend WithEvents tcKlima As System.Windows.Forms.TabControl
+    Friend WithEvents dgwSkladbaKce As System.Windows.Forms.DataGridView
+    Friend WithEvents bgwCreateHeatMesh As System.ComponentModel.BackgroundWorker
+    Friend WithEvents txtPoznamka As MyControls.TextBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents btnZobrazitWPFWindow As System.Windows.Forms.Button
+    Friend WithEvents bgwVypocet As System.ComponentModel.BackgroundWorker
+    Friend WithEvents tpVysledky As System.Windows.Forms.TabPage
+    Friend WithEvents tpKlimaVnitrni As System.Windows.Forms.TabPage
+    Friend WithEvents btnKlimaPruvodce As System.Windows.Forms.Button
+    Friend WithEvents tpKlimaVnejsi As System.Windows.Forms.TabPage
+End Class
