@@ -14,18 +14,6 @@ Imports System.Windows.Forms
 Namespace Blocks3D
 Partial Public Class MeshBlock3D : Inherits Block3DGroup : Implements IDisposable
 
-    ''' <summary>
-    ''' Grid coordinates are indexed first by period and then by grid index, and are compared with
-    ''' block Min and Max coordinates.
-    ''' </summary>
-    Public X()(), Y()(), Z()() As Double
-
-
-    ''' <summary>
-    ''' There is one 3D node array per period, indexed by the same i, j and k as X, Y and Z.
-    ''' </summary>
-    Public uzly()(,,) As Uzel3D
-
 
     '''metoda provede v Objektu MeshBlock3D
     '''všechny potřebné kroky pro nastavení 

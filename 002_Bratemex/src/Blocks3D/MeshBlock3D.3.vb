@@ -4,12 +4,6 @@ Namespace Blocks3D
 
 #Region "Grid of points"
 
-        Public dX()(),
-            dY()(),
-            dZ()(),
-            X()(),
-            Y()(),
-            Z()() As Double
 
 #End Region
 

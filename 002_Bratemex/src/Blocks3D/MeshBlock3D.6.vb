@@ -8,15 +8,6 @@ Namespace Blocks3D
 Partial Public Class MeshBlock3D
     Inherits Block3DGroup
 
-    ''' <summary>
-    ''' dX(obdobi)(i) is the spacing between nodes i and i + 1, as the weighting at node i uses
-    ''' dX(i-1) + dX(i). X, Y and Z hold node coordinates. Every array is indexed first by obdobi.
-    ''' </summary>
-    Public dX()(), dY()(), dZ()() As Double
-    Public X()(), Y()(), Z()() As Double
-
-    Public Property obdobi As enObdobi
-
 #Region "Metody"
 
     ''' <summary>

@@ -11,21 +11,6 @@ Partial Public Class MeshBlock3D
     Inherits Block3DGroup
     Implements IDisposable
 
-    ''' <summary>
-    ''' velikost uzlu v jednotive sausku
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public dX()() As Double
-    ''' <summary>
-    ''' velikost uzlu v jednotive sausku
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public dY()() As Double
-    ''' <summary>
-    ''' velikost uzlu v jednotive sausku
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public dZ()() As Double
 
 
 

@@ -6,10 +6,6 @@ Partial Public Class MeshBlock3D
 
 
 #Region "Site uzlu"
-    Public dX()() As Double
-    Public X()() As Double
-    Public Y()() As Double
-    Public Z()() As Double
 
 #End Region
 

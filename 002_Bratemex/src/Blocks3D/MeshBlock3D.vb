@@ -33,8 +33,6 @@ Namespace Blocks3D
 
         Public Property PrvniObdobiVypoctu As enObdobi
 
-        Const MinMaxChangeOfHeatFlow As Double = 1.0E-05
-
         Public AbsTokHeatPresOkrajPodminky As Double
 
         Public PreviousTotalTokHeat As Double

@@ -1,0 +1,105 @@
+Namespace Blocks3D
+
+    ''' <summary>
+    ''' Obdobi vypoctu. Hodnota je zaroven indexem do poli site (X, uzly, iMin, ...), ktera maji 26 prvku (0-25):
+    ''' 0 navrhove podminky, 1-12 mesice dle EN ISO 13788, 13 vypocet U (nasleduje po prosinci),
+    ''' 14-23 obdobi dle CSN 73 0540, 24 zakladni sit, 25 zahustena sit pro vedeni tepla.
+    ''' </summary>
+    Public Enum enObdobi
+        Navrhove = 0
+        January = 1
+        February = 2
+        March = 3
+        April = 4
+        May = 5
+        June = 6
+        July = 7
+        August = 8
+        September = 9
+        Oktober = 10
+        November = 11
+        December = 12
+        U = 13
+        obdobi1 = 14
+        obdobi2 = 15
+        obdobi3 = 16
+        obdobi4 = 17
+        obdobi5 = 18
+        obdobi6 = 19
+        obdobi7 = 20
+        obdobi8 = 21
+        obdobi9 = 22
+        obdobi10 = 23
+        BasicMesh = 24
+        HeatMesh = 25
+        mesic1 = January
+        mesic12 = December
+        ''' <summary>Posledni obdobi s okrajovymi podminkami (ukladani a cteni uloh).</summary>
+        posledniObdobi = obdobi10
+    End Enum
+
+    Public Enum enViewMode
+        konstrukce
+        boundary
+        heatmap
+        moistmap
+        RhMap
+        sit
+    End Enum
+
+    Public Enum enAxes
+        x
+        y
+        z
+        ''' <summary>Zadna osa (okrajova podminka neni rovinna).</summary>
+        zastupny_prvek
+    End Enum
+
+    Public Enum enTypKonstrukce
+        wall
+        tilted_roof
+        roof
+        floor
+        free_3D
+        beam
+        column
+        corner
+        flat
+        flat_ETICS
+        flat_zateplenaDesky
+        typPodlahaDeskove
+    End Enum
+
+    Public Enum enTypVrstvy
+        homogenni
+        vzduchMezeraLambdaAutoPocitana
+        vzduchMezeraLambdaKonst
+        linMosty_late
+        linMosty_krokve
+        hmozdinky_kvazihomogenni
+        bodoveMosty
+        free_3D
+    End Enum
+
+    Public Enum enMouseMode
+        SelectVisual
+        ShowDetails
+        RotateCamera
+        RotateGroup
+        SelectAxes
+        delete
+        temporaryDelete
+        MoveCamera
+        addBlock
+        addBoundary
+        PushPull
+    End Enum
+
+    ''' <summary>
+    ''' Index potomka MeshBlock3D: Children(0) drzi skupiny bloku, Children(1) skupiny okrajovych podminek.
+    ''' </summary>
+    Public Enum enChild
+        BoundaryGroups = 1
+    End Enum
+
+End Namespace
