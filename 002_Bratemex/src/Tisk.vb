@@ -822,7 +822,7 @@ Friend Class Tisk
                         ' The chart column is merged downward from the header row. The span comes
                         ' from the digits in the last period's display name plus one, so the chart
                         ' sits beside the period rows.
-                        row.Cells(4).MergeDown = CInt(ExtractNumbers(CommonFunctions.ObdobiToString(.posledniObdobi730540)).Replace(".", "")) + 1
+                        row.Cells(4).MergeDown = CInt(ExtractNumbers(Blocks3D.CommonFunctions.ObdobiToString(.posledniObdobi730540)).Replace(".", "")) + 1
                         row.Cells(4).Shading.Color = Colors.White
                         row.Cells(4).VerticalAlignment = VerticalAlignment.Bottom
                         cell.AddParagraph(My.Resources.str_obdobi)
@@ -868,7 +868,7 @@ Friend Class Tisk
                             row = table.AddRow
 
                             cell = row.Cells(0)
-                            cell.AddParagraph(ExtractNumbers(CommonFunctions.ObdobiToString(im)).Replace(".", ""))
+                            cell.AddParagraph(ExtractNumbers(Blocks3D.CommonFunctions.ObdobiToString(im)).Replace(".", ""))
 
                             cell = row.Cells(1)
                             ' The net moisture per period is condensation minus evaporation per S.

@@ -91,7 +91,7 @@ Class frmAdd3DBlock
         If RezimEditace Then
             'test jestli se blok Meshblock3D protíná s některým jiným
             If (TypeOf (SelectedBlock) Is Block3DGroup) = False Then
-                If CommonFunctions.BlokySeProtinaji(SelectedBlock, meshblock1.collOfBlock3D) Then
+                If Blocks3D.CommonFunctions.BlokySeProtinaji(SelectedBlock, meshblock1.collOfBlock3D) Then
                     mboxErr(My.Resources.str_Bloky_se_protinaji)
                     Exit Sub
                 End If
@@ -106,7 +106,7 @@ Class frmAdd3DBlock
                 End If
             Else
                 'test jestli se blok 3Dblock protíná s některým jiným
-                If CommonFunctions.BlokySeProtinaji(SelectedBlock, meshblock1.collOfBlock3D) Then
+                If Blocks3D.CommonFunctions.BlokySeProtinaji(SelectedBlock, meshblock1.collOfBlock3D) Then
                     mboxErr(My.Resources.str_Bloky_se_protinaji)
                     Exit Sub
                 End If
@@ -404,7 +404,7 @@ Class frmAdd3DBlock
                 txtVrstvaName.Text = SelectedBlock.name
 
                 ' Min and Max are recomputed before the sizes below are read from them.
-                CommonFunctions.SetGroupMinMax(SelectedBlock)
+                Blocks3D.CommonFunctions.SetGroupMinMax(SelectedBlock)
 
                 txtThicknessX.Text = System.Math.Round((CType(SelectedBlock, Block3DGroup).Max.X - CType(SelectedBlock, Block3DGroup).Min.X) * 1000, 1)
                 txtHeightY.Text = System.Math.Round((CType(SelectedBlock, Block3DGroup).Max.Y - CType(SelectedBlock, Block3DGroup).Min.Y) * 1000, 1)

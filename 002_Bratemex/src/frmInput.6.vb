@@ -191,7 +191,7 @@ Partial Public Class frmInput
 
             stopwatch1.Stop()
 
-            txtVysledkyConsole.Text = txtVysledkyConsole.Text & String.Format(str_Vypoctove_obdobi, CommonFunctions.ObdobiToString(jakeObdobi)) & vbNewLine
+            txtVysledkyConsole.Text = txtVysledkyConsole.Text & String.Format(str_Vypoctove_obdobi, Blocks3D.CommonFunctions.ObdobiToString(jakeObdobi)) & vbNewLine
             txtVysledkyConsole.Text = txtVysledkyConsole.Text & String.Format(str_Soucet_abs_hodnot_tep_tok_pres_okraj, .AbsTokHeatPresOkrajPodminky) & vbNewLine
             txtVysledkyConsole.Text = txtVysledkyConsole.Text & String.Format(str_Soucet_tep_tok_pres_okraj_podminky, .TokHeatPresOkrajPodminky) & vbNewLine
 
@@ -270,7 +270,7 @@ Partial Public Class frmInput
                 ' A cancelled period clears only its own stage flag. The chain still moves on to
                 ' the next enabled stage.
                 If e.Cancelled Then
-                    mboxEx(String.Format(str_Litujeme_ale_vypocet_pro_obdobi, CommonFunctions.ObdobiToString(jakeObdobi)))
+                    mboxEx(String.Format(str_Litujeme_ale_vypocet_pro_obdobi, Blocks3D.CommonFunctions.ObdobiToString(jakeObdobi)))
                     OutputWindow1.MeshBlock1.bVypocetU = False
                 End If
 
@@ -292,7 +292,7 @@ Partial Public Class frmInput
             Case Blocks3D.enObdobi.Navrhove
 
                 If e.Cancelled Then
-                    mboxEx(String.Format(str_Litujeme_ale_vypocet_pro_obdobi, CommonFunctions.ObdobiToString(jakeObdobi)))
+                    mboxEx(String.Format(str_Litujeme_ale_vypocet_pro_obdobi, Blocks3D.CommonFunctions.ObdobiToString(jakeObdobi)))
                     OutputWindow1.MeshBlock1.bVypocetVNavrhovych = False
                 End If
                 If OutputWindow1.MeshBlock1.bVypocetDle13788 Then
@@ -313,7 +313,7 @@ Partial Public Class frmInput
                 'move to next month
 
                 If e.Cancelled Then
-                    mboxEx(String.Format(str_Litujeme_ale_vypocet_pro_obdobi, CommonFunctions.ObdobiToString(jakeObdobi)))
+                    mboxEx(String.Format(str_Litujeme_ale_vypocet_pro_obdobi, Blocks3D.CommonFunctions.ObdobiToString(jakeObdobi)))
                     ' Treating the cancelled month as the last month sends the branch below
                     ' straight on to the 730540 stage or to the end.
                     OutputWindow1.MeshBlock1.bVypocetDle13788 = False
@@ -374,7 +374,7 @@ Partial Public Class frmInput
                 If jakeObdobi = Blocks3D.enObdobi.obdobi1 Then PredchoziObdobiOdpar730540 = False
 
                 If e.Cancelled Then
-                    mboxEx(String.Format(str_Litujeme_ale_vypocet_pro_obdobi, CommonFunctions.ObdobiToString(jakeObdobi)))
+                    mboxEx(String.Format(str_Litujeme_ale_vypocet_pro_obdobi, Blocks3D.CommonFunctions.ObdobiToString(jakeObdobi)))
                     OutputWindow1.MeshBlock1.bVypocetDle730540 = False
                     bUlohaJeVypoctena = False
                     IsCalculating = False
@@ -406,7 +406,7 @@ Partial Public Class frmInput
                             PrvniObdobiSOdparem730540 = jakeObdobi
 
                             MaxPole(.Vlhkost_kg, PosledniObdobiSDifuzi730540, Double.PositiveInfinity)
-                            txtVysledkyConsole.Text = txtVysledkyConsole.Text & String.Format(str_jiz_nedochazi_ke_kondenzaci_Pocitam, CommonFunctions.ObdobiToString(PrvniObdobiSOdparem730540), CommonFunctions.ObdobiToString(PrvniObdobiSOdparem730540 - 2)) & vbNewLine & vbNewLine
+                            txtVysledkyConsole.Text = txtVysledkyConsole.Text & String.Format(str_jiz_nedochazi_ke_kondenzaci_Pocitam, Blocks3D.CommonFunctions.ObdobiToString(PrvniObdobiSOdparem730540), Blocks3D.CommonFunctions.ObdobiToString(PrvniObdobiSOdparem730540 - 2)) & vbNewLine & vbNewLine
                         Else
                             .obdobi += 1
                         End If

@@ -377,7 +377,7 @@ Public Class frmSelectMatFromDB
         If IO.File.Exists(_NewFilePath) = False Then Exit Sub
 
         Dim koncovyProdukt As Block3DGroup
-        koncovyProdukt = CommonFunctions.readBlock3DGroup(_NewFilePath)
+        koncovyProdukt = Blocks3D.CommonFunctions.readBlock3DGroup(_NewFilePath)
         Dim namebool As Boolean
         If Me.bAddNehomogenni Then
 

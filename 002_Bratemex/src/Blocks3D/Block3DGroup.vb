@@ -87,6 +87,10 @@ Public Class Block3DGroup
     Public Property collOfBlock3DGroups As New Collection
     Public Property collOfBlock3D As New Collection
     Public Property collOfBoundary3D As New Collection
+    ''' <summary>
+    ''' Bloky vzduchovych mezer s automaticky pocitanou lambdou (plni Set_MeshBlockCollections).
+    ''' </summary>
+    Public Property collOfVzduchMezer As New Collection
 
 
     Public Const pocetObdobiCelkem As UInt32 = 24

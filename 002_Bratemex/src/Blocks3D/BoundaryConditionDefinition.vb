@@ -1,4 +1,5 @@
 Namespace Blocks3D
+<Serializable()> _
 Public Structure BoundaryConditionDefinition
     Public IshsDefinition As Boolean
     Public IsTeDefinition As Boolean

@@ -264,12 +264,12 @@ Public Module CommonFunctions
         Try
             ' And rather than AndAlso runs all three lookups, so i, j and k are all written even
             ' when one fails.
-            Return MyMath.findValueIndexInSortedArray(p.X, OutputWindow1.MeshBlock1.X.Item(OutputWindow1.obdobi), i, OutputWindow1.MeshBlock1.iMin.Item(OutputWindow1.obdobi), _
-                                                        OutputWindow1.MeshBlock1.iMax.Item(OutputWindow1.obdobi)) And _
-MyMath.findValueIndexInSortedArray(p.Y, OutputWindow1.MeshBlock1.Y.Item(OutputWindow1.obdobi), j, OutputWindow1.MeshBlock1.jMin.Item(OutputWindow1.obdobi), _
-                                                           OutputWindow1.MeshBlock1.jMax.Item(OutputWindow1.obdobi)) And _
-MyMath.findValueIndexInSortedArray(p.Z, OutputWindow1.MeshBlock1.Z.Item(OutputWindow1.obdobi), k, OutputWindow1.MeshBlock1.kMin.Item(OutputWindow1.obdobi), _
-                                                           OutputWindow1.MeshBlock1.kMax.Item(OutputWindow1.obdobi))
+            Return MyMath.findValueIndexInSortedArray(p.X, OutputWindow1.MeshBlock1.X(OutputWindow1.obdobi), i, OutputWindow1.MeshBlock1.iMin(OutputWindow1.obdobi), _
+                                                        OutputWindow1.MeshBlock1.iMax(OutputWindow1.obdobi)) And _
+MyMath.findValueIndexInSortedArray(p.Y, OutputWindow1.MeshBlock1.Y(OutputWindow1.obdobi), j, OutputWindow1.MeshBlock1.jMin(OutputWindow1.obdobi), _
+                                                           OutputWindow1.MeshBlock1.jMax(OutputWindow1.obdobi)) And _
+MyMath.findValueIndexInSortedArray(p.Z, OutputWindow1.MeshBlock1.Z(OutputWindow1.obdobi), k, OutputWindow1.MeshBlock1.kMin(OutputWindow1.obdobi), _
+                                                           OutputWindow1.MeshBlock1.kMax(OutputWindow1.obdobi))
         Catch ex As Exception
             Return False
         End Try

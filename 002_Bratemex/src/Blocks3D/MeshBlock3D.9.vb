@@ -131,7 +131,7 @@ Partial Public Class MeshBlock3D
                             .color = CType(ColorConverter.ConvertFromString(reader("color")), Color)
                             ' The alpha stored in the file is discarded, and every material gets
                             ' the shared alpha value.
-                            .color = Color.FromArgb(alpha, .color.R, .color.G, .color.B)
+                            .color = Color.FromArgb(OutputWindow.alpha, .color.R, .color.G, .color.B)
                         End With
                         b.Matter = aMatter
                         Dim s As String = reader("isDistensible")

@@ -1,4 +1,5 @@
 Namespace Blocks3D
+<Serializable()> _
 Public Structure OkrajPodminka
     ''' <summary>
     ''' The argument is ignored. Sd starts infinite, so vapourVodivost returns 0. A

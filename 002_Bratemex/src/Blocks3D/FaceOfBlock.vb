@@ -1,0 +1,63 @@
+Imports System.Windows.Media
+Imports System.Windows.Media.Media3D
+
+Namespace Blocks3D
+''' <summary>
+''' Obdelnikova stena bloku kolma na jednu osu (Min a Max se v ni shoduji). Lze ji vybrat mysi;
+''' jeji plocha a normala slouzi k pridani okrajove podminky nebo noveho bloku.
+''' Geometrie je v potomkovi, aby hit test nasel stenu jako rodice zasazeneho modelu.
+''' </summary>
+Public Class FaceOfBlock
+    Inherits ModelVisual3D
+
+    Public Property Min As Point3D
+    Public Property Max As Point3D
+    ''' <summary>Vnejsi normala steny.</summary>
+    Public Property Normal As Vector3D
+
+    Private _barva As Color
+    Private _Selected As Boolean
+    Private _model As New ModelVisual3D
+
+    Public Sub New(_min As Point3D, _max As Point3D, _normal As Vector3D, barva As Color)
+        Min = _min
+        Max = _max
+        Normal = _normal
+        _barva = barva
+        Dim mesh As New MeshGeometry3D
+        ' Rohy obdelniku v poradi kolem steny; osa normaly ma v Min i Max stejnou souradnici.
+        If _normal.X <> 0 Then
+            mesh.Positions = New Point3DCollection From {Min, New Point3D(Min.X, Max.Y, Min.Z), Max, New Point3D(Min.X, Min.Y, Max.Z)}
+        ElseIf _normal.Y <> 0 Then
+            mesh.Positions = New Point3DCollection From {Min, New Point3D(Max.X, Min.Y, Min.Z), Max, New Point3D(Min.X, Min.Y, Max.Z)}
+        Else
+            mesh.Positions = New Point3DCollection From {Min, New Point3D(Max.X, Min.Y, Min.Z), Max, New Point3D(Min.X, Max.Y, Min.Z)}
+        End If
+        mesh.Normals = New Vector3DCollection From {_normal, _normal, _normal, _normal}
+        mesh.TriangleIndices = New Int32Collection From {0, 1, 2, 0, 2, 3}
+        _model.Content = New GeometryModel3D(mesh, Nothing)
+        NastavMaterial()
+        Me.Children.Add(_model)
+    End Sub
+
+    ''' <summary>Vybrana stena se zobrazi cervene.</summary>
+    Public Property Selected As Boolean
+        Get
+            Return _Selected
+        End Get
+        Set(value As Boolean)
+            _Selected = value
+            NastavMaterial()
+        End Set
+    End Property
+
+    Private Sub NastavMaterial()
+        Dim material As New DiffuseMaterial(New SolidColorBrush(If(_Selected, Color.FromArgb(_barva.A, 255, 0, 0), _barva)))
+        Dim geometrie = CType(_model.Content, GeometryModel3D)
+        ' Steny se kresli z obou stran, aby byly videt i pri pruhlednych blocich.
+        geometrie.Material = material
+        geometrie.BackMaterial = material
+    End Sub
+
+End Class
+End Namespace
