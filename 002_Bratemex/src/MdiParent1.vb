@@ -880,7 +880,7 @@ Public Class MDIParent1
     Private Sub MruError(ByVal ex As MRUMenu.MruException) Handles mruList.MruError
         Dim str As String = "Error: " & ex.ErrorType.ToString() & Chr(13)
         str &= "Message: " & ex.message & Chr(13)
-        str &= "Inner Exception: " & ex.innerException
+        str &= "Inner Exception: " & ex.innerException?.ToString()
     End Sub
 
     Private Sub pbStena_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbStrechaSikma.MouseEnter, pbStrecha_vodorovna.MouseEnter, pbStena.MouseEnter, pbPodlaha.MouseEnter, pb3DEditor.MouseEnter

@@ -83,6 +83,27 @@ Public Class Upgrader
         Return re
     End Function
 
+    ''' <summary>
+    ''' Stáhne soubor z url do path; vrací, zda soubor dorazil. Neúplný soubor se po chybě smaže;
+    ''' s bShowError se chyba navíc zapíše do logu a oznámí.
+    ''' </summary>
+    Public Function DownloadFile(ByVal url As String, ByVal path As String, ByVal bShowError As Boolean) As Boolean
+        Try
+            Directory.CreateDirectory(System.IO.Path.GetDirectoryName(path))
+            Using client As New WebClient
+                client.DownloadFile(New Uri(url), path)
+            End Using
+            Return File.Exists(path) AndAlso New FileInfo(path).Length > 0
+        Catch ex As Exception
+            Try
+                If File.Exists(path) Then File.Delete(path)
+            Catch
+            End Try
+            If bShowError Then gShowError(ex, My.Settings.LogFilePath, Settings.Emajl, "DownloadFile", False)
+            Return False
+        End Try
+    End Function
+
     Private Sub NotifyIcon1_BalloonTipClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles NotifyIcon1.BalloonTipClosed
         NotifyIcon1.Visible = False
         NotifyIcon1.Dispose()

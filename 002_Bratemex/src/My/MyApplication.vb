@@ -1,5 +1,14 @@
 Namespace My
     Partial Class MyApplication
+        ''' <summary>
+        ''' Složka dat aplikace pro místního uživatele (stejná jako Application.LocalUserAppDataPath).
+        ''' </summary>
+        Public ReadOnly Property LocalUserAppDataPath As String
+            Get
+                Return System.Windows.Forms.Application.LocalUserAppDataPath
+            End Get
+        End Property
+
         Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
             If System.AppDomain.CurrentDomain.DomainManager IsNot Nothing AndAlso System.AppDomain.CurrentDomain.DomainManager.ToString.Contains("VSHost") Then
                 ' if debugging, do not reset settings

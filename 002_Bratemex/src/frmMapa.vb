@@ -1,0 +1,15 @@
+''' <summary>
+''' Mapa klimatických oblastí; obrázek do pbMapa vkládá frmKlimaVenkovni.
+''' </summary>
+Public Class frmMapa
+
+    ''' <summary>Okno se přizpůsobí velikosti mapy, nejvýše pracovní ploše obrazovky.</summary>
+    Private Sub frmMapa_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        If pbMapa.Image Is Nothing Then Exit Sub
+        Dim plocha As Rectangle = Screen.FromControl(Me).WorkingArea
+        Dim okraj As Size = Me.Size - Me.ClientSize
+        Me.ClientSize = New Size(Math.Min(pbMapa.Image.Width, plocha.Width - okraj.Width), Math.Min(pbMapa.Image.Height, plocha.Height - okraj.Height))
+        Me.CenterToScreen()
+    End Sub
+
+End Class
