@@ -74,9 +74,10 @@ Friend Class Tisk
         document = CreateDocument()
         ' The DDL file is overwritten on every run.
         DdlWriter.WriteToFile(document, My.Settings.WorkingDir & "\MigraDoc.mdddl")
-        ' Unicode rendering is switched on so Czech characters and the Greek symbols in the labels
-        ' come out correctly.
-        Dim renderer As PdfDocumentRenderer = New PdfDocumentRenderer(True, PdfSharp.Pdf.PdfFontEmbedding.Default)
+        ' MigraDoc 6 renders Unicode always, so Czech characters and the Greek symbols in the labels
+        ' come out correctly; it finds its fonts through the FontResolver.
+        If PdfSharp.Fonts.GlobalFontSettings.FontResolver Is Nothing Then PdfSharp.Fonts.GlobalFontSettings.FontResolver = New FontResolver
+        Dim renderer As PdfDocumentRenderer = New PdfDocumentRenderer()
         renderer.Document = document
         renderer.RenderDocument()
 
@@ -140,7 +141,7 @@ Friend Class Tisk
         document.Info.Subject = Input.UlohaShortName
         document.Info.Author = My.Settings.Emajl
 
-        DefineStyles(document)
+        Styles.DefineStyles(document)
         section = document.AddSection
         ' Odd and even pages get separate headers and footers.
         section.PageSetup.OddAndEvenPagesHeaderFooter = True

@@ -20,6 +20,10 @@ Partial Public Class frmKlimaVenkovni
         ZeminaUSvisle1m
         ZeminaUSvisle1_2m
         ZeminaUSvisle2_3m
+        Exterier_Aproximace_T0z
+        Exterier_Aproximace_T0m
+        Exterier_Aproximace_T0md
+        Exterier_Aproximace_T0zd
     End Enum
 
     ''' <summary>
