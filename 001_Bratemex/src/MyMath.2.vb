@@ -185,7 +185,7 @@ Partial Public Module MyMath
             End If
 
             Do
-                pos = pom.LastIndexOf(Carka)
+                pos = Math.Max(pom.LastIndexOf(Carka), pom.LastIndexOf("."))
                 If pos >= 0 OrElse no <= 0 Then Exit Do
                 pom = pom & "."
             Loop

@@ -306,9 +306,11 @@ Public Class MyMathTests
         InCulture(culture, Sub() Assert.Equal(expected, RoundTXT(number, no)))
     End Sub
 
-    <Fact>
-    Public Sub RoundTXTDot_AppendsDotWhenNoSeparator()
-        InCulture("", Sub() Assert.Equal("2.00", RoundTXTDot(2, 2)))
+    <Theory>
+    <InlineData("")>
+    <InlineData("cs-CZ")>
+    Public Sub RoundTXTDot_AppendsDotWhenNoSeparator(culture As String)
+        InCulture(culture, Sub() Assert.Equal("2.00", RoundTXTDot(2, 2)))
     End Sub
 
     <Fact>
