@@ -52,7 +52,7 @@ Partial Class frmMessage
         Me.lblMessage.AutoSize = True
         Me.lblMessage.Margin = New System.Windows.Forms.Padding(3, 3, 3, 12)
         Me.lblMessage.MaximumSize = New System.Drawing.Size(480, 0)
-        Me.lblMessage.MinimumSize = New System.Drawing.Size(240, 0)
+        Me.lblMessage.MinimumSize = New System.Drawing.Size(360, 0)
         Me.lblMessage.Name = "lblMessage"
         '
         'btnMessageOK
