@@ -713,7 +713,15 @@ Public Class MDIParent1
     End Sub
 
     Public Sub DoUpgrade()
-
+        ' Spustí instalaci stažené aktualizace a zapomene ji, aby se nespouštěla znovu. Instalace
+        ' přepisuje soubory programu, proto program skončí.
+        Dim setup As String = My.Settings.PendingUpgrade
+        My.Settings.PendingUpgrade = ""
+        My.Settings.Save()
+        If IO.File.Exists(setup) Then
+            System.Diagnostics.Process.Start(setup)
+            End
+        End If
     End Sub
 
     Private Sub ZkontrolovatToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnucheckForUpdates.Click
@@ -750,7 +758,7 @@ Public Class MDIParent1
 
     Private Sub NotifyIcon1_Click(ByVal sender As Object, ByVal e As Object) Handles mnuChangelog.Click
         Try
-            System.Diagnostics.Process.Start(My.Resources.str_http_www_knaufinsulation_cz_ki_real)
+            System.Diagnostics.Process.Start(My.Resources.str_http_www_lannevel_cz_ki_real)
         Catch ex As Exception
             mbox(My.Resources.str_Pro_tuto_lokalizaci_neexistuji)
         End Try
@@ -950,7 +958,7 @@ Public Class MDIParent1
 
     Private Sub mnuPříklady_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPříklady.Click
         Try
-            System.Diagnostics.Process.Start(My.Resources.str_http_www_knaufinsulation_cz_ki_real1)
+            System.Diagnostics.Process.Start(My.Resources.str_http_www_lannevel_cz_ki_real1)
         Catch ex As Exception
             mbox(My.Resources.str_Pro_tuto_lokalizaci_neexistuji)
         End Try
