@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Materialove vlastnosti bloku: lambda [W/(mK)], mju [-], hustota [kg/m3], cp [J/(kgK)],
-''' R [m2K/W] a Sd [m] folii a naterů, emisivity povrchu vzduchove mezery a barva v 3D zobrazeni.
+''' R [m2K/W] a Sd [m] folii a nateru, emisivity povrchu vzduchove mezery a barva v 3D zobrazeni.
 ''' </summary>
 <Serializable()> _
 Public Structure Matter

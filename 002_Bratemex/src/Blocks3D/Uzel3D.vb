@@ -66,8 +66,9 @@ Namespace Blocks3D
         ''' <summary>Druhe derivace teploty podle os [K/m2].</summary>
         Public druhaDerivaceTeploty As PseudoVector3D
 
-        ''' <summary>Hustota toku vodni pary ve smeru osy (index enAxes).</summary>
+        ''' <summary>Tok vodni pary vazbou ve smeru osy [kg/s] (index enAxes).</summary>
         Public vapourFlow(2) As Double
+        ''' <summary>Zmeny toku tepla a vodni pary mezi stranami uzlu po osach (index enAxes) a tytez zmeny vazene roztecemi uzlu.</summary>
         Public zmenaHeatFlow(2) As Double
         Public zmenaVapourFlow(2) As Double
         Public RelativniZmenaHeatFlow(2) As Double
