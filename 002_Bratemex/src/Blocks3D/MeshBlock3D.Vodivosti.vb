@@ -74,9 +74,10 @@ Partial Public Class MeshBlock3D
     End Sub
 
     ''' <summary>
-    ''' Pro kazdy uzel a osu urci plochu okrajove podminky SBoundary (ctvrtiny sten bunek, ktere na
-    ''' okrajove plose lezi - IshsDefinition jejich vlastnika) a z ni tepelnou vodivost k okrajove
-    ''' podmince hs * SBoundary a odpor pri prestupu tepla R = 1 / hs pro obdobi obdobi.
+    ''' Pro kazdy uzel a osu urci plochu SBoundary steny uzlu kolme na osu (ctvrtiny sten okolnich
+    ''' bunek); u uzlu s okrajovou podminkou na teto ose jen ty steny, ktere na okrajove plose lezi
+    ''' (IshsDefinition jejich vlastnika). Z ni tepelnou vodivost k okrajove podmince hs * SBoundary
+    ''' a odpor pri prestupu tepla R = 1 / hs pro obdobi obdobi.
     ''' </summary>
     Public Sub CalculateBoundaryHeatConductivity()
 
@@ -84,25 +85,7 @@ Partial Public Class MeshBlock3D
             For j = jMin(obdobi) To jMax(obdobi)
                 For k = kMin(obdobi) To kMax(obdobi)
                     Dim uzel As Uzel3D = uzly(obdobi)(i, j, k)
-                    Dim Sx As Double = 0, Sy As Double = 0, Sz As Double = 0
-
-                    ' Plocha kolma na x: steny bunek v rovine yz vlastnene uzly (i, j|j-1, k|k-1).
-                    If j < jMax(obdobi) AndAlso k < kMax(obdobi) AndAlso uzly(obdobi)(i, j, k).Boundary.x.IshsDefinition Then Sx += dY(obdobi)(j) * dZ(obdobi)(k)
-                    If j > jMin(obdobi) AndAlso k < kMax(obdobi) AndAlso uzly(obdobi)(i, j - 1, k).Boundary.x.IshsDefinition Then Sx += dY(obdobi)(j - 1) * dZ(obdobi)(k)
-                    If k > kMin(obdobi) AndAlso j < jMax(obdobi) AndAlso uzly(obdobi)(i, j, k - 1).Boundary.x.IshsDefinition Then Sx += dY(obdobi)(j) * dZ(obdobi)(k - 1)
-                    If j > jMin(obdobi) AndAlso k > kMin(obdobi) AndAlso uzly(obdobi)(i, j - 1, k - 1).Boundary.x.IshsDefinition Then Sx += dY(obdobi)(j - 1) * dZ(obdobi)(k - 1)
-
-                    If i < iMax(obdobi) AndAlso k < kMax(obdobi) AndAlso uzly(obdobi)(i, j, k).Boundary.y.IshsDefinition Then Sy += dX(obdobi)(i) * dZ(obdobi)(k)
-                    If i > iMin(obdobi) AndAlso k < kMax(obdobi) AndAlso uzly(obdobi)(i - 1, j, k).Boundary.y.IshsDefinition Then Sy += dX(obdobi)(i - 1) * dZ(obdobi)(k)
-                    If k > kMin(obdobi) AndAlso i < iMax(obdobi) AndAlso uzly(obdobi)(i, j, k - 1).Boundary.y.IshsDefinition Then Sy += dX(obdobi)(i) * dZ(obdobi)(k - 1)
-                    If i > iMin(obdobi) AndAlso k > kMin(obdobi) AndAlso uzly(obdobi)(i - 1, j, k - 1).Boundary.y.IshsDefinition Then Sy += dX(obdobi)(i - 1) * dZ(obdobi)(k - 1)
-
-                    If i < iMax(obdobi) AndAlso j < jMax(obdobi) AndAlso uzly(obdobi)(i, j, k).Boundary.z.IshsDefinition Then Sz += dX(obdobi)(i) * dY(obdobi)(j)
-                    If i > iMin(obdobi) AndAlso j < jMax(obdobi) AndAlso uzly(obdobi)(i - 1, j, k).Boundary.z.IshsDefinition Then Sz += dX(obdobi)(i - 1) * dY(obdobi)(j)
-                    If j > jMin(obdobi) AndAlso i < iMax(obdobi) AndAlso uzly(obdobi)(i, j - 1, k).Boundary.z.IshsDefinition Then Sz += dX(obdobi)(i) * dY(obdobi)(j - 1)
-                    If i > iMin(obdobi) AndAlso j > jMin(obdobi) AndAlso uzly(obdobi)(i - 1, j - 1, k).Boundary.z.IshsDefinition Then Sz += dX(obdobi)(i - 1) * dY(obdobi)(j - 1)
-
-                    uzel.SBoundary = New Vector3D(Sx / 4, Sy / 4, Sz / 4)
+                    uzel.SBoundary = New Vector3D(PlochaSteny(enAxes.x, i, j, k), PlochaSteny(enAxes.y, i, j, k), PlochaSteny(enAxes.z, i, j, k))
 
                     uzel.HeatConductivity.Boundary = New PseudoVector3D(0, 0, 0)
                     uzel.R.Boundary = New PseudoVector3D(0, 0, 0)
@@ -123,6 +106,44 @@ Partial Public Class MeshBlock3D
         Next
 
     End Sub
+
+    ''' <summary>
+    ''' Plocha steny uzlu (i, j, k) kolme na osu: ctvrtiny sten bunek v teto rovine, ktere vlastni
+    ''' uzly (a|a-1, b|b-1) v obou smerech roviny. Ma-li uzel na teto ose okrajovou podminku,
+    ''' pocitaji se jen steny lezici na okrajove plose.
+    ''' </summary>
+    Private Function PlochaSteny(ByVal osa As enAxes, ByVal i As Integer, ByVal j As Integer, ByVal k As Integer) As Double
+        Dim plocha As Double = 0
+        For da = -1 To 0
+            For db = -1 To 0
+                Dim a, aMax, b, bMax As Integer
+                Dim roztecA(), roztecB() As Double
+                Dim vlastnik As Uzel3D
+                Dim okraj, okrajVlastnika As BoundaryConditionDefinition
+                Select Case osa
+                    Case enAxes.x
+                        a = j + da : aMax = jMax(obdobi) : roztecA = dY(obdobi)
+                        b = k + db : bMax = kMax(obdobi) : roztecB = dZ(obdobi)
+                        ' Bunka musi lezet v siti: vlastnik ma index od Min do Max - 1.
+                        If a < jMin(obdobi) OrElse a >= aMax OrElse b < kMin(obdobi) OrElse b >= bMax Then Continue For
+                        vlastnik = uzly(obdobi)(i, a, b) : okraj = uzly(obdobi)(i, j, k).Boundary.x : okrajVlastnika = vlastnik.Boundary.x
+                    Case enAxes.y
+                        a = i + da : aMax = iMax(obdobi) : roztecA = dX(obdobi)
+                        b = k + db : bMax = kMax(obdobi) : roztecB = dZ(obdobi)
+                        If a < iMin(obdobi) OrElse a >= aMax OrElse b < kMin(obdobi) OrElse b >= bMax Then Continue For
+                        vlastnik = uzly(obdobi)(a, j, b) : okraj = uzly(obdobi)(i, j, k).Boundary.y : okrajVlastnika = vlastnik.Boundary.y
+                    Case Else
+                        a = i + da : aMax = iMax(obdobi) : roztecA = dX(obdobi)
+                        b = j + db : bMax = jMax(obdobi) : roztecB = dY(obdobi)
+                        If a < iMin(obdobi) OrElse a >= aMax OrElse b < jMin(obdobi) OrElse b >= bMax Then Continue For
+                        vlastnik = uzly(obdobi)(a, b, k) : okraj = uzly(obdobi)(i, j, k).Boundary.z : okrajVlastnika = vlastnik.Boundary.z
+                End Select
+                If okraj.IsTeDefinition AndAlso Not okrajVlastnika.IshsDefinition Then Continue For
+                plocha += roztecA(a) * roztecB(b)
+            Next
+        Next
+        Return plocha / 4
+    End Function
 
     ''' <summary>
     ''' Difuzni vodivost k okrajovym podminkam: vodivost podminky obdobi (delta0 / Sd) krat plocha
