@@ -236,6 +236,76 @@ Partial Public Class frmInput
         End If
     End Sub
 
+    '' Přidá homogenní vrstvu; vzduchové mezeře s počítanou lambdou se dopočtou ekvivalentní hodnoty
+    Private Sub pbAddHomogenni_Click(sender As Object, e As EventArgs) Handles pbAddHomogenni.Click
+        Dim dlg As New frmAddHomogenniVrstvu(OutputWindow1.MeshBlock1, dgwcolBlock3DGroupVrstva.Name, dgwSkladbaKce.Rows, -1, "", "")
+        dlg.StartPosition = FormStartPosition.CenterParent
+        dlg.ShowDialog()
+        If dlg.DialogResult = Windows.Forms.DialogResult.OK Then
+            Dim row As DataGridViewRow = dgwSkladbaKce.Rows(dgwSkladbaKce.Rows.Count - 1)
+            Dim blok As Block3D = DirectCast(row.Cells(dgwcolBlock3DGroupVrstva.Name).Value, Block3DGroup).collOfBlock3D(1)
+            Dim m As Matter = blok.Matter
+            Dim bMezera As Boolean = m.ID = enTypVrstvy.vzduchMezeraLambdaAutoPocitana.ToString
+            If bMezera Then
+                lambdaEkvVzduchMezery(dlg.txtWidth.GetText / 1000, m)
+                blok.Matter = m
+            End If
+            VyplnitRadekVrstvy(row, dlg.txtVrstvaName.Text, dlg.txtWidth.GetText, m.lambda, m.hustota, m.cp, m.mju, bMezera)
+
+            Me.dgwRowShowPictures(dgwSkladbaKce.Rows.Count - 1)
+            Me.CreateMeshFromDgwRows()
+            bUlohaJeVypoctena = False
+        End If
+    End Sub
+
+    '' Přidá vrstvu s krokvemi nebo latěmi; lambda, mju, rho a cp jsou ekvivalentní hodnoty dialogu
+    Private Sub pbAddKrokve_Click(sender As Object, e As EventArgs) Handles pbAddKrokve.Click
+        Dim dlg As New frmAddKrokve(OutputWindow1.MeshBlock1, dgwcolBlock3DGroupVrstva.Name, dgwSkladbaKce.Rows, -1, "", "")
+        dlg.StartPosition = FormStartPosition.CenterParent
+        dlg.ShowDialog()
+        If dlg.DialogResult = Windows.Forms.DialogResult.OK Then
+            VyplnitRadekVrstvy(dgwSkladbaKce.Rows(dgwSkladbaKce.Rows.Count - 1), dlg.txtVrstvaName.Text, dlg.txtWidth.GetText,
+                               dlg.ekvivalentniLambda, dlg.ekvivalentnihustota, dlg.ekvivalentnicpDleObjemu, dlg.ekvivalentniMju, True)
+
+            Me.dgwRowShowPictures(dgwSkladbaKce.Rows.Count - 1)
+            Me.CreateMeshFromDgwRows()
+            bUlohaJeVypoctena = False
+        End If
+    End Sub
+
+    '' Přidá vrstvu s bodovými tepelnými mosty
+    Private Sub pbAddBodove_mosty_Click(sender As Object, e As EventArgs) Handles pbAddBodove_mosty.Click
+        Dim dlg As New frmAddBodove(OutputWindow1.MeshBlock1, dgwcolBlock3DGroupVrstva.Name, dgwSkladbaKce.Rows, -1, "", "")
+        dlg.StartPosition = FormStartPosition.CenterParent
+        dlg.ShowDialog()
+        If dlg.DialogResult = Windows.Forms.DialogResult.OK Then
+            Dim row As DataGridViewRow = dgwSkladbaKce.Rows(dgwSkladbaKce.Rows.Count - 1)
+            Dim skupina As Block3DGroup = row.Cells(dgwcolBlock3DGroupVrstva.Name).Value
+            VyplnitRadekVrstvy(row, dlg.lblVrstvaName.Text, dlg.txtWidth.GetText,
+                               dlg.ekvivalentniLambda, skupina.Matter.hustota, skupina.Matter.cp, dlg.ekvivalentniMju, True)
+
+            Me.dgwRowShowPictures(dgwSkladbaKce.Rows.Count - 1)
+            Me.CreateMeshFromDgwRows()
+            bUlohaJeVypoctena = False
+        End If
+    End Sub
+
+    '' Přidá 3D vrstvu (nehomogenní blok z projektu nebo ze souboru); hodnoty jsou objemové průměry jejích bloků
+    Private Sub pbAdd3DVrstvu_Click(sender As Object, e As EventArgs) Handles pbAdd3DVrstvu.Click
+        Dim dlg As New frmAdd3DVrstvu(OutputWindow1.MeshBlock1, dgwcolBlock3DGroupVrstva.Name, dgwSkladbaKce.Rows, -1, "", "")
+        dlg.StartPosition = FormStartPosition.CenterParent
+        dlg.ShowDialog()
+        If dlg.DialogResult = Windows.Forms.DialogResult.OK Then
+            Dim row As DataGridViewRow = dgwSkladbaKce.Rows(dgwSkladbaKce.Rows.Count - 1)
+            Dim m As Matter = DirectCast(row.Cells(dgwcolBlock3DGroupVrstva.Name).Value, Block3DGroup).Matter
+            VyplnitRadekVrstvy(row, dlg.txtVrstvaName.Text, dlg.txtWidth.GetText, m.lambda, m.hustota, m.cp, m.mju, True)
+
+            Me.dgwRowShowPictures(dgwSkladbaKce.Rows.Count - 1)
+            Me.CreateMeshFromDgwRows()
+            bUlohaJeVypoctena = False
+        End If
+    End Sub
+
     '' Přepne na klima tab
     Private Sub btnKlimaHorni_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnKlimaHorni.Click, btnKlimaDolni.Click
         tcKonstrukce.SelectTab(tpKlima)

@@ -132,6 +132,18 @@ Partial Public Class frmInput
     Public PrvniObdobiSOdparem730540 As enObdobi = enObdobi.Navrhove
 
     ''' <summary>
+    ''' True od prvního období 730540, ve kterém čistá kondenzace překročí 0.01 kg na m3 konstrukce;
+    ''' další období se pak počítají s odparem. Na začátku každého běhu 730540 se nuluje.
+    ''' </summary>
+    Public PredchoziObdobiOdpar730540 As Boolean = False
+
+    ''' <summary>
+    ''' Období 730540 s největší vlhkostí v konstrukci (MaxPole nad Vlhkost_kg); z jeho sítě
+    ''' vycházejí všechna období s odparem.
+    ''' </summary>
+    Public PosledniObdobiSDifuzi730540 As enObdobi = enObdobi.obdobi1
+
+    ''' <summary>
     ''' The 13788 calculation runs from October through September, so it wraps over the year end.
     ''' </summary>
     Public prvniMesicVypoctu13788 As enObdobi = enObdobi.Oktober

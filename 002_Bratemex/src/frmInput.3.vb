@@ -284,6 +284,113 @@ Partial Public Class frmInput
         ' OdhadR runs many times per change.
         Me.lblUOdhad.Text = String.Format(My.Resources.str_Predbezny_velmi_hruby_odhad_hodnoty, Math.Round(1 / OdhadR(), 4))
     End Sub
+
+    ''' <summary>
+    ''' Sestaví tabulku vrstev znovu z modelu: každá skupina v MeshBlock1.Children(0) dá jeden
+    ''' řádek. Pořadí je to, ve kterém je CreateMeshFromDgwRows skládá: u stěny podle X od nuly,
+    ''' u střech a podlah shora dolů, protože tam se skládá od posledního řádku.
+    ''' </summary>
+    Public Sub CreateDgwRowsFromMesh()
+        dgwSkladbaKce.Rows.Clear()
+
+        Dim skupiny As New List(Of Block3DGroup)
+        For Each skupina In DirectCast(OutputWindow1.MeshBlock1.Children(0), Block3DGroup).Children
+            skupiny.Add(DirectCast(skupina, Block3DGroup))
+        Next
+        Dim bStena As Boolean = OutputWindow1.MeshBlock1.typKce = enTypKonstrukce.wall
+        If bStena Then
+            skupiny.Sort(Function(a, b) a.Min.X.CompareTo(b.Min.X))
+        Else
+            skupiny.Sort(Function(a, b) b.Min.Y.CompareTo(a.Min.Y))
+        End If
+
+        For Each skupina In skupiny
+            dgwSkladbaKce.Rows.Add((dgwSkladbaKce.Rows.Count + 1).ToString)
+            Dim row As DataGridViewRow = dgwSkladbaKce.Rows(dgwSkladbaKce.Rows.Count - 1)
+            row.Cells(dgwcolBlock3DGroupVrstva.Name).Value = skupina
+
+            ' tloušťka v m ve směru skládání vrstev
+            Dim d As Double = If(bStena, skupina.Max.X - skupina.Min.X, skupina.Max.Y - skupina.Min.Y)
+
+            ' Homogenní vrstva nese materiál ve svém jediném bloku, ostatní typy mají ve skupině
+            ' ekvivalentní hodnoty, které jim dal dialog.
+            Dim m As Matter = skupina.Matter
+            If skupina.typVrstvy = enTypVrstvy.homogenni OrElse m.lambda <= 0 Then m = skupina.collOfBlock3D(1).Matter
+            Dim bVypocteno As Boolean = skupina.typVrstvy <> enTypVrstvy.homogenni
+            If m.ID = enTypVrstvy.vzduchMezeraLambdaAutoPocitana.ToString Then
+                lambdaEkvVzduchMezery(d, m)
+                bVypocteno = True
+            End If
+
+            VyplnitRadekVrstvy(row, skupina.name, Math.Round(d * 1000, 1), m.lambda, m.hustota, m.cp, m.mju, bVypocteno)
+            dgwRowShowPictures(row.Index)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Zapíše do řádku název, tloušťku v mm a hodnoty materiálu; R = d / lambda a Sd = d * mju
+    ''' s d v metrech. Vypočtené (ekvivalentní) hodnoty se zašedí jako v EditDgwSkladbaKce.
+    ''' </summary>
+    Private Sub VyplnitRadekVrstvy(row As DataGridViewRow, nazev As String, tloustka_mm As Double, lambda As Double, rho As Double, cp As Double, mju As Double, bVypocteno As Boolean)
+        row.Cells(dgwcolMaterial.Name).Value = nazev
+        row.Cells(dgwcolVrstvaThickness.Name).Value = tloustka_mm
+        row.Cells(dgwcolVrstvaLambda0.Name).Value = lambda
+        row.Cells(dgwcolVrstvaRho.Name).Value = rho
+        row.Cells(dgwcolVrstvacp.Name).Value = cp
+        row.Cells(dgwcolVrstvaMju.Name).Value = mju
+        row.Cells(dgwcolVrstvaR.Name).Value = tloustka_mm / 1000 / lambda
+        row.Cells(dgwcolVrstvaSd.Name).Value = tloustka_mm / 1000 * mju
+
+        Dim barva As Color = If(bVypocteno, Color.LightGray, Color.Black)
+        Dim tip As String = If(bVypocteno, My.Resources.str_Toto_je_jen_predbezny_velmi_hruby, "")
+        For Each sloupec In {dgwcolVrstvaLambda0.Name, dgwcolVrstvaR.Name, dgwcolVrstvaMju.Name, dgwcolVrstvaSd.Name}
+            row.Cells(sloupec).Style.ForeColor = barva
+            row.Cells(sloupec).ToolTipText = tip
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Dá řádku obrázky pro úpravu, posun dolů, posun nahoru a smazání vrstvy; šipka dolů je
+    ''' převrácená šipka nahoru.
+    ''' </summary>
+    Public Sub dgwRowShowPictures(ByVal rowIndex As Integer)
+        Dim dolu As Bitmap = My.Resources.up
+        dolu.RotateFlip(RotateFlipType.RotateNoneFlipY)
+        With dgwSkladbaKce.Rows(rowIndex)
+            .Cells(dgwcolEdit.Name).Value = My.Resources.edit
+            .Cells(dgwcolUp.Name).Value = My.Resources.up
+            .Cells(dgwcolDown.Name).Value = dolu
+            .Cells(dgwcolDelete.Name).Value = My.Resources.delete
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Ekvivalentní lambda nevětrané vzduchové mezery tloušťky tl [m] (vrstva
+    ''' vzduchMezeraLambdaAutoPocitana), stejným postupem jako MeshBlock3D.haVzduchMezery:
+    ''' lambda = (alfaN + alfaR) * tl, sálání při 10 °C. Směr toku tepla dává typ konstrukce:
+    ''' stěna vodorovně, podlaha dolů, střechy nahoru. Zapíše do mat také mju, R a Sd.
+    ''' Příklad: stěna, 50 mm, emisivity 0.9 dají alfaN 1.25, alfaR 4.21 a lambda 0.273.
+    ''' </summary>
+    Public Sub lambdaEkvVzduchMezery(ByVal tl As Double, ByRef mat As Matter)
+        Dim alfaR As Double = 1 / (1 / mat.emisivity1 + 1 / mat.emisivity2 - 1) * 5.670367E-08 * 4 * (10 + 273.15) ^ 3
+        Dim alfaN As Double
+        Select Case OutputWindow1.MeshBlock1.typKce
+            Case enTypKonstrukce.wall
+                alfaN = Math.Max(1.25, 0.025 / tl)
+            Case enTypKonstrukce.floor
+                alfaN = Math.Max(0.12 * tl ^ -0.44, 0.025 / tl)
+            Case enTypKonstrukce.tilted_roof
+                alfaN = Math.Max(1.6, 0.025 / tl)
+            Case Else
+                alfaN = Math.Max(1.95, 0.025 / tl)
+        End Select
+        mat.lambda = (alfaN + alfaR) * tl
+        ' mju je 1 do tloušťky 10 mm a 0.01 / tl nad ní, jako v haVzduchMezery
+        mat.mju = Math.Min(0.01, tl) / tl
+        mat.R = tl / mat.lambda
+        mat.Sd = tl * mat.mju
+    End Sub
+
 #End Region 'DataGrid - druha zalozka
 
 End Class

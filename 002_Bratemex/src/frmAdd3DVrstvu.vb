@@ -1,0 +1,132 @@
+Imports System.Windows.Forms
+Imports System.Windows.Media.Media3D
+
+''' <summary>
+''' 3D vrstva: nehomogenní blok (skupina bloků) vybraný z aktuálního projektu nebo ze souboru
+''' projektu přes frmSelectMatFromDB. Tloušťku lze změnit jen u bloku roztažitelného ve směru
+''' tloušťky. Skupina dostane jako Matter objemové průměry svých bloků, které tabulka vrstev
+''' ukazuje jako hrubý odhad.
+''' </summary>
+Public Class frmAdd3DVrstvu
+    Private rows As DataGridViewRowCollection
+    Private dgwcolBlock3DGroupVrstvaName As String
+    Private typKce As Blocks3D.enTypKonstrukce
+    Private selectedRowindex As Integer
+    Private Meshblock1 As Blocks3D.MeshBlock3D
+    Private skupina As Blocks3D.Block3DGroup
+
+    ''' <summary>
+    ''' Se záporným SelectedRowindex1 se vrstva přidá jako nový řádek, jinak se načte z řádku a na
+    ''' OK se v něm přepíše.
+    ''' </summary>
+    Sub New(_meshblock As Blocks3D.MeshBlock3D _
+            , dgwcolBlock3DGroupVrstvaName1 As String _
+            , rows1 As DataGridViewRowCollection _
+            , Optional SelectedRowindex1 As Integer = -1 _
+            , Optional dgwcolMaterialName1 As String = "" _
+            , Optional dgwcolVrstvaThickness1 As String = "")
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+        Meshblock1 = _meshblock
+        rows = rows1
+        dgwcolBlock3DGroupVrstvaName = dgwcolBlock3DGroupVrstvaName1
+        typKce = Meshblock1.typKce
+        selectedRowindex = SelectedRowindex1
+
+        If selectedRowindex >= 0 Then
+            NacistSkupinu(rows(selectedRowindex).Cells(dgwcolBlock3DGroupVrstvaName).Value)
+        End If
+    End Sub
+
+    ''' <summary>tloušťka skupiny v m: u stěny ve směru x, jinak y</summary>
+    Private Function Tloustka() As Double
+        If typKce = Blocks3D.enTypKonstrukce.wall Then Return skupina.Max.X - skupina.Min.X
+        Return skupina.Max.Y - skupina.Min.Y
+    End Function
+
+    Private Sub NacistSkupinu(_skupina As Blocks3D.Block3DGroup)
+        skupina = _skupina
+        Me.txtVrstvaName.Text = skupina.name
+        Me.txtWidth.Text = Math.Round(Tloustka() * 1000, 1)
+        Me.txtWidth.Enabled = If(typKce = Blocks3D.enTypKonstrukce.wall, skupina.IsDistensible.x, skupina.IsDistensible.y)
+    End Sub
+
+    Private Sub btnSelect3DBlok_Click(sender As Object, e As EventArgs) Handles btnSelect3DBlok.Click
+        Meshblock1.Save(Meshblock1.backupDirectory & "\new", False)
+        Dim frm1 As New frmSelectMatFromDB(MDIParent1, Meshblock1.backupDirectory & "\new", False, True)
+        frm1.StartPosition = FormStartPosition.CenterParent
+        frm1.ShowDialog()
+        If frm1.DialogResult <> DialogResult.OK Then Exit Sub
+
+        Dim vybrano As Object = frm1.TreeView1.MySelectedNode.Values(1)(0)
+        If TypeOf vybrano Is Blocks3D.Block3DGroup Then
+            ' Meze skupiny se přepočtou z jejích bloků dříve, než se z nich čte tloušťka.
+            Blocks3D.CommonFunctions.SetGroupMinMax(vybrano)
+            NacistSkupinu(vybrano)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Objemové průměry bloků skupiny: lambda, rho a rho*cp váženě objemem, mju přes 1/mju.
+    ''' </summary>
+    Private Function EkvivalentniMatter() As Matter
+        Dim objem, lambdaV, mjuV, rhoV, rhoCpV As Double
+        For Each blok As Blocks3D.Block3D In skupina.collOfBlock3D
+            Dim rozmer As Vector3D = blok.Max - blok.Min
+            Dim v As Double = rozmer.X * rozmer.Y * rozmer.Z
+            objem += v
+            lambdaV += v * blok.Matter.lambda
+            mjuV += v / blok.Matter.mju
+            rhoV += v * blok.Matter.hustota
+            rhoCpV += v * blok.Matter.hustota * blok.Matter.cp
+        Next
+        Dim ekv As Matter
+        ekv.Name = Me.txtVrstvaName.Text
+        ekv.lambda = lambdaV / objem
+        ekv.mju = objem / mjuV
+        ekv.hustota = rhoV / objem
+        ekv.cp = rhoCpV / rhoV
+        ekv.R = Tloustka() / ekv.lambda
+        ekv.Sd = Tloustka() * ekv.mju
+        Return ekv
+    End Function
+
+    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+        If skupina Is Nothing Then
+            Services.mboxEx(My.Resources.str_Vyberte_material_databaze) : Me.btnSelect3DBlok.Select() : Exit Sub
+        ElseIf Me.txtWidth.GetText <= 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_tloustku_vrstvy) : Me.txtWidth.Select() : Exit Sub
+        End If
+
+        ' Skupina se posune do počátku a ve směru tloušťky dostane zadanou tloušťku; Expand vrátí
+        ' zprávu, pokud ji ve směru tloušťky roztáhnout nelze.
+        ' Tloušťka zobrazená zaokrouhleně na 0.1 mm znamená beze změny.
+        Dim rozmer As Vector3D = skupina.Max - skupina.Min
+        If Math.Round(Tloustka() * 1000, 1) = Me.txtWidth.GetText Then
+        ElseIf typKce = Blocks3D.enTypKonstrukce.wall Then
+            rozmer.X = Me.txtWidth.GetText / 1000
+        Else
+            rozmer.Y = Me.txtWidth.GetText / 1000
+        End If
+        Dim zprava As String = skupina.Expand(rozmer, New Point3D(0, 0, 0), False)
+        If zprava <> "" Then
+            Services.mboxEx(zprava) : Exit Sub
+        End If
+
+        skupina.name = Me.txtVrstvaName.Text
+        skupina.typVrstvy = Blocks3D.enTypVrstvy.free_3D
+        skupina.Matter = EkvivalentniMatter()
+
+        If selectedRowindex < 0 Then
+            Me.rows.Add((rows.Count + 1).ToString)
+            Me.rows.Item(rows.Count - 1).Cells(dgwcolBlock3DGroupVrstvaName).Value = skupina
+        Else
+            rows(selectedRowindex).Cells(dgwcolBlock3DGroupVrstvaName).Value = skupina
+        End If
+
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,171 @@
+Imports System.Windows.Forms
+Imports System.Windows.Media.Media3D
+
+''' <summary>
+''' Kvazihomogenní vrstva izolace s kotvami (hmoždinkami): jeden blok izolace, jehož lambda je
+''' zvětšena o vliv kotev. Přirážka k součiniteli prostupu tepla je n * chi (počet kotev na m2
+''' krát bodový činitel prostupu tepla jedné kotvy); ekvivalentní lambda je taková, aby odpor
+''' vrstvy klesl právě o tolik, o kolik klesne celkový odpor konstrukce. Tloušťku vrstvy pak
+''' nelze roztahovat, ostatní směry ano.
+''' </summary>
+Public Class frmAddHmozdinky
+    Private rows As DataGridViewRowCollection
+    Private dgwcolBlock3DGroupVrstvaName As String
+    Private typKce As Blocks3D.enTypKonstrukce
+    Private selectedRowindex As Integer
+    Private Meshblock1 As Blocks3D.MeshBlock3D
+    ''' <summary>materiál izolace z databáze nebo z upravované vrstvy</summary>
+    Private izolace As Matter
+    Private bIzolaceVybrana As Boolean
+    ''' <summary>odhad celkového odporu konstrukce bez této vrstvy [m2K/W]</summary>
+    Private RostatnichVrstev As Double
+
+    ''' <summary>
+    ''' OdhadR je odhad celkového odporu konstrukce (povrchy a všechny řádky tabulky) před touto
+    ''' úpravou. U upravované vrstvy se od něj její dosavadní odpor odečte.
+    ''' </summary>
+    Sub New(_meshblock As Blocks3D.MeshBlock3D _
+            , dgwcolBlock3DGroupVrstvaName1 As String _
+            , rows1 As DataGridViewRowCollection _
+            , OdhadR As Double _
+            , Optional SelectedRowindex1 As Integer = -1 _
+            , Optional dgwcolMaterialName1 As String = "" _
+            , Optional dgwcolVrstvaThickness1 As String = "")
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+        Meshblock1 = _meshblock
+        rows = rows1
+        dgwcolBlock3DGroupVrstvaName = dgwcolBlock3DGroupVrstvaName1
+        typKce = Meshblock1.typKce
+        selectedRowindex = SelectedRowindex1
+        RostatnichVrstev = OdhadR
+
+        If selectedRowindex >= 0 Then
+            Dim skupina As Blocks3D.Block3DGroup = rows(selectedRowindex).Cells(dgwcolBlock3DGroupVrstvaName).Value
+            Dim blok As Blocks3D.Block3D = skupina.collOfBlock3D(1)
+            Dim d As Double = If(typKce = Blocks3D.enTypKonstrukce.wall, skupina.Max.X - skupina.Min.X, skupina.Max.Y - skupina.Min.Y)
+            RostatnichVrstev -= d / blok.Matter.lambda
+
+            izolace = blok.Matter
+            izolace.lambda = blok.lambda0
+            bIzolaceVybrana = True
+            Me.txtVrstvaName.Text = izolace.Name
+            Me.txtLambdaIz.Text = blok.lambda0
+            Me.txtMjuIz.Text = izolace.mju
+            Me.txtRhoIz.Text = izolace.hustota
+            Me.txtcpIz.Text = izolace.cp
+            Me.txtPocetKotev.Text = blok.pocetKotev_m2
+            Me.txtChi.Text = blok.bodovyCinitelProstupuTepla
+            Me.txtWidth.Text = Math.Round(d * 1000, 1)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Ekvivalentní lambda: Rt = R ostatních + d / lambda izolace, U' = 1 / Rt + n * chi a vrstva
+    ''' dostane odpor d / lambda - (Rt - 1 / U'). Např. Rt 5, n 6, chi 0.002 dají dU 0.012 a odpor
+    ''' vrstvy menší o 0.28.
+    ''' </summary>
+    Private Sub Prepocitat() Handles txtWidth.TextChanged, txtLambdaIz.TextChanged, txtPocetKotev.TextChanged, txtChi.TextChanged
+        Dim d As Double = Me.txtWidth.GetText / 1000
+        Dim lambdaIz As Double = Me.txtLambdaIz.GetText
+        If d <= 0 Or lambdaIz <= 0 Then Exit Sub
+        Dim Rvrstvy As Double = d / lambdaIz
+        Dim Rt As Double = RostatnichVrstev + Rvrstvy
+        Dim RtSKotvami As Double = 1 / (1 / Rt + Me.txtPocetKotev.GetText * Me.txtChi.GetText)
+        Me.txtEkvivalLambda.Text = d / (Rvrstvy - (Rt - RtSKotvami))
+    End Sub
+
+    Private Sub btnSelectMatFromDB_Click(sender As Object, e As EventArgs) Handles btnSelectMatFromDB.Click
+        Meshblock1.Save(Meshblock1.backupDirectory & "\new", False)
+        Dim frm1 As New frmSelectMatFromDB(MDIParent1, Meshblock1.backupDirectory & "\new", True, False)
+        frm1.StartPosition = FormStartPosition.CenterParent
+        frm1.ShowDialog()
+        If frm1.DialogResult <> DialogResult.OK Then Exit Sub
+
+        izolace = frm1.TreeView1.MySelectedNode.Values(1)(0)
+        izolace.color = System.Windows.Media.Color.FromArgb(OutputWindow.alpha, izolace.color.R, izolace.color.G, izolace.color.B)
+        bIzolaceVybrana = True
+        Me.txtVrstvaName.Text = izolace.Name
+        Me.txtLambdaIz.Text = izolace.lambda
+        Me.txtMjuIz.Text = izolace.mju
+        Me.txtRhoIz.Text = izolace.hustota
+        Me.txtcpIz.Text = izolace.cp
+    End Sub
+
+    Private Function ValidateInput() As Boolean
+        If Not bIzolaceVybrana Then
+            Services.mboxEx(My.Resources.str_Vyberte_material_izolace_databaze) : Me.btnSelectMatFromDB.Select() : Return False
+        ElseIf Me.txtWidth.GetText <= 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_tloustku_vrstvy) : Me.txtWidth.Select() : Return False
+        ElseIf Me.txtLambdaIz.GetText <= 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_soucinitel_tepelne) : Me.txtLambdaIz.Select() : Return False
+        ElseIf Me.txtMjuIz.GetText <= 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_faktor_difuzniho_odporu) : Me.txtMjuIz.Select() : Return False
+        ElseIf Me.txtChi.GetText < 0 Or Me.txtPocetKotev.GetText < 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_bodovy_cinitel_prostupu) : Me.txtChi.Select() : Return False
+        ElseIf Me.txtEkvivalLambda.GetText <= 0 Then
+            ' Kotvy by ubraly víc, než je odpor izolace.
+            Services.mboxEx(My.Resources.str_Zadejte_bodovy_cinitel_prostupu) : Me.txtChi.Select() : Return False
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Blok izolace s ekvivalentní lambdou; lambda0 nese lambdu samotné izolace a kotvy jejich počet
+    ''' a bodový činitel, aby šla vrstva znovu upravit.
+    ''' </summary>
+    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+        Prepocitat()
+        If ValidateInput() = False Then Exit Sub
+
+        Dim d As Double = Me.txtWidth.GetText / 1000
+        Dim mat1 As Matter = izolace
+        mat1.lambda = Me.txtEkvivalLambda.GetText
+        mat1.mju = Me.txtMjuIz.GetText
+        mat1.hustota = Me.txtRhoIz.GetText
+        mat1.cp = Me.txtcpIz.GetText
+        mat1.R = d / mat1.lambda
+        mat1.Sd = d * mat1.mju
+
+        Dim roztazitelnost As bPseudoVector3D
+        Dim block3d As New Blocks3D.Block3D
+        block3d.Min = New Point3D(0, 0, 0)
+        If typKce = Blocks3D.enTypKonstrukce.wall Then
+            block3d.Max = New Point3D(d, 0.5, 0.5)
+            roztazitelnost = New bPseudoVector3D(False, True, True)
+        Else
+            block3d.Max = New Point3D(0.5, d, 0.5)
+            roztazitelnost = New bPseudoVector3D(True, False, True)
+        End If
+        block3d.Matter = mat1
+        block3d.name = mat1.Name
+        block3d.lambda0 = Me.txtLambdaIz.GetText
+        block3d.pocetKotev_m2 = Me.txtPocetKotev.GetText
+        block3d.bodovyCinitelProstupuTepla = Me.txtChi.GetText
+        block3d.typVrstvy = Blocks3D.enTypVrstvy.hmozdinky_kvazihomogenni
+        block3d.IsDistensible = roztazitelnost
+
+        Dim Block3DGroup1 As New Blocks3D.Block3DGroup
+        Block3DGroup1.name = Me.txtVrstvaName.Text
+        Block3DGroup1.Matter = mat1
+        Block3DGroup1.Min = block3d.Min
+        Block3DGroup1.Max = block3d.Max
+        Block3DGroup1.typVrstvy = Blocks3D.enTypVrstvy.hmozdinky_kvazihomogenni
+        Block3DGroup1.IsDistensible = roztazitelnost
+        Block3DGroup1.Children.Clear()
+        Block3DGroup1.Children.Add(block3d)
+        Block3DGroup1.Set_MeshBlockCollections()
+
+        If selectedRowindex < 0 Then
+            Me.rows.Add((rows.Count + 1).ToString)
+            Me.rows.Item(rows.Count - 1).Cells(dgwcolBlock3DGroupVrstvaName).Value = Block3DGroup1
+        Else
+            rows(selectedRowindex).Cells(dgwcolBlock3DGroupVrstvaName).Value = Block3DGroup1
+        End If
+
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,232 @@
+Imports System.Windows.Forms
+Imports System.Windows.Media.Media3D
+
+''' <summary>
+''' Vrstva s krokvemi (nebo latěmi) a výplní mezi nimi, jeden charakteristický výsek: krokev šířky
+''' SirkaKrokve a výplň do osové vzdálenosti RoztecKrokvi. Krokve mají pevnou vzdálenost ve směru
+''' z, latě u stěny ve směru y a u střech a podlah ve směru x; ostatní směry jsou roztažitelné.
+''' Ekvivalentní hodnoty jsou plošné průměry obou částí (paralelní tok), tedy jen hrubý odhad.
+''' </summary>
+Public Class frmAddKrokve
+    Private rows As DataGridViewRowCollection
+    Private dgwcolBlock3DGroupVrstvaName As String
+    Private typKce As Blocks3D.enTypKonstrukce
+    Private selectedRowindex As Integer
+    Private Meshblock1 As Blocks3D.MeshBlock3D
+
+    ''' <summary>blok krokve (první dítě skupiny); jeho Matter čte i frmInput.FazovyPosun</summary>
+    Public krokev As Blocks3D.Block3D
+    ''' <summary>blok výplně mezi krokvemi (druhé dítě skupiny)</summary>
+    Public izolace As Blocks3D.Block3D
+    ''' <summary>osová vzdálenost krokví [m]</summary>
+    Public RoztecKrokvi As Double
+    ''' <summary>šířka krokve [m]</summary>
+    Public SirkaKrokve As Double
+
+    Public ekvivalentniLambda As Double
+    Public ekvivalentniMju As Double
+    Public ekvivalentnihustota As Double
+    ''' <summary>cp taková, aby hustota * cp byla objemovým průměrem tepelných kapacit obou částí</summary>
+    Public ekvivalentnicpDleObjemu As Double
+
+    ''' <summary>
+    ''' Se záporným SelectedRowindex1 se vrstva přidá jako nový řádek, jinak se načte z řádku a na
+    ''' OK se v něm přepíše. Konstruktor sám naplní krokev, izolace, rozměry a ekvivalentní hodnoty,
+    ''' takže je lze číst i bez zobrazení formuláře.
+    ''' </summary>
+    Sub New(_meshblock As Blocks3D.MeshBlock3D _
+            , dgwcolBlock3DGroupVrstvaName1 As String _
+            , rows1 As DataGridViewRowCollection _
+            , Optional SelectedRowindex1 As Integer = -1 _
+            , Optional dgwcolMaterialName1 As String = "" _
+            , Optional dgwcolVrstvaThickness1 As String = "")
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+        Meshblock1 = _meshblock
+        rows = rows1
+        dgwcolBlock3DGroupVrstvaName = dgwcolBlock3DGroupVrstvaName1
+        typKce = Meshblock1.typKce
+        selectedRowindex = SelectedRowindex1
+        rbKrokve.Checked = True
+
+        If selectedRowindex >= 0 Then
+            Dim skupina As Blocks3D.Block3DGroup = rows(selectedRowindex).Cells(dgwcolBlock3DGroupVrstvaName).Value
+            krokev = skupina.Children(0)
+            izolace = skupina.Children(1)
+            rbLate.Checked = skupina.typVrstvy = Blocks3D.enTypVrstvy.linMosty_late
+            Dim osa As Integer = OsaRozteci()
+            SirkaKrokve = Slozka(krokev.Max - krokev.Min, osa)
+            RoztecKrokvi = Slozka(skupina.Max - skupina.Min, osa)
+
+            Me.txtVrstvaName.Text = skupina.name
+            Me.txtKrokev.Text = krokev.Matter.Name
+            Me.txtIzolace.Text = izolace.Matter.Name
+            Me.txtSirkaKrokve.Text = Math.Round(SirkaKrokve * 1000, 1)
+            Me.txtRoztecKrokvi.Text = Math.Round(RoztecKrokvi * 1000, 1)
+            Me.txtWidth.Text = Math.Round(Slozka(skupina.Max - skupina.Min, OsaTloustky()) * 1000, 1)
+        End If
+        Prepocitat()
+    End Sub
+
+    ''' <summary>0 = x, 1 = y, 2 = z; tloušťka je u stěny v x, jinak v y</summary>
+    Private Function OsaTloustky() As Integer
+        Return If(typKce = Blocks3D.enTypKonstrukce.wall, 0, 1)
+    End Function
+
+    Private Function OsaRozteci() As Integer
+        If rbKrokve.Checked Then Return 2
+        Return If(typKce = Blocks3D.enTypKonstrukce.wall, 1, 0)
+    End Function
+
+    Private Shared Function Slozka(v As Vector3D, osa As Integer) As Double
+        Return If(osa = 0, v.X, If(osa = 1, v.Y, v.Z))
+    End Function
+
+    Private Shared Function Bod(osa1 As Integer, h1 As Double, osa2 As Integer, h2 As Double, osa3 As Integer, h3 As Double) As Point3D
+        Dim h(2) As Double
+        h(osa1) = h1 : h(osa2) = h2 : h(osa3) = h3
+        Return New Point3D(h(0), h(1), h(2))
+    End Function
+
+    ''' <summary>
+    ''' Plošné průměry s podílem krokve f = b / s: lambda, rho a rho*cp váženě, mju přes
+    ''' difuzní vodivosti 1/mju. Např. b 80, s 800, krokev 0.18 a izolace 0.04 dají lambda 0.054.
+    ''' </summary>
+    Private Sub Prepocitat()
+        If krokev Is Nothing OrElse izolace Is Nothing OrElse RoztecKrokvi <= 0 Then Exit Sub
+        Dim f As Double = SirkaKrokve / RoztecKrokvi
+        Dim k As Matter = krokev.Matter, i As Matter = izolace.Matter
+        ekvivalentniLambda = f * k.lambda + (1 - f) * i.lambda
+        ekvivalentniMju = 1 / (f / k.mju + (1 - f) / i.mju)
+        ekvivalentnihustota = f * k.hustota + (1 - f) * i.hustota
+        ekvivalentnicpDleObjemu = (f * k.hustota * k.cp + (1 - f) * i.hustota * i.cp) / ekvivalentnihustota
+        Me.txtEkvLambda.Text = Math.Round(ekvivalentniLambda, 4)
+        Me.txtEkvMju.Text = Math.Round(ekvivalentniMju, 2)
+    End Sub
+
+    Private Sub txtRozmery_TextChanged(sender As Object, e As EventArgs) Handles txtSirkaKrokve.TextChanged, txtRoztecKrokvi.TextChanged
+        SirkaKrokve = Me.txtSirkaKrokve.GetText / 1000
+        RoztecKrokvi = Me.txtRoztecKrokvi.GetText / 1000
+        Prepocitat()
+    End Sub
+
+    ''' <summary>Vybere materiál z databáze stejně jako frmAddHomogenniVrstvu; Nothing při zrušení.</summary>
+    Private Function VybratMaterial() As Object
+        Meshblock1.Save(Meshblock1.backupDirectory & "\new", False)
+        Dim frm1 As New frmSelectMatFromDB(MDIParent1, Meshblock1.backupDirectory & "\new", True, False)
+        frm1.StartPosition = FormStartPosition.CenterParent
+        frm1.ShowDialog()
+        If frm1.DialogResult <> DialogResult.OK Then Return Nothing
+        Dim m As Matter = frm1.TreeView1.MySelectedNode.Values(1)(0)
+        m.color = System.Windows.Media.Color.FromArgb(OutputWindow.alpha, m.color.R, m.color.G, m.color.B)
+        Return m
+    End Function
+
+    Private Sub btnSelectKrokev_Click(sender As Object, e As EventArgs) Handles btnSelectKrokev.Click
+        Dim m = VybratMaterial()
+        If m Is Nothing Then Exit Sub
+        krokev = New Blocks3D.Block3D
+        krokev.Matter = m
+        krokev.name = m.Name
+        Me.txtKrokev.Text = m.Name
+        NazevZMaterialu()
+        Prepocitat()
+    End Sub
+
+    Private Sub btnSelectIzolace_Click(sender As Object, e As EventArgs) Handles btnSelectIzolace.Click
+        Dim m = VybratMaterial()
+        If m Is Nothing Then Exit Sub
+        izolace = New Blocks3D.Block3D
+        izolace.Matter = m
+        izolace.name = m.Name
+        Me.txtIzolace.Text = m.Name
+        NazevZMaterialu()
+        Prepocitat()
+    End Sub
+
+    Private Sub NazevZMaterialu()
+        If krokev IsNot Nothing AndAlso izolace IsNot Nothing Then Me.txtVrstvaName.Text = krokev.Matter.Name & " + " & izolace.Matter.Name
+    End Sub
+
+    Private Function ValidateInput() As Boolean
+        If krokev Is Nothing Then
+            Services.mboxEx(My.Resources.str_Vyberte_material_databaze) : Me.btnSelectKrokev.Select() : Return False
+        ElseIf izolace Is Nothing Then
+            Services.mboxEx(My.Resources.str_Vyberte_material_izolace_databaze) : Me.btnSelectIzolace.Select() : Return False
+        ElseIf Me.txtWidth.GetText <= 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_tloustku_vrstvy) : Me.txtWidth.Select() : Return False
+        ElseIf SirkaKrokve <= 0 Then
+            Services.mboxEx("Zadejte šířku krokve.") : Me.txtSirkaKrokve.Select() : Return False
+        ElseIf RoztecKrokvi <= SirkaKrokve Then
+            Services.mboxEx("Osová vzdálenost krokví musí být větší než šířka krokve.") : Me.txtRoztecKrokvi.Select() : Return False
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Postaví skupinu ze dvou nových bloků (krokev od 0 do b, výplň od b do s ve směru roztečí,
+    ''' oba přes celou tloušťku a 0.5 m ve zbylém směru) a vloží ji do řádku tabulky.
+    ''' </summary>
+    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+        If ValidateInput() = False Then Exit Sub
+
+        Dim d As Double = Me.txtWidth.GetText / 1000
+        Dim t As Integer = OsaTloustky(), p As Integer = OsaRozteci()
+        Dim q As Integer = 3 - t - p
+        Dim typ As Blocks3D.enTypVrstvy = If(rbKrokve.Checked, Blocks3D.enTypVrstvy.linMosty_krokve, Blocks3D.enTypVrstvy.linMosty_late)
+        Dim roztazitelnost As New bPseudoVector3D(p <> 0, p <> 1, p <> 2)
+
+        Dim novaKrokev As New Blocks3D.Block3D
+        novaKrokev.Matter = krokev.Matter
+        novaKrokev.name = krokev.Matter.Name
+        novaKrokev.Min = New Point3D(0, 0, 0)
+        novaKrokev.Max = Bod(t, d, p, SirkaKrokve, q, 0.5)
+
+        Dim novaIzolace As New Blocks3D.Block3D
+        novaIzolace.Matter = izolace.Matter
+        novaIzolace.name = izolace.Matter.Name
+        novaIzolace.Min = Bod(t, 0, p, SirkaKrokve, q, 0)
+        novaIzolace.Max = Bod(t, d, p, RoztecKrokvi, q, 0.5)
+
+        krokev = novaKrokev
+        izolace = novaIzolace
+        Prepocitat()
+
+        Dim ekv As Matter
+        ekv.Name = Me.txtVrstvaName.Text
+        ekv.lambda = ekvivalentniLambda
+        ekv.mju = ekvivalentniMju
+        ekv.hustota = ekvivalentnihustota
+        ekv.cp = ekvivalentnicpDleObjemu
+        ekv.R = d / ekvivalentniLambda
+        ekv.Sd = d * ekvivalentniMju
+
+        Dim Block3DGroup1 As New Blocks3D.Block3DGroup
+        Block3DGroup1.name = Me.txtVrstvaName.Text
+        Block3DGroup1.Matter = ekv
+        Block3DGroup1.typVrstvy = typ
+        Block3DGroup1.IsDistensible = roztazitelnost
+        Block3DGroup1.Min = New Point3D(0, 0, 0)
+        Block3DGroup1.Max = novaIzolace.Max
+        For Each blok In {novaKrokev, novaIzolace}
+            blok.typVrstvy = typ
+            blok.IsDistensible = New bPseudoVector3D(p <> 0, p <> 1, p <> 2)
+        Next
+        Block3DGroup1.Children.Clear()
+        Block3DGroup1.Children.Add(novaKrokev)
+        Block3DGroup1.Children.Add(novaIzolace)
+        Block3DGroup1.Set_MeshBlockCollections()
+
+        If selectedRowindex < 0 Then
+            Me.rows.Add((rows.Count + 1).ToString)
+            Me.rows.Item(rows.Count - 1).Cells(dgwcolBlock3DGroupVrstvaName).Value = Block3DGroup1
+        Else
+            rows(selectedRowindex).Cells(dgwcolBlock3DGroupVrstvaName).Value = Block3DGroup1
+        End If
+
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+End Class
