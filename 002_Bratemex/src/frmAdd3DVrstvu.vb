@@ -82,7 +82,7 @@ Public Class frmAdd3DVrstvu
             rhoV += v * blok.Matter.hustota
             rhoCpV += v * blok.Matter.hustota * blok.Matter.cp
         Next
-        Dim ekv As Matter
+        Dim ekv As New Matter
         ekv.Name = Me.txtVrstvaName.Text
         ekv.lambda = lambdaV / objem
         ekv.mju = objem / mjuV

@@ -170,7 +170,7 @@ Public Class frmAddBodove
             bloky.Add(blok)
         Next
 
-        Dim ekv As Matter
+        Dim ekv As New Matter
         ekv.Name = Me.lblVrstvaName.Text
         ekv.lambda = ekvivalentniLambda
         ekv.mju = ekvivalentniMju

@@ -194,7 +194,7 @@ Public Class frmAddKrokve
         izolace = novaIzolace
         Prepocitat()
 
-        Dim ekv As Matter
+        Dim ekv As New Matter
         ekv.Name = Me.txtVrstvaName.Text
         ekv.lambda = ekvivalentniLambda
         ekv.mju = ekvivalentniMju

@@ -354,7 +354,8 @@ Partial Public Class frmInput
     ''' převrácená šipka nahoru.
     ''' </summary>
     Public Sub dgwRowShowPictures(ByVal rowIndex As Integer)
-        Dim dolu As Bitmap = My.Resources.up
+        ' Kopie, protože ResourceManager vrací pro obrázek pokaždé tutéž instanci.
+        Dim dolu As Bitmap = CType(My.Resources.up.Clone(), Bitmap)
         dolu.RotateFlip(RotateFlipType.RotateNoneFlipY)
         With dgwSkladbaKce.Rows(rowIndex)
             .Cells(dgwcolEdit.Name).Value = My.Resources.edit
