@@ -111,7 +111,10 @@ Partial Public Class frmInput
 
         Dim hlavicky() As String = {My.Resources.str_Vypis_za_obdobi_Ve_smeru_osy_mm_mm, My.Resources.str_Vypis_za_obdobi_ve_smeru_osy_mm_mm1, My.Resources.str_Vypis_za_obdobi_ve_smeru_osy_mm_mm2}
         Dim vypis As New System.Text.StringBuilder
-        vypis.AppendLine(String.Format(hlavicky(smer), Blocks3D.CommonFunctions.ObdobiToString(obd), Math.Round(osy(osaA)(idx(osaA)) * 1000, 1), Math.Round(osy(osaB)(idx(osaB)) * 1000, 1)))
+        ' Hlavička nese sloupce období; osa; pevné souřadnice, pod ní jsou jejich hodnoty.
+        vypis.AppendLine(hlavicky(smer))
+        vypis.AppendLine(Blocks3D.CommonFunctions.ObdobiToString(obd) & ";;" & Math.Round(osy(osaA)(idx(osaA)) * 1000, 1) & ";" & Math.Round(osy(osaB)(idx(osaB)) * 1000, 1))
+        vypis.AppendLine()
         Dim nazvyOs() As String = {"x", "y", "z"}
         vypis.AppendLine(nazvyOs(smer) & " (mm);θ (°C);p (Pa);psat (Pa);φ (%);R (m2K/W);Sd (m);λ (W/mK);µ (-)")
 
