@@ -71,11 +71,18 @@ Partial Public Class frmInput
     ''' </summary>
     Private Sub pbAdd_MouseMove(sender As Object, e As MouseEventArgs) Handles pbAdd3DVrstvu.MouseMove, pbAddBodove_mosty.MouseMove, pbAddHmozdinky.MouseMove, pbAddHomogenni.MouseMove, pbAddKlimaPlus.MouseMove, pbAddKrokve.MouseMove, pbAddStandardKlima.MouseMove
         OutputWindow1.lblHelp.Content = ToolTip1.GetToolTip(CType(sender, Control))
+        bNapovedaObrazku = True
     End Sub
 
-    ''' <summary>Mimo ovládací prvky se nápověda smaže.</summary>
+    ''' <summary>True, dokud řádek nápovědy ukazuje tooltip obrázku z tohoto okna</summary>
+    Private bNapovedaObrazku As Boolean
+
+    ''' <summary>Mimo obrázky se jejich nápověda smaže; jiné hlášení (např. Hotovo) zůstane.</summary>
     Private Sub frmInput_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
-        OutputWindow1.lblHelp.Content = ""
+        If bNapovedaObrazku Then
+            OutputWindow1.lblHelp.Content = ""
+            bNapovedaObrazku = False
+        End If
     End Sub
 
     ''' <summary>
