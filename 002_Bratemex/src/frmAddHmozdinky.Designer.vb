@@ -37,6 +37,8 @@ Partial Class frmAddHmozdinky
         Me.txtcpIz = New Bratemex.MyControls.TextBox()
         Me.lblPocetKotev = New System.Windows.Forms.Label()
         Me.txtPocetKotev = New Bratemex.MyControls.TextBox()
+        Me.lblTypKotvy = New System.Windows.Forms.Label()
+        Me.cbTypKotvy = New System.Windows.Forms.ComboBox()
         Me.lblChi = New System.Windows.Forms.Label()
         Me.txtChi = New Bratemex.MyControls.TextBox()
         Me.lblEkvivalLambda = New System.Windows.Forms.Label()
@@ -172,31 +174,49 @@ Partial Class frmAddHmozdinky
         Me.txtPocetKotev.Size = New System.Drawing.Size(150, 20)
         Me.txtPocetKotev.TabIndex = 13
         '
+        'lblTypKotvy
+        '
+        Me.lblTypKotvy.AutoEllipsis = True
+        Me.lblTypKotvy.Location = New System.Drawing.Point(12, 211)
+        Me.lblTypKotvy.Name = "lblTypKotvy"
+        Me.lblTypKotvy.Size = New System.Drawing.Size(210, 18)
+        Me.lblTypKotvy.TabIndex = 14
+        Me.lblTypKotvy.Text = "Typ kotvy z databáze"
+        '
+        'cbTypKotvy
+        '
+        Me.cbTypKotvy.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cbTypKotvy.FormattingEnabled = True
+        Me.cbTypKotvy.Location = New System.Drawing.Point(230, 208)
+        Me.cbTypKotvy.Name = "cbTypKotvy"
+        Me.cbTypKotvy.Size = New System.Drawing.Size(250, 20)
+        Me.cbTypKotvy.TabIndex = 15
+        '
         'lblChi
         '
         Me.lblChi.AutoEllipsis = True
-        Me.lblChi.Location = New System.Drawing.Point(12, 211)
+        Me.lblChi.Location = New System.Drawing.Point(12, 239)
         Me.lblChi.Name = "lblChi"
         Me.lblChi.Size = New System.Drawing.Size(210, 18)
-        Me.lblChi.TabIndex = 14
+        Me.lblChi.TabIndex = 16
         Me.lblChi.Text = "Bodový činitel kotvy χ (W/K)"
         '
         'txtChi
         '
         Me.txtChi.ConvertNaNToZero = True
         Me.txtChi.EntryType = Bratemex.MyControls.TextBox.enEntryType.Num
-        Me.txtChi.Location = New System.Drawing.Point(230, 208)
+        Me.txtChi.Location = New System.Drawing.Point(230, 236)
         Me.txtChi.Name = "txtChi"
         Me.txtChi.Size = New System.Drawing.Size(150, 20)
-        Me.txtChi.TabIndex = 15
+        Me.txtChi.TabIndex = 17
         '
         'lblEkvivalLambda
         '
         Me.lblEkvivalLambda.AutoEllipsis = True
-        Me.lblEkvivalLambda.Location = New System.Drawing.Point(12, 239)
+        Me.lblEkvivalLambda.Location = New System.Drawing.Point(12, 267)
         Me.lblEkvivalLambda.Name = "lblEkvivalLambda"
         Me.lblEkvivalLambda.Size = New System.Drawing.Size(210, 18)
-        Me.lblEkvivalLambda.TabIndex = 16
+        Me.lblEkvivalLambda.TabIndex = 18
         Me.lblEkvivalLambda.Text = "Ekvivalentní λ (W/(m·K))"
         '
         'txtEkvivalLambda
@@ -204,17 +224,17 @@ Partial Class frmAddHmozdinky
         Me.txtEkvivalLambda.ConvertNaNToZero = True
         Me.txtEkvivalLambda.EntryType = Bratemex.MyControls.TextBox.enEntryType.ReadOnly
         Me.txtEkvivalLambda.KeyPressMessageIfNotEnabled = "Hodnotu nelze měnit, je stanovena výpočtem!"
-        Me.txtEkvivalLambda.Location = New System.Drawing.Point(230, 236)
+        Me.txtEkvivalLambda.Location = New System.Drawing.Point(230, 264)
         Me.txtEkvivalLambda.Name = "txtEkvivalLambda"
         Me.txtEkvivalLambda.Size = New System.Drawing.Size(150, 20)
-        Me.txtEkvivalLambda.TabIndex = 17
+        Me.txtEkvivalLambda.TabIndex = 19
         '
         'btnOK
         '
-        Me.btnOK.Location = New System.Drawing.Point(390, 264)
+        Me.btnOK.Location = New System.Drawing.Point(390, 292)
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(90, 25)
-        Me.btnOK.TabIndex = 18
+        Me.btnOK.TabIndex = 20
         Me.btnOK.Text = "OK"
         Me.btnOK.UseVisualStyleBackColor = True
         '
@@ -223,7 +243,7 @@ Partial Class frmAddHmozdinky
         Me.AcceptButton = Me.btnOK
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(492, 301)
+        Me.ClientSize = New System.Drawing.Size(492, 329)
         Me.Controls.Add(Me.btnSelectMatFromDB)
         Me.Controls.Add(Me.txtVrstvaName)
         Me.Controls.Add(Me.lblWidth)
@@ -238,6 +258,8 @@ Partial Class frmAddHmozdinky
         Me.Controls.Add(Me.txtcpIz)
         Me.Controls.Add(Me.lblPocetKotev)
         Me.Controls.Add(Me.txtPocetKotev)
+        Me.Controls.Add(Me.lblTypKotvy)
+        Me.Controls.Add(Me.cbTypKotvy)
         Me.Controls.Add(Me.lblChi)
         Me.Controls.Add(Me.txtChi)
         Me.Controls.Add(Me.lblEkvivalLambda)
@@ -267,6 +289,8 @@ Partial Class frmAddHmozdinky
     Friend WithEvents txtcpIz As Bratemex.MyControls.TextBox
     Friend WithEvents lblPocetKotev As System.Windows.Forms.Label
     Friend WithEvents txtPocetKotev As Bratemex.MyControls.TextBox
+    Friend WithEvents lblTypKotvy As System.Windows.Forms.Label
+    Friend WithEvents cbTypKotvy As System.Windows.Forms.ComboBox
     Friend WithEvents lblChi As System.Windows.Forms.Label
     Friend WithEvents txtChi As Bratemex.MyControls.TextBox
     Friend WithEvents lblEkvivalLambda As System.Windows.Forms.Label

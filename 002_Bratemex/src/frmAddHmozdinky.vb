@@ -17,6 +17,8 @@ Public Class frmAddHmozdinky
     ''' <summary>materiál izolace z databáze nebo z upravované vrstvy</summary>
     Private izolace As Matter
     Private bIzolaceVybrana As Boolean
+    ''' <summary>bodové činitele kotev [W/K] v pořadí položek cbTypKotvy</summary>
+    Private chiKotev As New List(Of Double)
     ''' <summary>odhad celkového odporu konstrukce bez této vrstvy [m2K/W]</summary>
     Private RostatnichVrstev As Double
 
@@ -41,6 +43,13 @@ Public Class frmAddHmozdinky
         typKce = Meshblock1.typKce
         selectedRowindex = SelectedRowindex1
         RostatnichVrstev = OdhadR
+
+        ' Typy kotev a jejich bodové činitele z tabulky Hmoždinky databáze.
+        For Each radek As DataGridViewRow In MDIParent1.Databaze.dgwHmozdinky.Rows
+            If radek.IsNewRow Then Continue For
+            Me.cbTypKotvy.Items.Add(radek.Cells(MDIParent1.Databaze.dgwcolHmozdinkaTyp.Name).Value)
+            chiKotev.Add(radek.Cells(MDIParent1.Databaze.dgwcolBodovýČinitelProstupuTepla.Name).Value)
+        Next
 
         If selectedRowindex >= 0 Then
             Dim skupina As Blocks3D.Block3DGroup = rows(selectedRowindex).Cells(dgwcolBlock3DGroupVrstvaName).Value
@@ -75,6 +84,10 @@ Public Class frmAddHmozdinky
         Dim Rt As Double = RostatnichVrstev + Rvrstvy
         Dim RtSKotvami As Double = 1 / (1 / Rt + Me.txtPocetKotev.GetText * Me.txtChi.GetText)
         Me.txtEkvivalLambda.Text = d / (Rvrstvy - (Rt - RtSKotvami))
+    End Sub
+
+    Private Sub cbTypKotvy_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cbTypKotvy.SelectionChangeCommitted
+        Me.txtChi.Text = chiKotev(cbTypKotvy.SelectedIndex)
     End Sub
 
     Private Sub btnSelectMatFromDB_Click(sender As Object, e As EventArgs) Handles btnSelectMatFromDB.Click
