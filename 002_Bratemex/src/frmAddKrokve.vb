@@ -56,6 +56,7 @@ Public Class frmAddKrokve
             krokev = skupina.Children(0)
             izolace = skupina.Children(1)
             rbLate.Checked = skupina.typVrstvy = Blocks3D.enTypVrstvy.linMosty_late
+            rbKrokve.Checked = Not rbLate.Checked
             Dim osa As Integer = OsaRozteci()
             SirkaKrokve = Slozka(krokev.Max - krokev.Min, osa)
             RoztecKrokvi = Slozka(skupina.Max - skupina.Min, osa)
