@@ -207,6 +207,9 @@ Partial Public Class frmInput
                             ' Only this removal has its own Try, so only errors here are reported
                             ' through gShowError.
                             dgwSkladbaKce.Rows.Remove(dgwSkladbaKce.Rows(e.RowIndex))
+                            ' The model is built from the rows; without a rebuild the deleted layer would stay in it.
+                            CreateMeshFromDgwRows()
+                            bUlohaJeVypoctena = False
                         Catch ex As Exception
                             gShowError(ex, My.Settings.LogFilePath, My.Settings.Emajl, "", False)
                         End Try
