@@ -982,18 +982,6 @@ Namespace My.Resources
             End Get
         End Property
 
-        Public ReadOnly Property str_http_www_knaufinsulation_cz_ki_real() As String
-            Get
-                Return ResourceManager.GetString("str_http_www_knaufinsulation_cz_ki_real", resourceCulture)
-            End Get
-        End Property
-
-        Public ReadOnly Property str_http_www_knaufinsulation_cz_ki_real1() As String
-            Get
-                Return ResourceManager.GetString("str_http_www_knaufinsulation_cz_ki_real1", resourceCulture)
-            End Get
-        End Property
-
         Public ReadOnly Property str_Import_nove_databaze_materialy() As String
             Get
                 Return ResourceManager.GetString("str_Import_nove_databaze_materialy", resourceCulture)
