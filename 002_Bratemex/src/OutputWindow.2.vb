@@ -192,7 +192,7 @@ Partial Public Class OutputWindow
         dlg.Dispose()
     End Sub
 
-    Private Sub timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerCaptureKeyDown.Tick
         If Not Me.IsActive Then Exit Sub
         ' Only one key is handled per tick, in this order. Up and Down are ignored on purpose.
         If KeyboardInfo.GetKeyState(Windows.Forms.Keys.Up).IsPressed Then
@@ -363,6 +363,191 @@ Partial Public Class OutputWindow
         Else
             gbEditace.Visibility = Visibility.Visible
         End If
+    End Sub
+
+#Region "Zobrazení"
+
+    Private Sub rbShowKce_Checked(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles rbShowKce.Checked, rbShowKce1.Checked
+        ' The ViewMode setter checks both buttons of a mode; the second check finds the mode set.
+        If ViewMode <> enViewMode.konstrukce Then ViewMode = enViewMode.konstrukce
+    End Sub
+
+    Private Sub rbShowHeatMap_Checked(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles rbShowHeatMap.Checked, rbShowHeatMap1.Checked
+        If ViewMode <> enViewMode.heatmap Then ViewMode = enViewMode.heatmap
+    End Sub
+
+    Private Sub rbShowMoistMap_Checked(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles rbShowMoistMap.Checked, rbShowMoistMap1.Checked
+        If ViewMode <> enViewMode.moistmap Then ViewMode = enViewMode.moistmap
+    End Sub
+
+    Private Sub rbShowRhMap_Checked(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles rbShowRhMap.Checked, rbShowRhMap1.Checked
+        If ViewMode <> enViewMode.RhMap Then ViewMode = enViewMode.RhMap
+    End Sub
+
+    Private Sub rbShowBoundary_Checked(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles rbShowBoundary.Checked, rbShowBoundary1.Checked
+        If ViewMode <> enViewMode.boundary Then ViewMode = enViewMode.boundary
+    End Sub
+
+    ''' <summary>
+    ''' Shows the basic mesh on the blocks while its button is checked. BackupAndRefresh calls it to
+    ''' put the choice back on the rebuilt blocks.
+    ''' </summary>
+    Public Sub rbShowBasicMesh_Checked(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles rbShowBasicMesh.Checked, rbShowBasicMesh.Unchecked
+        MeshBlock1.bShowBasicMesh(obdobi) = rbShowBasicMesh.IsChecked.GetValueOrDefault()
+    End Sub
+
+    ''' <summary>Shows the calculation mesh on the blocks while its button is checked.</summary>
+    Private Sub rbShowActualMesh_Checked(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles rbShowActualMesh.Checked, rbShowActualMesh.Unchecked
+        MeshBlock1.bShowActualMesh(obdobi) = rbShowActualMesh.IsChecked.GetValueOrDefault()
+    End Sub
+
+    ''' <summary>
+    ''' Steps the shown period to the previous (btnMinus, left arrow) or the next (btnPlus, right
+    ''' arrow) calculated one, going round at the ends.
+    ''' </summary>
+    Private Sub btnMinus_Click(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles btnMinus.Click, btnPlus.Click
+        Dim krok As Integer = If(sender Is btnPlus, 1, -1)
+        Dim dalsi As enObdobi = obdobi
+        For n As Integer = enObdobi.Navrhove To enObdobi.posledniObdobi
+            dalsi = CType(dalsi + krok, enObdobi)
+            If dalsi > enObdobi.posledniObdobi Then dalsi = enObdobi.Navrhove
+            If dalsi < enObdobi.Navrhove Then dalsi = enObdobi.posledniObdobi
+            If ObdobiJeVypocteno(dalsi) Then
+                obdobi = dalsi
+                lblHelp.Content = My.Resources.OutputWindow.str_Zobrazene_obdobi_obdobi_zmente
+                Exit For
+            End If
+        Next
+    End Sub
+
+    ''' <summary>True for the periods the last calculation was set to work out.</summary>
+    Private Function ObdobiJeVypocteno(ByVal _obdobi As enObdobi) As Boolean
+        With MeshBlock1
+            Select Case _obdobi
+                Case enObdobi.U : Return .bVypocetU
+                Case enObdobi.Navrhove : Return .bVypocetVNavrhovych
+                Case enObdobi.January To enObdobi.December : Return .bVypocetDle13788
+                Case enObdobi.obdobi1 To .posledniObdobi730540 : Return .bVypocetDle730540
+                Case Else : Return False
+            End Select
+        End With
+    End Function
+
+#End Region
+
+    Private Sub btnShowDetails_Click(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles btnShowDetails1.Click, btnShowDetails.Click
+        MouseMode = enMouseMode.ShowDetails
+    End Sub
+
+    ''' <summary>
+    ''' Glues a new block onto the face picked by the mouse, as AddBoundaryShow does a boundary.
+    ''' </summary>
+    Private Sub btnAddBlock_Click(ByVal sender As System.Object, ByVal e As System.Windows.RoutedEventArgs) Handles cmnuAddBlock.Click, btnAddBlock.Click
+        If selectedVisual Is Nothing OrElse TryCast(selectedVisual, DependencyObject).GetType IsNot GetType(FaceOfBlock) Then
+            Services.mbox(My.Resources.str_Nejprve_vyberte_povrch_na_ktery_se_ma)
+            MouseMode = enMouseMode.SelectVisual
+            Exit Sub
+        End If
+        BlockDefinitionShow(selectedVisual.Min, selectedVisual.Max, selectedVisual.Normal)
+    End Sub
+
+    Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles btnHelp.Click
+        help.Show()
+        help.BringToFront()
+    End Sub
+
+    ''' <summary>Starts the calculation, or asks the running one to stop, as the input form's buttons do.</summary>
+    Private Sub btnStop_Click(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles btnStop.Click
+        myfrmInput.Prepocitat()
+    End Sub
+
+    ''' <summary>The main light shines from the camera, so the faces turned to the viewer are lit.</summary>
+    Private Sub Camera1_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Camera1.Changed
+        dirLightMain.Direction = Camera1.LookDirection
+    End Sub
+
+    ''' <summary>The scrolling info line runs across the whole width of the status canvas.</summary>
+    Private Sub MainCanvas_SizeChanged(ByVal sender As Object, ByVal e As System.Windows.SizeChangedEventArgs) Handles MainCanvas.SizeChanged
+        lblInfodblAnimation.From = MainCanvas.ActualWidth
+        lblInfodblAnimation.To = -MainCanvas.ActualWidth
+    End Sub
+
+    ''' <summary>The info box and the point mark stand at viewport positions that a resize makes wrong.</summary>
+    Private Sub Viewport1Canvas_SizeChanged(ByVal sender As Object, ByVal e As System.Windows.SizeChangedEventArgs) Handles Viewport1Canvas.SizeChanged
+        Viewport1Canvas.Children.Remove(TextBlocUIElement)
+        thBod.Visibility = Windows.Visibility.Hidden
+    End Sub
+
+    Private Sub OutputWindow_Loaded(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles Me.Loaded
+        ' The arrows and Esc are read by timer1_Tick while the window is active.
+        timerCaptureKeyDown.Interval = 100
+        timerCaptureKeyDown.Start()
+        ' The info line of a running calculation crosses the status canvas every 10 s.
+        lblInfodblAnimation.Duration = New Duration(TimeSpan.FromSeconds(10))
+        lblInfodblAnimation.RepeatBehavior = Media.Animation.RepeatBehavior.Forever
+        MouseModeOrViewModeChanged()
+    End Sub
+
+    ''' <summary>
+    ''' The window lives as long as its task form: closing it only hides it and its help, so that
+    ''' it can be shown again. Dispose closes it for good.
+    ''' </summary>
+    Private Sub OutputWindow_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        If bDisposed Then Return
+        e.Cancel = True
+        help.Hide()
+        Hide()
+    End Sub
+
+    ''' <summary>
+    ''' Keys of the window (the arrows and Esc are read by timer1_Tick): F1 help, Ctrl+Z undo,
+    ''' Ctrl+Shift+Z or Ctrl+Y redo, Ctrl+Delete eraser, D temporary eraser, Up/Down camera up and
+    ''' down, NumPad4/M and NumPad5/J horizontal orbit, Insert/PageUp and Delete/PageDown vertical
+    ''' orbit.
+    ''' </summary>
+    Private Sub OutputWindow_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Input.KeyEventArgs) Handles Me.KeyDown
+        ' One press moves the camera by 2 % of its distance or orbits it by 5°.
+        Dim krok As Double = 0.02 * CameraDistance
+        Dim uhel As Double = 5 * Math.PI / 180
+        Dim ctrl As Boolean = (Keyboard.Modifiers And ModifierKeys.Control) = ModifierKeys.Control
+        Dim shift As Boolean = (Keyboard.Modifiers And ModifierKeys.Shift) = ModifierKeys.Shift
+        Select Case e.Key
+            Case Key.F1
+                btnHelp_Click(btnHelp, e)
+            Case Key.Z
+                If Not ctrl Then Return
+                If shift Then
+                    If btnRedo.IsEnabled Then btnredo_Click(btnRedo, e)
+                ElseIf btnUndo.IsEnabled Then
+                    btnUndo_Click(btnUndo, e)
+                End If
+            Case Key.Y
+                If Not ctrl Then Return
+                If btnRedo.IsEnabled Then btnredo_Click(btnRedo, e)
+            Case Key.Delete
+                If ctrl Then
+                    MouseMode = enMouseMode.delete
+                Else
+                    RotateVertical(-uhel)
+                End If
+            Case Key.D
+                MouseMode = enMouseMode.temporaryDelete
+            Case Key.Up
+                MoveVertical(krok)
+            Case Key.Down
+                MoveVertical(-krok)
+            Case Key.NumPad4, Key.M
+                RotateHorizontal(-uhel)
+            Case Key.NumPad5, Key.J
+                RotateHorizontal(uhel)
+            Case Key.Insert, Key.PageUp
+                RotateVertical(uhel)
+            Case Key.PageDown
+                RotateVertical(-uhel)
+            Case Else
+                Return
+        End Select
+        e.Handled = True
     End Sub
 
 End Class

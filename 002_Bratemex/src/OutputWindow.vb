@@ -367,4 +367,224 @@ Partial Public Class OutputWindow
         End Set
     End Property
 
+    Private _obdobi As enObdobi = enObdobi.Navrhove
+    ''' <summary>
+    ''' The period whose results the maps show. Setting it writes its name into txtObdobi and
+    ''' redraws the model for that period in the current view mode.
+    ''' </summary>
+    Public Property obdobi As enObdobi
+        Get
+            Return _obdobi
+        End Get
+        Set(value As enObdobi)
+            _obdobi = value
+            txtObdobi.Text = Blocks3D.CommonFunctions.ObdobiToString(value)
+            MeshBlock1.ViewMode(value) = ViewMode
+        End Set
+    End Property
+
+    Private _MouseMode As enMouseMode = enMouseMode.RotateCamera
+    ''' <summary>
+    ''' What a click or drag in the viewport does. A change updates the help line, the cursor and
+    ''' the tools through MouseModeOrViewModeChanged.
+    ''' </summary>
+    Public Property MouseMode As enMouseMode
+        Get
+            Return _MouseMode
+        End Get
+        Set(value As enMouseMode)
+            If _MouseMode <> value Then
+                _MouseMode = value
+                MouseModeOrViewModeChanged()
+            End If
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The object picked by the mouse for editing (face, block, group, boundary). The one picked
+    ''' before loses its highlight and the new one gets it.
+    ''' </summary>
+    Public Property selectedVisual As Object
+        Get
+            Return _selectedVisual
+        End Get
+        Set(value As Object)
+            If _selectedVisual IsNot Nothing Then _selectedVisual.selected = False
+            _selectedVisual = value
+            If _selectedVisual IsNot Nothing Then _selectedVisual.selected = True
+        End Set
+    End Property
+
+    ''' <summary>The wire line picked as the axis that the selected part turns about.</summary>
+    Public Property SelectedAxes As WireLine
+        Get
+            Return _SelectedAxes
+        End Get
+        Set(value As WireLine)
+            _SelectedAxes = value
+        End Set
+    End Property
+
+    Private FaceOfBlockHit As FaceOfBlock
+    Public MDIParent As System.Windows.Forms.Form
+    Public myfrmInput As frmInput
+    ''' <summary>The point the camera looks at and orbits about.</summary>
+    Public CameraCentreOfRotation As Point3D
+    ''' <summary>
+    ''' Opacity of every material colour: opaque, inner blocks are shown with the temporary eraser.
+    ''' </summary>
+    Public Shared alpha As Byte = 255
+
+    ''' <summary>
+    ''' Camera distance along each axis from the origin (SetCamera) and the least distance kept
+    ''' from the model centre after an edit: twice the model's diagonal, at least 0.1 m.
+    ''' </summary>
+    Public ReadOnly Property CameraDistance As Double
+        Get
+            Return Math.Max(0.1, 2 * (MeshBlock1.Max - MeshBlock1.Min).Length)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Prepares the window to be shown for its task: the model goes into the viewport anew, the
+    ''' view mode is set and the camera goes back to its starting place.
+    ''' </summary>
+    Public Sub ReNew(ByVal _viewMode As enViewMode)
+        CreateVieport1Models()
+        ViewMode = _viewMode
+        SetInitialTransform()
+        SetCamera()
+        MouseModeOrViewModeChanged()
+    End Sub
+
+    ''' <summary>
+    ''' Brings the window in line with the mouse mode, the view mode and the task: the help line
+    ''' and cursor of the mouse mode, the editing tools (only a free 3D construction is edited
+    ''' here, and not while it is calculated) and the period stepper of the result maps.
+    ''' </summary>
+    Public Sub MouseModeOrViewModeChanged()
+        ' A new mode starts the cycling selection from the hit face again.
+        index_SelectedVisual = 0
+        Select Case MouseMode
+            Case enMouseMode.SelectVisual
+                lblHelp.Content = My.Resources.OutputWindow.str_Mys_Vyber_objektu_pro_editaci
+                Viewport1.Cursor = Input.Cursors.Hand
+            Case enMouseMode.RotateCamera
+                lblHelp.Content = My.Resources.OutputWindow.str_Mys_otaceni_kamery_kolem_stredu
+                Viewport1.Cursor = Input.Cursors.ScrollAll
+            Case enMouseMode.MoveCamera
+                lblHelp.Content = My.Resources.OutputWindow.str_Mys_pohyb_kamery_pohyb_kamery_rovine
+                Viewport1.Cursor = Input.Cursors.SizeAll
+            Case enMouseMode.delete
+                lblHelp.Content = My.Resources.OutputWindow.str_Guma_CTRL_Delete
+                Viewport1.Cursor = Input.Cursors.Cross
+            Case enMouseMode.temporaryDelete
+                lblHelp.Content = My.Resources.OutputWindow.str_Docasna_guma_Delete
+                Viewport1.Cursor = Input.Cursors.Cross
+            Case enMouseMode.SelectAxes, enMouseMode.RotateGroup
+                lblHelp.Content = My.Resources.OutputWindow.str_Otoc_vybranou_cast_konstrukce
+                Viewport1.Cursor = Input.Cursors.Hand
+            Case enMouseMode.addBlock
+                lblHelp.Content = My.Resources.OutputWindow.str_Pridej_novy_blok_na_vybranou_plochu
+                Viewport1.Cursor = Input.Cursors.Cross
+            Case enMouseMode.addBoundary
+                lblHelp.Content = My.Resources.OutputWindow.str_Pridej_okrajovou_podminku_na
+                Viewport1.Cursor = Input.Cursors.Cross
+            Case Else
+                lblHelp.Content = My.Resources.OutputWindow.str_Mys_informace_zobrazi_co_je_pod_mysi
+                Viewport1.Cursor = Input.Cursors.Arrow
+        End Select
+
+        ' The other construction types are built from the layer table of the input form.
+        Dim lzeEditovat As Boolean = MeshBlock1.typKce = enTypKonstrukce.free_3D AndAlso Not myfrmInput.IsCalculating
+        gbEditace.IsEnabled = lzeEditovat
+        cmnuAddBlock.IsEnabled = lzeEditovat
+        cmnuAddBoundary.IsEnabled = lzeEditovat
+        cmnuEditBlock.IsEnabled = lzeEditovat
+        cmnuEditBoundary.IsEnabled = lzeEditovat
+        cmnuRotateBlock.IsEnabled = lzeEditovat
+
+        ' Only the result maps differ from period to period.
+        If ViewMode = enViewMode.heatmap Or ViewMode = enViewMode.moistmap Or ViewMode = enViewMode.RhMap Then
+            stpObdobi.Visibility = Visibility.Visible
+        Else
+            stpObdobi.Visibility = Visibility.Collapsed
+        End If
+        txtObdobi.Text = Blocks3D.CommonFunctions.ObdobiToString(obdobi)
+    End Sub
+
+    ''' <summary>
+    ''' Puts the lights and the model into the viewport anew. The light of the XAML (dirLightMain)
+    ''' stays; the model gets the transform group that SetInitialTransform and Rotuj_okolo_osy use.
+    ''' </summary>
+    Public Sub CreateVieport1Models()
+        Viewport1.Children.Remove(light1)
+        Viewport1.Children.Remove(light2)
+        Viewport1.Children.Remove(MeshBlock1)
+        light1.Content = AmbientLight1
+        light2.Content = DirectionalLight1
+        MeshBlock1.Transform = myTransform3DGroup
+        Viewport1.Children.Add(light1)
+        Viewport1.Children.Add(light2)
+        Viewport1.Children.Add(MeshBlock1)
+    End Sub
+
+    ''' <summary>
+    ''' Makes the info box shown beside the cursor on Viewport1Canvas (whose coordinates are those
+    ''' of the viewport). Near the right or bottom edge it is moved back inside the viewport.
+    ''' </summary>
+    Public Function CreateTextBlock(ByVal _viewport As Controls.Viewport3D, ByVal _position As Point, ByVal _text As String, ByVal _background As Color) As UIElement
+        Dim textBlock As New Controls.TextBlock
+        textBlock.Text = _text
+        textBlock.Background = New SolidColorBrush(_background)
+        textBlock.Foreground = Brushes.Black
+        textBlock.Padding = New Thickness(4, 2, 4, 2)
+        textBlock.Measure(New Size(Double.PositiveInfinity, Double.PositiveInfinity))
+        Controls.Canvas.SetLeft(textBlock, Math.Max(0, Math.Min(_position.X + 12, _viewport.ActualWidth - textBlock.DesiredSize.Width)))
+        Controls.Canvas.SetTop(textBlock, Math.Max(0, Math.Min(_position.Y + 12, _viewport.ActualHeight - textBlock.DesiredSize.Height)))
+        Return textBlock
+    End Function
+
+#Region "Pohyb kamery"
+
+    ''' <summary>Moves the camera and its centre of rotation right (negative: left) by _delta metres.</summary>
+    Public Sub MoveHorizontal(ByVal _delta As Double)
+        Dim doprava As Vector3D = Vector3D.CrossProduct(Camera1.LookDirection, Camera1.UpDirection)
+        doprava.Normalize()
+        Camera1.Position += doprava * _delta
+        CameraCentreOfRotation += doprava * _delta
+    End Sub
+
+    ''' <summary>Moves the camera and its centre of rotation up (negative: down) by _delta metres.</summary>
+    Public Sub MoveVertical(ByVal _delta As Double)
+        Dim doprava As Vector3D = Vector3D.CrossProduct(Camera1.LookDirection, Camera1.UpDirection)
+        Dim nahoru As Vector3D = Vector3D.CrossProduct(doprava, Camera1.LookDirection)
+        nahoru.Normalize()
+        Camera1.Position += nahoru * _delta
+        CameraCentreOfRotation += nahoru * _delta
+    End Sub
+
+    ''' <summary>Orbits the camera about CameraCentreOfRotation round its up direction; _angle in radians.</summary>
+    Public Sub RotateHorizontal(ByVal _angle As Double)
+        OrbitCamera(Camera1.UpDirection, _angle)
+    End Sub
+
+    ''' <summary>Orbits the camera about CameraCentreOfRotation round the view's horizontal axis; _angle in radians.</summary>
+    Public Sub RotateVertical(ByVal _angle As Double)
+        OrbitCamera(Vector3D.CrossProduct(Camera1.LookDirection, Camera1.UpDirection), _angle)
+    End Sub
+
+    ''' <summary>
+    ''' Turns the camera's position, look and up directions together, so that the model seems to
+    ''' turn the way the mouse is dragged.
+    ''' </summary>
+    Private Sub OrbitCamera(ByVal _axis As Vector3D, ByVal _angle As Double)
+        Dim rotation As New RotateTransform3D(New AxisAngleRotation3D(_axis, -_angle * 180 / Math.PI))
+        Camera1.Position = CameraCentreOfRotation + rotation.Transform(Camera1.Position - CameraCentreOfRotation)
+        Camera1.LookDirection = rotation.Transform(Camera1.LookDirection)
+        Camera1.UpDirection = rotation.Transform(Camera1.UpDirection)
+    End Sub
+
+#End Region
+
 End Class
