@@ -513,19 +513,32 @@ Partial Public Class OutputWindow
         txtObdobi.Text = Blocks3D.CommonFunctions.ObdobiToString(obdobi)
     End Sub
 
+    Dim osy As New ModelVisual3D
+
     ''' <summary>
-    ''' Puts the lights and the model into the viewport anew. The light of the XAML (dirLightMain)
-    ''' stays; the model gets the transform group that SetInitialTransform and Rotuj_okolo_osy use.
+    ''' Puts the lights, the axes and the model into the viewport anew. The light of the XAML
+    ''' (dirLightMain) stays; the model and the axes get the transform group that
+    ''' SetInitialTransform and Rotuj_okolo_osy use.
     ''' </summary>
     Public Sub CreateVieport1Models()
         Viewport1.Children.Remove(light1)
         Viewport1.Children.Remove(light2)
+        Viewport1.Children.Remove(osy)
         Viewport1.Children.Remove(MeshBlock1)
         light1.Content = AmbientLight1
         light2.Content = DirectionalLight1
+        ' Axes x, y, z from the origin, half the model's diagonal long, named at their ends.
+        Dim delka As Double = CameraDistance / 4
+        osy = New ModelVisual3D
+        osy.Children.Add(New Axes(delka) With {.Color = Colors.DimGray, .Thickness = 2})
+        osy.Children.Add(New texty("x", New Point3D(delka, 0, 0), delka / 10, Colors.DimGray))
+        osy.Children.Add(New texty("y", New Point3D(0, delka, 0), delka / 10, Colors.DimGray))
+        osy.Children.Add(New texty("z", New Point3D(0, 0, delka), delka / 10, Colors.DimGray))
+        osy.Transform = myTransform3DGroup
         MeshBlock1.Transform = myTransform3DGroup
         Viewport1.Children.Add(light1)
         Viewport1.Children.Add(light2)
+        Viewport1.Children.Add(osy)
         Viewport1.Children.Add(MeshBlock1)
     End Sub
 
