@@ -194,6 +194,11 @@ Partial Public Class frmInput
 
     End Sub
 
+    Private Sub Me_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' The 3D window only hides when it is closed; with its task it closes for good.
+        OutputWindow1.Dispose()
+    End Sub
+
     Private frmKlimaVenkovni1 As New frmKlimaVenkovni
 
     Private frmKlimaVnitrni1 As New frmKlimaVnitrni
