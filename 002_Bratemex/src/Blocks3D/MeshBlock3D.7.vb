@@ -167,14 +167,16 @@ Partial Public Class MeshBlock3D
     ''' </summary>
     Private Sub haVzduchMezery(Optional reset As Boolean = False)
 
-        ' Because it is Static, it is sized once on the first call and keeps gradients between
-        ' calls; index 0 is unused.
+        ' Because it is Static, it keeps gradients between calls (it grows with the gaps below);
+        ' index 0 is unused.
         Static teplotniGradienty(collOfVzduchMezer.Count) As Vector3D
         Static tmpEstimated As Double
         Static lAir As Double
         Static alfaN As Double
         Static alfaR As Double
         Static alfa As Double
+        ' An air gap added after an earlier calculation needs its own slot.
+        If teplotniGradienty.Length <= collOfVzduchMezer.Count Then ReDim Preserve teplotniGradienty(collOfVzduchMezer.Count)
 
         For i = 1 To collOfVzduchMezer.Count
 

@@ -114,7 +114,8 @@ Namespace Blocks3D
         Protected Overridable Sub Dispose(ByVal disposing As Boolean)
             If disposing Then
 
-                frmPocitam.Close()
+                ' CreateHeatMesh and Vypocet leave frmPocitam as Nothing when they finish.
+                If frmPocitam IsNot Nothing Then frmPocitam.Close()
             End If
 
         End Sub
