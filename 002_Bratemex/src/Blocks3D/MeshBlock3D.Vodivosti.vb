@@ -60,6 +60,7 @@ Partial Public Class MeshBlock3D
                     Dim Sz As Double = areaS / 4
 
                     uzel.S = New Vector3D(Sx, Sy, Sz)
+                    uzly(obdobi)(i, j, k) = uzel
                 Next
             Next
         Next
@@ -67,7 +68,7 @@ Partial Public Class MeshBlock3D
     End Sub
 
     ''' <summary>Pricte bunku (jejiho vlastnika) o plose steny plocha k vodivosti a plocham vazby.</summary>
-    Private Shared Sub PridejBunku(ByRef vodivost As Double, ByRef area As Double, ByRef areaS As Double, ByVal bunka As Uzel3D, ByVal plocha As Double)
+    Private Shared Sub PridejBunku(ByRef vodivost As Double, ByRef area As Double, ByRef areaS As Double, ByRef bunka As Uzel3D, ByVal plocha As Double)
         vodivost += bunka.Matter.lambda * plocha
         area += plocha
         If bunka.Matter.lambda > 0 Then areaS += plocha
@@ -101,6 +102,7 @@ Partial Public Class MeshBlock3D
                         uzel.HeatConductivity.Boundary.z = uzel.Boundary.z.OkrajovaPodminka(obdobi).hs * uzel.SBoundary.Z
                         uzel.R.Boundary.z = 1 / uzel.Boundary.z.OkrajovaPodminka(obdobi).hs
                     End If
+                    uzly(obdobi)(i, j, k) = uzel
                 Next
             Next
         Next
@@ -118,7 +120,6 @@ Partial Public Class MeshBlock3D
             For db = -1 To 0
                 Dim a, aMax, b, bMax As Integer
                 Dim roztecA(), roztecB() As Double
-                Dim vlastnik As Uzel3D
                 Dim okraj, okrajVlastnika As BoundaryConditionDefinition
                 Select Case osa
                     Case enAxes.x
@@ -126,17 +127,17 @@ Partial Public Class MeshBlock3D
                         b = k + db : bMax = kMax(obdobi) : roztecB = dZ(obdobi)
                         ' Bunka musi lezet v siti: vlastnik ma index od Min do Max - 1.
                         If a < jMin(obdobi) OrElse a >= aMax OrElse b < kMin(obdobi) OrElse b >= bMax Then Continue For
-                        vlastnik = uzly(obdobi)(i, a, b) : okraj = uzly(obdobi)(i, j, k).Boundary.x : okrajVlastnika = vlastnik.Boundary.x
+                        okraj = uzly(obdobi)(i, j, k).Boundary.x : okrajVlastnika = uzly(obdobi)(i, a, b).Boundary.x
                     Case enAxes.y
                         a = i + da : aMax = iMax(obdobi) : roztecA = dX(obdobi)
                         b = k + db : bMax = kMax(obdobi) : roztecB = dZ(obdobi)
                         If a < iMin(obdobi) OrElse a >= aMax OrElse b < kMin(obdobi) OrElse b >= bMax Then Continue For
-                        vlastnik = uzly(obdobi)(a, j, b) : okraj = uzly(obdobi)(i, j, k).Boundary.y : okrajVlastnika = vlastnik.Boundary.y
+                        okraj = uzly(obdobi)(i, j, k).Boundary.y : okrajVlastnika = uzly(obdobi)(a, j, b).Boundary.y
                     Case Else
                         a = i + da : aMax = iMax(obdobi) : roztecA = dX(obdobi)
                         b = j + db : bMax = jMax(obdobi) : roztecB = dY(obdobi)
                         If a < iMin(obdobi) OrElse a >= aMax OrElse b < jMin(obdobi) OrElse b >= bMax Then Continue For
-                        vlastnik = uzly(obdobi)(a, b, k) : okraj = uzly(obdobi)(i, j, k).Boundary.z : okrajVlastnika = vlastnik.Boundary.z
+                        okraj = uzly(obdobi)(i, j, k).Boundary.z : okrajVlastnika = uzly(obdobi)(a, b, k).Boundary.z
                 End Select
                 If okraj.IsTeDefinition AndAlso Not okrajVlastnika.IshsDefinition Then Continue For
                 plocha += roztecA(a) * roztecB(b)
@@ -169,6 +170,7 @@ Partial Public Class MeshBlock3D
                         uzel.VapourConductivity.Boundary.z = uzel.Boundary.z.OkrajovaPodminka(obdobi).vapourVodivost * uzel.SBoundary.Z
                         uzel.Sd.Boundary.z = uzel.Boundary.z.OkrajovaPodminka(obdobi).Sd
                     End If
+                    uzly(obdobi)(i, j, k) = uzel
                 Next
             Next
         Next

@@ -27,9 +27,11 @@ Namespace Blocks3D
     ''' <summary>
     ''' Uzel vypocetni site. Uzel (i, j, k) vlastni bunku mezi uzly i..i+1, j..j+1, k..k+1:
     ''' Matter je material teto bunky, vodivosti x, y, z patri vazbam k uzlum i+1, j+1, k+1.
+    ''' Je to hodnota: sit obdobi zkopirovana i s vlhkosti (CopyMeshFromObdobiToObdobi) ma vlastni
+    ''' teploty, tlaky a vlhkosti, takze vysledky drivejsich obdobi zustanou.
     ''' </summary>
     <Serializable()> _
-    Public Class Uzel3D
+    Public Structure Uzel3D
 
         ''' <summary>Souradnice uzlu [m].</summary>
         Public point As Point3D
@@ -59,7 +61,7 @@ Namespace Blocks3D
         Public SBoundary As Vector3D
 
         ''' <summary>Difuzni vodivost vzduchu delta0 [kg/(m.s.Pa)].</summary>
-        Public delta As Double = 0.0000000002
+        Public delta As Double
 
         ''' <summary>Gradient teploty [K/m].</summary>
         Public gradientT As Vector3D
@@ -67,15 +69,15 @@ Namespace Blocks3D
         Public druhaDerivaceTeploty As PseudoVector3D
 
         ''' <summary>Tok vodni pary vazbou ve smeru osy [kg/s] (index enAxes).</summary>
-        Public vapourFlow(2) As Double
+        Public vapourFlow() As Double
         ''' <summary>Zmeny toku tepla a vodni pary mezi stranami uzlu po osach (index enAxes) a tytez zmeny vazene roztecemi uzlu.</summary>
-        Public zmenaHeatFlow(2) As Double
-        Public zmenaVapourFlow(2) As Double
-        Public RelativniZmenaHeatFlow(2) As Double
-        Public RelativniZmenaVapourFlow(2) As Double
+        Public zmenaHeatFlow() As Double
+        Public zmenaVapourFlow() As Double
+        Public RelativniZmenaHeatFlow() As Double
+        Public RelativniZmenaVapourFlow() As Double
 
         ''' <summary>Barvy uzlu v barevnych mapach, klicem je nazev enViewMode.</summary>
-        Public mapcolors As New Collection
+        Public mapcolors As Collection
 
         ''' <summary>Spolecna prazdna okrajova podminka uzlu bez okraje (pole OkrajovaPodminka je jen cteno).</summary>
         Private Shared _bezOkrajovePodminky As BoundaryConditionDefinition
@@ -83,6 +85,9 @@ Namespace Blocks3D
         ''' <param name="pocetObdobi">Pocet obdobi, pro ktera se zaklada prazdna okrajova podminka.</param>
         Public Sub New(ByVal x As Double, ByVal y As Double, ByVal z As Double, ByVal pocetObdobi As Integer)
             point = New Point3D(x, y, z)
+            delta = 0.0000000002
+            ReDim vapourFlow(2), zmenaHeatFlow(2), zmenaVapourFlow(2), RelativniZmenaHeatFlow(2), RelativniZmenaVapourFlow(2)
+            mapcolors = New Collection
             If _bezOkrajovePodminky.OkrajovaPodminka Is Nothing Then _bezOkrajovePodminky = New BoundaryConditionDefinition(pocetObdobi)
             Boundary.x = _bezOkrajovePodminky
             Boundary.y = _bezOkrajovePodminky
@@ -97,6 +102,6 @@ Namespace Blocks3D
             Return delta / Matter.mju
         End Function
 
-    End Class
+    End Structure
 
 End Namespace
