@@ -151,9 +151,8 @@ Public Class MDIParent1
         ChildForm.OutputWindow1.Show()
         ChildForm.OutputWindow1.Activate()
         ChildForm.btnZobrazitWPFWindow.Text = My.Resources.str_Zobrazit_editor
-        ShowFrm("new", ChildForm)
-        ' Cleared after ShowFrm so the new 3D task has no file and stays unsaved.
-        ChildForm.OutputWindow1.MeshBlock1.UlohaFullPath = ""
+        ' No file name: the new 3D task has no file and stays unsaved, as the other new tasks.
+        ShowFrm("", ChildForm)
     End Sub
 
 
@@ -266,7 +265,8 @@ Public Class MDIParent1
             Try
 
                 frm.OutputWindow1.MeshBlock1.UlohaFullPath = SaveFileDialog.FileName
-                frm.OutputWindow1.MeshBlock1.Save(frm.OutputWindow1.MeshBlock1.UlohaFullPath, True)
+                ' The task window's Save also stores the climate definitions and the period.
+                If Not frm.Save(True) Then Throw New IOException(SaveFileDialog.FileName)
                 mruList.AddItem(SaveFileDialog.FileName)
                 frm.Close()
                 OpenFile(ulohaFullPath)
@@ -496,6 +496,7 @@ Public Class MDIParent1
             Dim TypUlohy As String
             For i As Integer = 0 To words.Length - 1
                 ulohafullPath = INIRead(iniFilePath, "Ulohy", words(i))
+                OpenFile(ulohafullPath)
             Next
             ulohafullPath = INIRead(iniFilePath, "AktivMDIChild", "AktivMDIChild")
             TypUlohy = INIRead(ulohafullPath, "INI", "TypUlohy", "")
@@ -504,6 +505,8 @@ Public Class MDIParent1
             End If
 
         End If
+        ' The task that was active (stored only under AktivMDIChild) opens last, so it is active again.
+        OpenFile(INIRead(iniFilePath, "AktivMDIChild", "AktivMDIChild"))
     End Sub
 
 
@@ -889,6 +892,7 @@ Public Class MDIParent1
         Dim str As String = "Error: " & ex.ErrorType.ToString() & Chr(13)
         str &= "Message: " & ex.message & Chr(13)
         str &= "Inner Exception: " & ex.innerException?.ToString()
+        mboxEx(str)
     End Sub
 
     Private Sub pbStena_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbStrechaSikma.MouseEnter, pbStrecha_vodorovna.MouseEnter, pbStena.MouseEnter, pbPodlaha.MouseEnter, pb3DEditor.MouseEnter

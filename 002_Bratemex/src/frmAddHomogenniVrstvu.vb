@@ -159,12 +159,12 @@ Public Class frmAddHomogenniVrstvu
         'Create Block3D in new Block3Dgroup in new Meshblock3D    
         Dim block3d As New Blocks3D.Block3D
         block3d.Min = New System.Windows.Media.Media3D.Point3D(0, 0, 0)
-        ' Walls take the thickness along X and flat roofs along Y, both in metres. A 200 mm wall
-        ' gives Max (0.2, 0.5, 0.5). Any other construction type leaves Max unassigned.
+        ' Walls take the thickness along X, roofs and floors along Y, both in metres. A 200 mm
+        ' wall gives Max (0.2, 0.5, 0.5).
         Select Case typKce
             Case Blocks3D.enTypKonstrukce.wall
                 block3d.Max = New System.Windows.Media.Media3D.Point3D(Me.txtWidth.GetText / 1000, 0.5, 0.5)
-            Case Blocks3D.enTypKonstrukce.flat, Blocks3D.enTypKonstrukce.flat_ETICS, Blocks3D.enTypKonstrukce.flat_zateplenaDesky
+            Case Else
                 block3d.Max = New System.Windows.Media.Media3D.Point3D(0.5, Me.txtWidth.GetText / 1000, 0.5)
         End Select
 
