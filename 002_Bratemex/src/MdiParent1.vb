@@ -795,17 +795,17 @@ Public Class MDIParent1
             ImportDialog.Title = My.Resources.str_Import_nove_databaze_materialy
             If ImportDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 databasefullPath = ImportDialog.FileName
-                ' Colons in the time stamp become dots because Windows file names cannot contain
-                ' colons; 12:30:05 becomes 12.30.05.
-                System.IO.File.Delete(ImportDialog.InitialDirectory + My.Resources.str_Zaloha_ze_dne + Now.ToString.Replace(":", ".") + " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb")
-                System.IO.File.Copy(UserDatabasePath, ImportDialog.InitialDirectory & My.Resources.str_Zaloha_ze_dne & Now.ToString.Replace(":", ".") & " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb")
+                ' Colons and slashes in the time stamp become dots because Windows file names cannot
+                ' contain them; 12:30:05 becomes 12.30.05. The backup goes beside the database.
+                System.IO.File.Delete(ImportDialog.InitialDirectory & "\" & My.Resources.str_Zaloha_ze_dne + Now.ToString.Replace(":", ".").Replace("/", ".") + " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb")
+                System.IO.File.Copy(UserDatabasePath, ImportDialog.InitialDirectory & "\" & My.Resources.str_Zaloha_ze_dne & Now.ToString.Replace(":", ".").Replace("/", ".") & " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb")
                 System.IO.File.Delete(UserDatabasePath)
                 If System.IO.File.Exists(databasefullPath) Then
                     System.IO.File.Copy(databasefullPath, UserDatabasePath, True)
                 Else
                     mboxEx(My.Resources.str_Databaze_nebyla_nalezena)
                 End If
-                mbox(My.Resources.str_vodni_databaze_byla_zalohovana_pod & My.Resources.str_Zaloha_ze_dne & Now.ToString.Replace(":", ".") & " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb'." & vbCrLf & vbCrLf & My.Resources.str_Pro_nacteni_databaze_je_treba)
+                mbox(My.Resources.str_vodni_databaze_byla_zalohovana_pod & My.Resources.str_Zaloha_ze_dne & Now.ToString.Replace(":", ".").Replace("/", ".") & " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb'." & vbCrLf & vbCrLf & My.Resources.str_Pro_nacteni_databaze_je_treba)
                 System.Windows.Forms.Application.Restart()
             End If
             ImportDialog.Dispose()
@@ -830,7 +830,7 @@ Public Class MDIParent1
         Try
             ExportDialog.InitialDirectory = New FileInfo(UserDatabasePath).DirectoryName
             ExportDialog.Title = My.Resources.str_Export_soucasne_databaze
-            ExportDialog.FileName = My.Resources.str_Zaloha_ze_dne & Now.ToString.Replace(":", ".") & " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb"
+            ExportDialog.FileName = My.Resources.str_Zaloha_ze_dne & Now.ToString.Replace(":", ".").Replace("/", ".") & " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb"
             If ExportDialog.ShowDialog = DialogResult.OK Then
                 System.IO.File.Copy(UserDatabasePath, ExportDialog.FileName, True)
             End If
