@@ -92,6 +92,9 @@ Public Class Upgrader
             Directory.CreateDirectory(System.IO.Path.GetDirectoryName(path))
             Using client As New WebClient
                 client.DownloadFile(New Uri(url), path)
+                ' Mono's WebClient ends a broken-off download without an error; the length the server gave tells.
+                Dim length As String = client.ResponseHeaders("Content-Length")
+                If length IsNot Nothing AndAlso New FileInfo(path).Length <> CLng(length) Then Throw New IOException("Incomplete download: " & url)
             End Using
             Return File.Exists(path) AndAlso New FileInfo(path).Length > 0
         Catch ex As Exception
