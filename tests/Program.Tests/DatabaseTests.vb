@@ -134,8 +134,8 @@ Public Class DatabaseTests
     End Sub
 
     ''' <summary>
-    ''' A successful save writes inserts, updates and deletes of several tables, the database gives
-    ''' new rows their ID, and the DataSet has no changes left.
+    ''' A successful save writes the inserts, updates and deletes of several tables (new rows numbered
+    ''' by the database) and leaves the DataSet with no changes.
     ''' </summary>
     <Fact>
     Public Sub UpdateAll_WritesInsertsUpdatesAndDeletes()
