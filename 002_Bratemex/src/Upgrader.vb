@@ -62,8 +62,8 @@ Public Class Upgrader
                     re = My.Resources.str_Pouzivate_zastaralou_verzi_programu & vbNewLine & My.Resources.str_zete_jej_stahnout_instalovat
                 End Try
                 NotifyIcon1.BalloonTipIcon = ToolTipIcon.Info
-                NotifyIcon1.Icon = New Drawing.Icon(Application.StartupPath & "/Resources/KI Real 3D.ico")
                 Try
+                    NotifyIcon1.Icon = New Drawing.Icon(Application.StartupPath & "/Resources/KI Real 3D.ico")
                     NotifyIcon1.Visible = True
                     NotifyIcon1.ShowBalloonTip(30000, Application.CompanyName & " " & Application.ProductName, re, ToolTipIcon.Info)
                 Catch ex As Exception

@@ -94,13 +94,17 @@ Public Class UpgraderTests
 
     ''' <summary>
     ''' A setup more than 7 days newer than the program is downloaded into the user's application
-    ''' data folder and left for MDIParent1 to run. The message that follows is not checked: it
-    ''' needs the notice's icon Resources/KI Real 3D.ico beside the running executable, and under
-    ''' the test host that is the SDK's testhost folder, which lacks it.
+    ''' data folder, left for MDIParent1 to run, and announced. (Under the test host the notice's icon,
+    ''' Resources/KI Real 3D.ico beside the running executable, is missing: the error box the check
+    ''' then shows is closed.)
     ''' </summary>
     <Fact>
     Public Sub CheckForUpgrades_DownloadsANewerSetup()
-        Check(Serve(ProgramTime.AddDays(8)))
+        Dim re As String
+        Using New MessageBoxCloser
+            re = Check(Serve(ProgramTime.AddDays(8)))
+        End Using
+        Assert.Equal(Bratemex.My.Resources.Resources.str_dispozici_je_nova_verze_Aktualizace, re)
         Assert.True(upgrader.upgradeEXEIsReady)
         Assert.StartsWith(Path.Combine(folder, ""), upgrader.PendingUpgrade)
         Assert.EndsWith("Setup.exe", upgrader.PendingUpgrade)
