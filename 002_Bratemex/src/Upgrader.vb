@@ -62,8 +62,8 @@ Public Class Upgrader
                     re = My.Resources.str_Pouzivate_zastaralou_verzi_programu & vbNewLine & My.Resources.str_zete_jej_stahnout_instalovat
                 End Try
                 NotifyIcon1.BalloonTipIcon = ToolTipIcon.Info
-                NotifyIcon1.Icon = New Drawing.Icon(Application.StartupPath & "/Resources/KI Real 3D.ico")
                 Try
+                    NotifyIcon1.Icon = New Drawing.Icon(Application.StartupPath & "/Resources/KI Real 3D.ico")
                     NotifyIcon1.Visible = True
                     NotifyIcon1.ShowBalloonTip(30000, Application.CompanyName & " " & Application.ProductName, re, ToolTipIcon.Info)
                 Catch ex As Exception
@@ -92,6 +92,9 @@ Public Class Upgrader
             Directory.CreateDirectory(System.IO.Path.GetDirectoryName(path))
             Using client As New WebClient
                 client.DownloadFile(New Uri(url), path)
+                ' Mono's WebClient ends a broken-off download without an error; the length the server gave tells.
+                Dim length As String = client.ResponseHeaders("Content-Length")
+                If length IsNot Nothing AndAlso New FileInfo(path).Length <> CLng(length) Then Throw New IOException("Incomplete download: " & url)
             End Using
             Return File.Exists(path) AndAlso New FileInfo(path).Length > 0
         Catch ex As Exception
