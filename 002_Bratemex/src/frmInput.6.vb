@@ -405,7 +405,9 @@ Partial Public Class frmInput
                             .obdobi = jakeObdobi
                             PrvniObdobiSOdparem730540 = jakeObdobi
 
-                            MaxPole(.Vlhkost_kg, PosledniObdobiSDifuzi730540, Double.PositiveInfinity)
+                            ' Only the 730540 periods count; the months of 13788 share the array.
+                            MaxPole(.Vlhkost_kg.Skip(Blocks3D.enObdobi.obdobi1).ToArray, PosledniObdobiSDifuzi730540, Double.PositiveInfinity)
+                            PosledniObdobiSDifuzi730540 += Blocks3D.enObdobi.obdobi1
                             txtVysledkyConsole.Text = txtVysledkyConsole.Text & String.Format(str_jiz_nedochazi_ke_kondenzaci_Pocitam, Blocks3D.CommonFunctions.ObdobiToString(PrvniObdobiSOdparem730540), Blocks3D.CommonFunctions.ObdobiToString(PrvniObdobiSOdparem730540 - 2)) & vbNewLine & vbNewLine
                         Else
                             .obdobi += 1
