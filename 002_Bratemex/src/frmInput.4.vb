@@ -352,6 +352,8 @@ Partial Public Class frmInput
             If OutputWindow1.MeshBlock1.UlohaFullPath = "" Then
                 'Pokud je uložené jako nová úloha
                 OutputWindow1.MeshBlock1.UlohaFullPath = Services.SaveAs(My.Settings.WorkingDir, My.Resources.str_soubory_Real & "  (*.real)|*.real", Nothing)
+                ' A cancelled dialog gives no path: nothing is saved.
+                If OutputWindow1.MeshBlock1.UlohaFullPath = "" Then Return False
                 UlohaShortName = OutputWindow1.MeshBlock1.UlohaFullPath.Remove(0, OutputWindow1.MeshBlock1.UlohaFullPath.LastIndexOfAny("\") + 1).Replace(".real", "")
                 Me.Text = UlohaShortName
                 OutputWindow1.Title = Me.Text

@@ -40,11 +40,10 @@ Partial Public Class frmInput
         ' Assigning the current value runs the ViewMode setter again.
         OutputWindow1.ViewMode = OutputWindow1.ViewMode
 
-        If OutputWindow1.MeshBlock1.typKce = enTypKonstrukce.free_3D Then
-            ' Free 3D models build the grid from the condition definitions. Other types build it
-            ' from the mesh created just above.
-            CreateDGWFromConditionDefinition()
-        Else
+        ' Every model fills the climate tabs from the condition definitions. Other types than free
+        ' 3D also build the layer grid from the mesh created just above.
+        CreateDGWFromConditionDefinition()
+        If OutputWindow1.MeshBlock1.typKce <> enTypKonstrukce.free_3D Then
             CreateDgwRowsFromMesh()
         End If
 
