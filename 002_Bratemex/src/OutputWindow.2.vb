@@ -461,8 +461,12 @@ Partial Public Class OutputWindow
         myfrmInput.Prepocitat()
     End Sub
 
-    ''' <summary>The main light shines from the camera, so the faces turned to the viewer are lit.</summary>
+    ''' <summary>
+    ''' The main light shines from the camera, so the faces turned to the viewer are lit. The XAML
+    ''' sets the camera's properties before it creates dirLightMain, which raises this event first.
+    ''' </summary>
     Private Sub Camera1_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Camera1.Changed
+        If dirLightMain Is Nothing Then Return
         dirLightMain.Direction = Camera1.LookDirection
     End Sub
 

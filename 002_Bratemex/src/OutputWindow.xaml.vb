@@ -48,6 +48,9 @@ Partial Public Class OutputWindow
         ' mLastPos is relative to the viewport centre with Y pointing up. On a 400 × 300 viewport
         ' a click at (250, 100) gives (50, 50).
         mLastPos = New Windows.Point(mousePos.X - sender.ActualWidth / 2, sender.ActualHeight / 2 - mousePos.Y)
+        ' The raw viewport position, unlike the centred mLastPos. It is set before any Return below,
+        ' so a camera drag begun on a wire line or the axes starts from here.
+        mouseLastPosition = mousePos
 
         ' Capture the mouse so we can drag over elements
         ' that do not have background.
@@ -62,7 +65,7 @@ Partial Public Class OutputWindow
                                  New PointHitTestParameters(mousePos))
         Console.WriteLine(My.Resources.str_Number_of_Visuals_Hit & hitResultsList.Count)		'Počet objektů na kterých ukázala myš:
 
-        ' With no hit, no info text is shown, but mouseLastPosition is still updated below.
+        ' With no hit, no info text is shown.
         If hitResultsList.Count > 0 Then
             With hitResultsList(0)
                 ' The visuals are returned in order of Z with the closest first.
@@ -429,8 +432,6 @@ Partial Public Class OutputWindow
             mesBl1 = CType(Nothing, MeshBlock3D)
         End If
 
-        ' This is the raw viewport position, unlike the centred mLastPos.
-        mouseLastPosition = mousePos
     End Sub
 
     ''' <summary>

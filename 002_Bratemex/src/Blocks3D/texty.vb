@@ -21,6 +21,8 @@ Public Class texty
         tb.FontFamily = New FontFamily("Arial")
         ' Sirka obdelniku podle pomeru stran textu vysazeneho v bezne velikosti.
         tb.Measure(New Size(Double.PositiveInfinity, Double.PositiveInfinity))
+        ' Text mimo vizualni strom se vykresli (a VisualBrush jej ukaze) az po Arrange.
+        tb.Arrange(New Rect(tb.DesiredSize))
         Dim sirka As Double = vyska * tb.DesiredSize.Width / Math.Max(tb.DesiredSize.Height, 1)
         Dim mesh As New MeshGeometry3D
         mesh.Positions = New Point3DCollection From {poloha, New Point3D(poloha.X + sirka, poloha.Y, poloha.Z), _
