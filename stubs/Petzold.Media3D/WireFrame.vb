@@ -1,5 +1,6 @@
 ' Stand-in for Petzold.Media3D (NuGet does not serve it), written from Bratemex's calls only:
 ' WireFrame draws line segments as thin 3D geometry; WireLine (WireLine.vb) is one segment.
+Imports System.Windows
 Imports System.Windows.Media
 Imports System.Windows.Media.Media3D
 
@@ -7,15 +8,34 @@ Namespace Petzold.Media3D
 
     ''' <summary>
     ''' A visual of straight line segments. Each pair of Points is one segment, drawn as a thin
-    ''' square prism in the segment's Color. Thickness is the prism's width in millimetres of the
-    ''' model (the model is in metres), so it scales with the view as the blocks do.
+    ''' square prism in the segment's Color. Thickness is the line's width in pixels: while a
+    ''' Viewport3D shows the visual, the prisms are built again whenever its camera or width
+    ''' changes (the visual's coordinates are taken as the scene's). Unseen, a pixel counts as a
+    ''' millimetre of the model (the model is in metres).
     ''' </summary>
     Public Class WireFrame
         Inherits ModelVisual3D
 
+        ''' <summary>Every wire frame made, held weakly; one Rendering handler looks after them all.</summary>
+        Private Shared ReadOnly _vsechny As New List(Of WeakReference)
+        Private Shared _sleduje As Boolean
+
         Private _points As New Point3DCollection
         Private _color As Color = Colors.Black
         Private _thickness As Double = 1
+        ' The camera and viewport width the prisms were last built for (width 0: built unseen).
+        Private _kameraPozice As Point3D
+        Private _kameraSmer As Vector3D
+        Private _kameraPole As Double
+        Private _oknoSirka As Double
+
+        Public Sub New()
+            If Not _sleduje Then
+                AddHandler CompositionTarget.Rendering, AddressOf PoSnimku
+                _sleduje = True
+            End If
+            _vsechny.Add(New WeakReference(Me))
+        End Sub
 
         Public Property Points As Point3DCollection
             Get
@@ -47,12 +67,71 @@ Namespace Petzold.Media3D
             End Set
         End Property
 
+        ''' <summary>Before each frame: the wire frames whose camera has moved are built again.</summary>
+        Private Shared Sub PoSnimku(ByVal sender As Object, ByVal e As EventArgs)
+            _vsechny.RemoveAll(Function(w) Not w.IsAlive)
+            For n As Integer = 0 To _vsechny.Count - 1
+                Dim wf As WireFrame = TryCast(_vsechny(n).Target, WireFrame)
+                If wf IsNot Nothing AndAlso wf.CheckAccess() AndAlso wf.PohledSeZmenil() Then wf.Rebuild()
+            Next
+        End Sub
+
+        ''' <summary>The camera of the viewport that shows this visual, and its width; Nothing when none does.</summary>
+        Private Function Kamera(ByRef sirka As Double) As ProjectionCamera
+            Dim o As DependencyObject = Me
+            Do While TypeOf o Is Visual3D
+                o = VisualTreeHelper.GetParent(o)
+            Loop
+            Dim vp As Viewport3DVisual = TryCast(o, Viewport3DVisual)
+            If vp Is Nothing Then Return Nothing
+            sirka = vp.Viewport.Width
+            Return TryCast(vp.Camera, ProjectionCamera)
+        End Function
+
+        Private Shared Function Pole(ByVal k As ProjectionCamera) As Double
+            If TypeOf k Is PerspectiveCamera Then Return CType(k, PerspectiveCamera).FieldOfView
+            If TypeOf k Is OrthographicCamera Then Return CType(k, OrthographicCamera).Width
+            Return 0
+        End Function
+
+        Private Function PohledSeZmenil() As Boolean
+            Dim sirka As Double = 0
+            Dim k As ProjectionCamera = Kamera(sirka)
+            If k Is Nothing OrElse sirka <= 0 Then Return False
+            Return sirka <> _oknoSirka OrElse k.Position <> _kameraPozice OrElse k.LookDirection <> _kameraSmer OrElse Pole(k) <> _kameraPole
+        End Function
+
+        ''' <summary>Model units that one pixel covers at point p; a millimetre where no camera shows it.</summary>
+        Private Shared Function NaPixel(ByVal k As ProjectionCamera, ByVal sirka As Double, ByVal p As Point3D) As Double
+            If TypeOf k Is PerspectiveCamera Then
+                Dim per As PerspectiveCamera = CType(k, PerspectiveCamera)
+                Dim smer As Vector3D = per.LookDirection
+                smer.Normalize()
+                Dim hloubka As Double = Vector3D.DotProduct(p - per.Position, smer)
+                If hloubka > 0 Then Return 2 * hloubka * Math.Tan(per.FieldOfView * Math.PI / 360) / sirka
+            ElseIf TypeOf k Is OrthographicCamera Then
+                Return CType(k, OrthographicCamera).Width / sirka
+            End If
+            Return 0.001
+        End Function
+
         ''' <summary>Builds one mesh of all the segments and sets it as the visual's content.</summary>
         Protected Sub Rebuild()
+            Dim sirka As Double = 0
+            Dim k As ProjectionCamera = Kamera(sirka)
+            If k Is Nothing OrElse sirka <= 0 Then
+                k = Nothing
+                _oknoSirka = 0
+            Else
+                _oknoSirka = sirka
+                _kameraPozice = k.Position
+                _kameraSmer = k.LookDirection
+                _kameraPole = Pole(k)
+            End If
             Dim mesh As New MeshGeometry3D
-            Dim half As Double = _thickness * 0.001 / 2
             For n As Integer = 0 To _points.Count - 2 Step 2
-                AddPrism(mesh, _points(n), _points(n + 1), half)
+                Dim stred As Point3D = _points(n) + (_points(n + 1) - _points(n)) / 2
+                AddPrism(mesh, _points(n), _points(n + 1), _thickness / 2 * NaPixel(k, sirka, stred))
             Next
             Dim brush As New SolidColorBrush(_color)
             Dim material As New MaterialGroup
