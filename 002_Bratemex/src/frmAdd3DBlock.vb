@@ -40,19 +40,21 @@ Class frmAdd3DBlock
         Dim Rozpeti As New Vector3D(txtThicknessX.Text / 1000, txtHeightY.Text / 1000, txtWidthZ.Text / 1000)
 
         'ask new min
-        SelectedBlock.Min = New Point3D(cbXmin.Text / 1000, cbYMin.Text / 1000, cbZMin.Text / 1000)
+        ' A group gets it through Expand, which moves the members by the change of Min.
+        Dim noveMin As New Point3D(cbXmin.Text / 1000, cbYMin.Text / 1000, cbZMin.Text / 1000)
 
         If TypeOf (SelectedBlock) Is MeshBlock3D Then
             ' A MeshBlock3D is expanded with the last argument True, any other group with False.
             ' Only plain blocks get a new Matter built from the fields.
-            TryCast(SelectedBlock, Block3DGroup).Expand(Rozpeti, SelectedBlock.Min, True)
+            TryCast(SelectedBlock, Block3DGroup).Expand(Rozpeti, noveMin, True)
             SelectedBlock.name = txtVrstvaName.Text
         Else
             If TypeOf (SelectedBlock) Is Block3DGroup Then
                 'pokud existuje skupina -- bez ohledu na to jestli ziskana z matter nebo jiny group na ktery se klikne v editaci geometrie -- tak se pouze rozepne
-                TryCast(SelectedBlock, Block3DGroup).Expand(Rozpeti, SelectedBlock.Min, False)
+                TryCast(SelectedBlock, Block3DGroup).Expand(Rozpeti, noveMin, False)
                 SelectedBlock.name = txtVrstvaName.Text
             Else
+                SelectedBlock.Min = noveMin
                 SelectedBlock.Max = SelectedBlock.Min + Rozpeti
 
                 Dim Matter As New Matter(1)
