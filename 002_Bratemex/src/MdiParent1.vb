@@ -151,9 +151,8 @@ Public Class MDIParent1
         ChildForm.OutputWindow1.Show()
         ChildForm.OutputWindow1.Activate()
         ChildForm.btnZobrazitWPFWindow.Text = My.Resources.str_Zobrazit_editor
-        ShowFrm("new", ChildForm)
-        ' Cleared after ShowFrm so the new 3D task has no file and stays unsaved.
-        ChildForm.OutputWindow1.MeshBlock1.UlohaFullPath = ""
+        ' No file name: the new 3D task has no file and stays unsaved, as the other new tasks.
+        ShowFrm("", ChildForm)
     End Sub
 
 
@@ -266,7 +265,8 @@ Public Class MDIParent1
             Try
 
                 frm.OutputWindow1.MeshBlock1.UlohaFullPath = SaveFileDialog.FileName
-                frm.OutputWindow1.MeshBlock1.Save(frm.OutputWindow1.MeshBlock1.UlohaFullPath, True)
+                ' The task window's Save also stores the climate definitions and the period.
+                If Not frm.Save(True) Then Throw New IOException(SaveFileDialog.FileName)
                 mruList.AddItem(SaveFileDialog.FileName)
                 frm.Close()
                 OpenFile(ulohaFullPath)
@@ -496,6 +496,7 @@ Public Class MDIParent1
             Dim TypUlohy As String
             For i As Integer = 0 To words.Length - 1
                 ulohafullPath = INIRead(iniFilePath, "Ulohy", words(i))
+                OpenFile(ulohafullPath)
             Next
             ulohafullPath = INIRead(iniFilePath, "AktivMDIChild", "AktivMDIChild")
             TypUlohy = INIRead(ulohafullPath, "INI", "TypUlohy", "")
@@ -504,6 +505,8 @@ Public Class MDIParent1
             End If
 
         End If
+        ' The task that was active (stored only under AktivMDIChild) opens last, so it is active again.
+        OpenFile(INIRead(iniFilePath, "AktivMDIChild", "AktivMDIChild"))
     End Sub
 
 
@@ -792,17 +795,17 @@ Public Class MDIParent1
             ImportDialog.Title = My.Resources.str_Import_nove_databaze_materialy
             If ImportDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 databasefullPath = ImportDialog.FileName
-                ' Colons in the time stamp become dots because Windows file names cannot contain
-                ' colons; 12:30:05 becomes 12.30.05.
-                System.IO.File.Delete(ImportDialog.InitialDirectory + My.Resources.str_Zaloha_ze_dne + Now.ToString.Replace(":", ".") + " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb")
-                System.IO.File.Copy(UserDatabasePath, ImportDialog.InitialDirectory & My.Resources.str_Zaloha_ze_dne & Now.ToString.Replace(":", ".") & " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb")
+                ' Colons and slashes in the time stamp become dots because Windows file names cannot
+                ' contain them; 12:30:05 becomes 12.30.05. The backup goes beside the database.
+                System.IO.File.Delete(ImportDialog.InitialDirectory & "\" & My.Resources.str_Zaloha_ze_dne + Now.ToString.Replace(":", ".").Replace("/", ".") + " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb")
+                System.IO.File.Copy(UserDatabasePath, ImportDialog.InitialDirectory & "\" & My.Resources.str_Zaloha_ze_dne & Now.ToString.Replace(":", ".").Replace("/", ".") & " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb")
                 System.IO.File.Delete(UserDatabasePath)
                 If System.IO.File.Exists(databasefullPath) Then
                     System.IO.File.Copy(databasefullPath, UserDatabasePath, True)
                 Else
                     mboxEx(My.Resources.str_Databaze_nebyla_nalezena)
                 End If
-                mbox(My.Resources.str_vodni_databaze_byla_zalohovana_pod & My.Resources.str_Zaloha_ze_dne & Now.ToString.Replace(":", ".") & " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb'." & vbCrLf & vbCrLf & My.Resources.str_Pro_nacteni_databaze_je_treba)
+                mbox(My.Resources.str_vodni_databaze_byla_zalohovana_pod & My.Resources.str_Zaloha_ze_dne & Now.ToString.Replace(":", ".").Replace("/", ".") & " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb'." & vbCrLf & vbCrLf & My.Resources.str_Pro_nacteni_databaze_je_treba)
                 System.Windows.Forms.Application.Restart()
             End If
             ImportDialog.Dispose()
@@ -827,7 +830,7 @@ Public Class MDIParent1
         Try
             ExportDialog.InitialDirectory = New FileInfo(UserDatabasePath).DirectoryName
             ExportDialog.Title = My.Resources.str_Export_soucasne_databaze
-            ExportDialog.FileName = My.Resources.str_Zaloha_ze_dne & Now.ToString.Replace(":", ".") & " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb"
+            ExportDialog.FileName = My.Resources.str_Zaloha_ze_dne & Now.ToString.Replace(":", ".").Replace("/", ".") & " Real." & System.Threading.Thread.CurrentThread.CurrentUICulture.Name & ".mdb"
             If ExportDialog.ShowDialog = DialogResult.OK Then
                 System.IO.File.Copy(UserDatabasePath, ExportDialog.FileName, True)
             End If
@@ -889,6 +892,7 @@ Public Class MDIParent1
         Dim str As String = "Error: " & ex.ErrorType.ToString() & Chr(13)
         str &= "Message: " & ex.message & Chr(13)
         str &= "Inner Exception: " & ex.innerException?.ToString()
+        mboxEx(str)
     End Sub
 
     Private Sub pbStena_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbStrechaSikma.MouseEnter, pbStrecha_vodorovna.MouseEnter, pbStena.MouseEnter, pbPodlaha.MouseEnter, pb3DEditor.MouseEnter
