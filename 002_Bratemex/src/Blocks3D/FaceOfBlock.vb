@@ -40,6 +40,11 @@ Public Class FaceOfBlock
         Me.Children.Add(_model)
     End Sub
 
+    ''' <summary>Otoceni steny otoci blok, jehoz je stenou.</summary>
+    Public Sub Rotate(Osa As Vector3D, Bod As Point3D, angle As Double, offset As Vector3D)
+        CType(CommonFunctions.ParentOfType(Me, GetType(Block3D)), Block3D).Rotate(Osa, Bod, angle, offset)
+    End Sub
+
     ''' <summary>Vybrana stena se zobrazi cervene.</summary>
     Public Property Selected As Boolean
         Get
