@@ -64,9 +64,11 @@ Partial Public Class frmKlimaVenkovni
             alVenkovniKlima.Add(New comboTextValuePairs(My.Resources.str_Zemina_svisle_steny_do_hloubky, enVenkovniKlima.ZeminaUSvisle1m))
             alVenkovniKlima.Add(New comboTextValuePairs(My.Resources.str_Zemina_svisle_steny_hloubce, enVenkovniKlima.ZeminaUSvisle1_2m))
             alVenkovniKlima.Add(New comboTextValuePairs(My.Resources.str_Zemina_svisle_steny_hloubce1, enVenkovniKlima.ZeminaUSvisle2_3m))
-            .DataSource = alVenkovniKlima
+            ' The members go first: Mono raises SelectedIndexChanged when DataSource is set, and
+            ' cboExterier_SelectedIndexChanged reads SelectedValue as an enVenkovniKlima.
             .DisplayMember = "TextToDisplay"
             .ValueMember = "Value"
+            .DataSource = alVenkovniKlima
         End With
 
         With cbTypZemina
