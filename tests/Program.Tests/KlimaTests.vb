@@ -1,0 +1,51 @@
+' The climate wizard (frmKlimaVenkovni) as the user drives it: country, then locality or region
+' and altitude, to the design outdoor temperature. It reads the CSV files of the country folder
+' beside the program (the build copies them beside the tests); its paths are written with
+' backslashes, which Mono finds with MONO_IOMAP=all (set by the CI). Under the test host,
+' Application.StartupPath is the host's folder, not the program's, so the test puts the country
+' folder where cbStat_SelectedIndexChanged would (langDir, the program's folder & "\" & country)
+' and runs that handler's loader on this thread.
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Xunit
+
+<Collection("Program settings and message boxes")>
+Public Class KlimaTests
+
+    ''' <summary>What the user's pick in a drop-down list raises (the wizard handles only that).</summary>
+    Private Shared Sub Commit(cb As ComboBox, item As String)
+        cb.SelectedItem = item
+        GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(cb, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Liberec (Česká republika) takes its region, altitude, design temperature and heating season
+    ''' from the localities file; the design temperature is the file's -18, not the region formula's
+    ''' -17 for 357 m. An altitude typed by hand, 300 m, gives floor(a + b * 2) with the region's a
+    ''' and b from the regions file: -17 in region C, -13 in region A.
+    ''' </summary>
+    <Fact>
+    Public Sub Wizard_CountryLocality_GivesDesignTemperatureFromCsv()
+        Using boxes As New MessageBoxCloser, f As New frmKlimaVenkovni
+            Dim t = GetType(frmKlimaVenkovni), flags = BindingFlags.Instance Or BindingFlags.NonPublic
+            t.GetField("langDir", flags).SetValue(f, AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & "\Česká republika")
+            t.GetMethod("fillCollLokality", flags).Invoke(f, Nothing)
+            Assert.Empty(boxes.Texts)
+            Assert.Equal(1, f.cbTem.SelectedIndex)
+            Assert.Equal(New Object() {"12", "13", "15"}, f.cbTem.Items.Cast(Of Object).ToArray())
+
+            Commit(f.cbLokalita, "Liberec")
+            Assert.Equal("Oblast C", f.cbOblast.Text)
+            Assert.Equal("357", f.txtm_n_m.Text)
+            Assert.Equal("-18", f.txtTeplotaVenkovni.Text)
+            Assert.Equal(2.9, CDbl(f.txtTextPrum.Text))
+            Assert.Equal("237", f.txtDelkaOtopObd.Text)
+
+            f.txtm_n_m.Text = "300"
+            Assert.Equal("-17", f.txtTeplotaVenkovni.Text)
+            f.cbOblast.SelectedItem = "Oblast A"
+            Assert.Equal("-13", f.txtTeplotaVenkovni.Text)
+            Assert.Empty(boxes.Texts)
+        End Using
+    End Sub
+End Class
