@@ -26,26 +26,32 @@ Public Class KlimaTests
     ''' </summary>
     <Fact>
     Public Sub Wizard_CountryLocality_GivesDesignTemperatureFromCsv()
-        Using boxes As New MessageBoxCloser, f As New frmKlimaVenkovni
-            Dim t = GetType(frmKlimaVenkovni), flags = BindingFlags.Instance Or BindingFlags.NonPublic
-            t.GetField("langDir", flags).SetValue(f, AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & "\Česká republika")
-            t.GetMethod("fillCollLokality", flags).Invoke(f, Nothing)
-            Assert.Empty(boxes.Texts)
-            Assert.Equal(1, f.cbTem.SelectedIndex)
-            Assert.Equal(New Object() {"12", "13", "15"}, f.cbTem.Items.Cast(Of Object).ToArray())
+        ' The loader switches the cross-thread check off for the whole process; it is put back.
+        Dim kontrola = Control.CheckForIllegalCrossThreadCalls
+        Try
+            Using boxes As New MessageBoxCloser, f As New frmKlimaVenkovni
+                Dim t = GetType(frmKlimaVenkovni), flags = BindingFlags.Instance Or BindingFlags.NonPublic
+                t.GetField("langDir", flags).SetValue(f, AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & "\Česká republika")
+                t.GetMethod("fillCollLokality", flags).Invoke(f, Nothing)
+                Assert.Empty(boxes.Texts)
+                Assert.Equal(1, f.cbTem.SelectedIndex)
+                Assert.Equal(New Object() {"12", "13", "15"}, f.cbTem.Items.Cast(Of Object).ToArray())
 
-            Commit(f.cbLokalita, "Liberec")
-            Assert.Equal("Oblast C", f.cbOblast.Text)
-            Assert.Equal("357", f.txtm_n_m.Text)
-            Assert.Equal("-18", f.txtTeplotaVenkovni.Text)
-            Assert.Equal(2.9, CDbl(f.txtTextPrum.Text))
-            Assert.Equal("237", f.txtDelkaOtopObd.Text)
+                Commit(f.cbLokalita, "Liberec")
+                Assert.Equal("Oblast C", f.cbOblast.Text)
+                Assert.Equal("357", f.txtm_n_m.Text)
+                Assert.Equal("-18", f.txtTeplotaVenkovni.Text)
+                Assert.Equal(2.9, CDbl(f.txtTextPrum.Text))
+                Assert.Equal("237", f.txtDelkaOtopObd.Text)
 
-            f.txtm_n_m.Text = "300"
-            Assert.Equal("-17", f.txtTeplotaVenkovni.Text)
-            f.cbOblast.SelectedItem = "Oblast A"
-            Assert.Equal("-13", f.txtTeplotaVenkovni.Text)
-            Assert.Empty(boxes.Texts)
-        End Using
+                f.txtm_n_m.Text = "300"
+                Assert.Equal("-17", f.txtTeplotaVenkovni.Text)
+                f.cbOblast.SelectedItem = "Oblast A"
+                Assert.Equal("-13", f.txtTeplotaVenkovni.Text)
+                Assert.Empty(boxes.Texts)
+            End Using
+        Finally
+            Control.CheckForIllegalCrossThreadCalls = kontrola
+        End Try
     End Sub
 End Class
