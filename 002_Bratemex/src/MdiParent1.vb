@@ -151,8 +151,9 @@ Public Class MDIParent1
         ChildForm.OutputWindow1.Show()
         ChildForm.OutputWindow1.Activate()
         ChildForm.btnZobrazitWPFWindow.Text = My.Resources.str_Zobrazit_editor
-        ' No file name: the new 3D task has no file and stays unsaved, as the other new tasks.
-        ShowFrm("", ChildForm)
+        ShowFrm("new", ChildForm)
+        ' Cleared after ShowFrm so the new 3D task has no file and stays unsaved.
+        ChildForm.OutputWindow1.MeshBlock1.UlohaFullPath = ""
     End Sub
 
 
