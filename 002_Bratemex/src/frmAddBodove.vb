@@ -94,20 +94,8 @@ Public Class frmAddBodove
         Me.txtEkvMju.Text = Math.Round(ekvivalentniMju, 2)
     End Sub
 
-    ''' <summary>Vybere materiál z databáze stejně jako frmAddHomogenniVrstvu; Nothing při zrušení.</summary>
-    Private Function VybratMaterial() As Object
-        Meshblock1.Save(Meshblock1.backupDirectory & "\new", False)
-        Dim frm1 As New frmSelectMatFromDB(MDIParent1, Meshblock1.backupDirectory & "\new", True, False)
-        frm1.StartPosition = FormStartPosition.CenterParent
-        frm1.ShowDialog()
-        If frm1.DialogResult <> DialogResult.OK Then Return Nothing
-        Dim m As Matter = frm1.TreeView1.MySelectedNode.Values(1)(0)
-        m.color = System.Windows.Media.Color.FromArgb(OutputWindow.alpha, m.color.R, m.color.G, m.color.B)
-        Return m
-    End Function
-
     Private Sub btnSelectMatrice_Click(sender As Object, e As EventArgs) Handles btnSelectMatrice.Click
-        Dim m = VybratMaterial()
+        Dim m = frmAddKrokve.VybratMaterial(Meshblock1)
         If m Is Nothing Then Exit Sub
         matrice = m : bMatriceVybrana = True
         Me.txtMatrice.Text = matrice.Name
@@ -116,7 +104,7 @@ Public Class frmAddBodove
     End Sub
 
     Private Sub btnSelectMost_Click(sender As Object, e As EventArgs) Handles btnSelectMost.Click
-        Dim m = VybratMaterial()
+        Dim m = frmAddKrokve.VybratMaterial(Meshblock1)
         If m Is Nothing Then Exit Sub
         most = m : bMostVybran = True
         Me.txtMost.Text = most.Name

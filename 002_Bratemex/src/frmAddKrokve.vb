@@ -113,8 +113,9 @@ Public Class frmAddKrokve
         Prepocitat()
     End Sub
 
-    ''' <summary>Vybere materiál z databáze stejně jako frmAddHomogenniVrstvu; Nothing při zrušení.</summary>
-    Private Function VybratMaterial() As Object
+    ''' <summary>Vybere materiál z databáze stejně jako frmAddHomogenniVrstvu; Nothing při zrušení.
+    ''' Slouží i dialogu frmAddBodove.</summary>
+    Friend Shared Function VybratMaterial(Meshblock1 As Blocks3D.MeshBlock3D) As Object
         Meshblock1.Save(Meshblock1.backupDirectory & "\new", False)
         Dim frm1 As New frmSelectMatFromDB(MDIParent1, Meshblock1.backupDirectory & "\new", True, False)
         frm1.StartPosition = FormStartPosition.CenterParent
@@ -126,7 +127,7 @@ Public Class frmAddKrokve
     End Function
 
     Private Sub btnSelectKrokev_Click(sender As Object, e As EventArgs) Handles btnSelectKrokev.Click
-        Dim m = VybratMaterial()
+        Dim m = VybratMaterial(Meshblock1)
         If m Is Nothing Then Exit Sub
         krokev = New Blocks3D.Block3D
         krokev.Matter = m
@@ -137,7 +138,7 @@ Public Class frmAddKrokve
     End Sub
 
     Private Sub btnSelectIzolace_Click(sender As Object, e As EventArgs) Handles btnSelectIzolace.Click
-        Dim m = VybratMaterial()
+        Dim m = VybratMaterial(Meshblock1)
         If m Is Nothing Then Exit Sub
         izolace = New Blocks3D.Block3D
         izolace.Matter = m
