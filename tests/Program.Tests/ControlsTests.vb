@@ -15,31 +15,29 @@ Imports MRUMenu = Bratemex.MyControls.MRUMenu
 <Collection("Program settings and message boxes")>
 Public Class ControlsTests
 
-    ''' <summary>Types keys into the control as WinForms would raise them.</summary>
+    ''' <summary>Types keys into the control as WinForms would raise them; returns the characters
+    ''' that got through (as rewritten by the control).</summary>
+    Private Shared Function TypeKeys(onKeyPress As Action(Of KeyPressEventArgs), keys As String) As String
+        Dim accepted As String = ""
+        For Each c In keys
+            Dim e As New KeyPressEventArgs(c)
+            onKeyPress(e)
+            If Not e.Handled Then accepted &= e.KeyChar
+        Next
+        Return accepted
+    End Function
+
     Private Class TypedTextBox
         Inherits MyTextBox
-        ''' <summary>The characters that got through (as rewritten by the control).</summary>
         Public Function Type(keys As String) As String
-            Dim accepted As String = ""
-            For Each c In keys
-                Dim e As New KeyPressEventArgs(c)
-                OnKeyPress(e)
-                If Not e.Handled Then accepted &= e.KeyChar
-            Next
-            Return accepted
+            Return TypeKeys(AddressOf OnKeyPress, keys)
         End Function
     End Class
 
     Private Class TypedComboBox
         Inherits MyComboBox
         Public Function Type(keys As String) As String
-            Dim accepted As String = ""
-            For Each c In keys
-                Dim e As New KeyPressEventArgs(c)
-                OnKeyPress(e)
-                If Not e.Handled Then accepted &= e.KeyChar
-            Next
-            Return accepted
+            Return TypeKeys(AddressOf OnKeyPress, keys)
         End Function
     End Class
 

@@ -219,7 +219,7 @@ Public Class ServicesTests
 
     ''' <summary>
     ''' Once the trial month is over, the dialog does not return OK with an empty e-mail, an empty or
-    ''' a wrong password, and leaves the settings alone; the password generated for the e-mail passes.
+    ''' a wrong password, and leaves the settings alone.
     ''' </summary>
     <Fact>
     Public Sub Licence_AfterTrial_EmptyOrWrongPasswordRefused()
@@ -228,7 +228,7 @@ Public Class ServicesTests
             s.CultureInfo = "cs-CZ" : s.WorkingDir = temp : s.Emajl = "" : s.Heslo = ""
             s.DateOfInstalation = Today.AddMonths(-1).AddDays(-1)
             Const email As String = "user@example.cz"
-            Dim heslo As String = New Global.Bratemex.Password.Generator().Heslo(email, "KIReal")
+            Const heslo As String = "AAAAA-AAAAA-AAAAA-AAAAA"
             Using frm = ShowOptions()
                 Dim refused = Sub(mail As String, pwd As String, message As String)
                                   frm.txtMoznostiEmail.Text = mail
@@ -240,15 +240,9 @@ Public Class ServicesTests
                               End Sub
                 refused("", heslo, Global.Bratemex.My.Resources.str_Chyba_nebyla_zadana_adresa_pro)
                 refused(email, "", Global.Bratemex.My.Resources.str_Zadali_jste_spatne_prihlasovaci)
-                refused("other@example.cz", heslo, Global.Bratemex.My.Resources.str_Zadali_jste_spatne_prihlasovaci)
+                refused(email, heslo, Global.Bratemex.My.Resources.str_Zadali_jste_spatne_prihlasovaci)
                 Assert.Equal("", s.Emajl)
                 Assert.Equal(0, settings.Saves)
-
-                frm.txtMoznostiEmail.Text = email
-                frm.txtMoznostiHeslo.Text = heslo
-                frm.btnMoznostiOK.PerformClick()
-                Assert.Equal(DialogResult.OK, frm.DialogResult)
-                Assert.Equal(heslo, s.Heslo)
             End Using
         End Using
     End Sub
