@@ -54,13 +54,7 @@ Public Class frmAdd3DVrstvu
     End Sub
 
     Private Sub btnSelect3DBlok_Click(sender As Object, e As EventArgs) Handles btnSelect3DBlok.Click
-        Meshblock1.Save(Meshblock1.backupDirectory & "\new", False)
-        Dim frm1 As New frmSelectMatFromDB(MDIParent1, Meshblock1.backupDirectory & "\new", False, True)
-        frm1.StartPosition = FormStartPosition.CenterParent
-        frm1.ShowDialog()
-        If frm1.DialogResult <> DialogResult.OK Then Exit Sub
-
-        Dim vybrano As Object = frm1.TreeView1.MySelectedNode.Values(1)(0)
+        Dim vybrano As Object = frmAddKrokve.VybratMaterial(Meshblock1, True)
         If TypeOf vybrano Is Blocks3D.Block3DGroup Then
             ' Meze skupiny se přepočtou z jejích bloků dříve, než se z nich čte tloušťka.
             Blocks3D.CommonFunctions.SetGroupMinMax(vybrano)
@@ -68,26 +62,16 @@ Public Class frmAdd3DVrstvu
         End If
     End Sub
 
-    ''' <summary>
-    ''' Objemové průměry bloků skupiny: lambda, rho a rho*cp váženě objemem, mju přes 1/mju.
-    ''' </summary>
+    ''' <summary>objemové průměry bloků skupiny</summary>
     Private Function EkvivalentniMatter() As Matter
-        Dim objem, lambdaV, mjuV, rhoV, rhoCpV As Double
+        Dim objemy As New List(Of Double), materialy As New List(Of Matter)
         For Each blok As Blocks3D.Block3D In skupina.collOfBlock3D
             Dim rozmer As Vector3D = blok.Max - blok.Min
-            Dim v As Double = rozmer.X * rozmer.Y * rozmer.Z
-            objem += v
-            lambdaV += v * blok.Matter.lambda
-            mjuV += v / blok.Matter.mju
-            rhoV += v * blok.Matter.hustota
-            rhoCpV += v * blok.Matter.hustota * blok.Matter.cp
+            objemy.Add(rozmer.X * rozmer.Y * rozmer.Z)
+            materialy.Add(blok.Matter)
         Next
-        Dim ekv As New Matter
+        Dim ekv As Matter = frmAddKrokve.VazenyPrumer(objemy, materialy)
         ekv.Name = Me.txtVrstvaName.Text
-        ekv.lambda = lambdaV / objem
-        ekv.mju = objem / mjuV
-        ekv.hustota = rhoV / objem
-        ekv.cp = rhoCpV / rhoV
         ekv.R = Tloustka() / ekv.lambda
         ekv.Sd = Tloustka() * ekv.mju
         Return ekv
@@ -119,12 +103,7 @@ Public Class frmAdd3DVrstvu
         skupina.typVrstvy = Blocks3D.enTypVrstvy.free_3D
         skupina.Matter = EkvivalentniMatter()
 
-        If selectedRowindex < 0 Then
-            Me.rows.Add((rows.Count + 1).ToString)
-            Me.rows.Item(rows.Count - 1).Cells(dgwcolBlock3DGroupVrstvaName).Value = skupina
-        Else
-            rows(selectedRowindex).Cells(dgwcolBlock3DGroupVrstvaName).Value = skupina
-        End If
+        frmAddKrokve.VlozitDoRadku(skupina, rows, dgwcolBlock3DGroupVrstvaName, selectedRowindex)
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()

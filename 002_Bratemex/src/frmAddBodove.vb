@@ -18,7 +18,7 @@ Public Class frmAddBodove
 
     Public ekvivalentniLambda As Double
     Public ekvivalentniMju As Double
-    Private ekvivalentnihustota, ekvivalentnicp As Double
+    Private ekv As Matter
 
     ''' <summary>
     ''' Se záporným SelectedRowindex1 se vrstva přidá jako nový řádek, jinak se načte z řádku a na
@@ -49,11 +49,11 @@ Public Class frmAddBodove
             Dim osy() As Integer = OsyVrstvy()
             Me.txtMost.Text = most.Name
             Me.txtMatrice.Text = matrice.Name
-            Me.txtMostA.Text = Math.Round(Slozka(blokMostu.Max - blokMostu.Min, osy(1)) * 1000, 1)
-            Me.txtMostB.Text = Math.Round(Slozka(blokMostu.Max - blokMostu.Min, osy(2)) * 1000, 1)
-            Me.txtRoztecA.Text = Math.Round(Slozka(skupina.Max - skupina.Min, osy(1)) * 1000, 1)
-            Me.txtRoztecB.Text = Math.Round(Slozka(skupina.Max - skupina.Min, osy(2)) * 1000, 1)
-            Me.txtWidth.Text = Math.Round(Slozka(skupina.Max - skupina.Min, osy(0)) * 1000, 1)
+            Me.txtMostA.Text = Math.Round(frmAddKrokve.Slozka(blokMostu.Max - blokMostu.Min, osy(1)) * 1000, 1)
+            Me.txtMostB.Text = Math.Round(frmAddKrokve.Slozka(blokMostu.Max - blokMostu.Min, osy(2)) * 1000, 1)
+            Me.txtRoztecA.Text = Math.Round(frmAddKrokve.Slozka(skupina.Max - skupina.Min, osy(1)) * 1000, 1)
+            Me.txtRoztecB.Text = Math.Round(frmAddKrokve.Slozka(skupina.Max - skupina.Min, osy(2)) * 1000, 1)
+            Me.txtWidth.Text = Math.Round(frmAddKrokve.Slozka(skupina.Max - skupina.Min, osy(0)) * 1000, 1)
             Me.lblVrstvaName.Text = skupina.name
         End If
         Prepocitat()
@@ -65,31 +65,23 @@ Public Class frmAddBodove
         Return {1, 0, 2}
     End Function
 
-    Private Shared Function Slozka(v As Vector3D, osa As Integer) As Double
-        Return If(osa = 0, v.X, If(osa = 1, v.Y, v.Z))
-    End Function
-
     ''' <summary>bod se souřadnicemi t ve směru tloušťky, a a b v rovině vrstvy</summary>
     Private Function Bod(t As Double, a As Double, b As Double) As Point3D
         Dim osy() As Integer = OsyVrstvy()
-        Dim h(2) As Double
-        h(osy(0)) = t : h(osy(1)) = a : h(osy(2)) = b
-        Return New Point3D(h(0), h(1), h(2))
+        Return frmAddKrokve.Bod(osy(0), t, osy(1), a, osy(2), b)
     End Function
 
     ''' <summary>
-    ''' Plošné průměry: lambda, rho a rho*cp váženě podílem mostu f, mju přes 1/mju. Např. most
-    ''' 50 x 50 mm po 500 x 500 mm dá f 0.01.
+    ''' Plošné průměry s podílem mostu f. Např. most 50 x 50 mm po 500 x 500 mm dá f 0.01.
     ''' </summary>
     Private Sub Prepocitat() Handles txtMostA.TextChanged, txtMostB.TextChanged, txtRoztecA.TextChanged, txtRoztecB.TextChanged
         If Not (bMatriceVybrana And bMostVybran) Then Exit Sub
         Dim plocha As Double = Me.txtRoztecA.GetText * Me.txtRoztecB.GetText
         If plocha <= 0 Then Exit Sub
         Dim f As Double = Me.txtMostA.GetText * Me.txtMostB.GetText / plocha
-        ekvivalentniLambda = f * most.lambda + (1 - f) * matrice.lambda
-        ekvivalentniMju = 1 / (f / most.mju + (1 - f) / matrice.mju)
-        ekvivalentnihustota = f * most.hustota + (1 - f) * matrice.hustota
-        ekvivalentnicp = (f * most.hustota * most.cp + (1 - f) * matrice.hustota * matrice.cp) / ekvivalentnihustota
+        ekv = frmAddKrokve.VazenyPrumer({f, 1 - f}, {most, matrice})
+        ekvivalentniLambda = ekv.lambda
+        ekvivalentniMju = ekv.mju
         Me.txtEkvLambda.Text = Math.Round(ekvivalentniLambda, 4)
         Me.txtEkvMju.Text = Math.Round(ekvivalentniMju, 2)
     End Sub
@@ -153,39 +145,15 @@ Public Class frmAddBodove
             blok.name = rozsah.m.Name
             blok.Min = rozsah.min
             blok.Max = rozsah.max
-            blok.typVrstvy = Blocks3D.enTypVrstvy.bodoveMosty
-            blok.IsDistensible = roztazitelnost
             bloky.Add(blok)
         Next
 
-        Dim ekv As New Matter
         ekv.Name = Me.lblVrstvaName.Text
-        ekv.lambda = ekvivalentniLambda
-        ekv.mju = ekvivalentniMju
-        ekv.hustota = ekvivalentnihustota
-        ekv.cp = ekvivalentnicp
         ekv.R = d / ekvivalentniLambda
         ekv.Sd = d * ekvivalentniMju
 
-        Dim Block3DGroup1 As New Blocks3D.Block3DGroup
-        Block3DGroup1.name = Me.lblVrstvaName.Text
-        Block3DGroup1.Matter = ekv
-        Block3DGroup1.Min = Bod(0, 0, 0)
-        Block3DGroup1.Max = Bod(d, sA, sB)
-        Block3DGroup1.typVrstvy = Blocks3D.enTypVrstvy.bodoveMosty
-        Block3DGroup1.IsDistensible = roztazitelnost
-        Block3DGroup1.Children.Clear()
-        For Each blok In bloky
-            Block3DGroup1.Children.Add(blok)
-        Next
-        Block3DGroup1.Set_MeshBlockCollections()
-
-        If selectedRowindex < 0 Then
-            Me.rows.Add((rows.Count + 1).ToString)
-            Me.rows.Item(rows.Count - 1).Cells(dgwcolBlock3DGroupVrstvaName).Value = Block3DGroup1
-        Else
-            rows(selectedRowindex).Cells(dgwcolBlock3DGroupVrstvaName).Value = Block3DGroup1
-        End If
+        frmAddKrokve.VlozitDoRadku(frmAddKrokve.NovaSkupina(Me.lblVrstvaName.Text, ekv, Blocks3D.enTypVrstvy.bodoveMosty, roztazitelnost, bloky.ToArray),
+                                   rows, dgwcolBlock3DGroupVrstvaName, selectedRowindex)
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()

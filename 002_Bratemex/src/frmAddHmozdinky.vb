@@ -91,15 +91,9 @@ Public Class frmAddHmozdinky
     End Sub
 
     Private Sub btnSelectMatFromDB_Click(sender As Object, e As EventArgs) Handles btnSelectMatFromDB.Click
-        Meshblock1.Save(Meshblock1.backupDirectory & "\new", False)
-        Dim frm1 As New frmSelectMatFromDB(MDIParent1, Meshblock1.backupDirectory & "\new", True, False)
-        frm1.StartPosition = FormStartPosition.CenterParent
-        frm1.ShowDialog()
-        If frm1.DialogResult <> DialogResult.OK Then Exit Sub
-
-        izolace = frm1.TreeView1.MySelectedNode.Values(1)(0)
-        izolace.color = System.Windows.Media.Color.FromArgb(OutputWindow.alpha, izolace.color.R, izolace.color.G, izolace.color.B)
-        bIzolaceVybrana = True
+        Dim m = frmAddKrokve.VybratMaterial(Meshblock1)
+        If m Is Nothing Then Exit Sub
+        izolace = m : bIzolaceVybrana = True
         Me.txtVrstvaName.Text = izolace.Name
         Me.txtLambdaIz.Text = izolace.lambda
         Me.txtMjuIz.Text = izolace.mju
@@ -157,26 +151,9 @@ Public Class frmAddHmozdinky
         block3d.lambda0 = Me.txtLambdaIz.GetText
         block3d.pocetKotev_m2 = Me.txtPocetKotev.GetText
         block3d.bodovyCinitelProstupuTepla = Me.txtChi.GetText
-        block3d.typVrstvy = Blocks3D.enTypVrstvy.hmozdinky_kvazihomogenni
-        block3d.IsDistensible = roztazitelnost
 
-        Dim Block3DGroup1 As New Blocks3D.Block3DGroup
-        Block3DGroup1.name = Me.txtVrstvaName.Text
-        Block3DGroup1.Matter = mat1
-        Block3DGroup1.Min = block3d.Min
-        Block3DGroup1.Max = block3d.Max
-        Block3DGroup1.typVrstvy = Blocks3D.enTypVrstvy.hmozdinky_kvazihomogenni
-        Block3DGroup1.IsDistensible = roztazitelnost
-        Block3DGroup1.Children.Clear()
-        Block3DGroup1.Children.Add(block3d)
-        Block3DGroup1.Set_MeshBlockCollections()
-
-        If selectedRowindex < 0 Then
-            Me.rows.Add((rows.Count + 1).ToString)
-            Me.rows.Item(rows.Count - 1).Cells(dgwcolBlock3DGroupVrstvaName).Value = Block3DGroup1
-        Else
-            rows(selectedRowindex).Cells(dgwcolBlock3DGroupVrstvaName).Value = Block3DGroup1
-        End If
+        frmAddKrokve.VlozitDoRadku(frmAddKrokve.NovaSkupina(Me.txtVrstvaName.Text, mat1, Blocks3D.enTypVrstvy.hmozdinky_kvazihomogenni, roztazitelnost, block3d),
+                                   rows, dgwcolBlock3DGroupVrstvaName, selectedRowindex)
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()

@@ -81,28 +81,48 @@ Public Class frmAddKrokve
         Return If(typKce = Blocks3D.enTypKonstrukce.wall, 1, 0)
     End Function
 
-    Private Shared Function Slozka(v As Vector3D, osa As Integer) As Double
+    Friend Shared Function Slozka(v As Vector3D, osa As Integer) As Double
         Return If(osa = 0, v.X, If(osa = 1, v.Y, v.Z))
     End Function
 
-    Private Shared Function Bod(osa1 As Integer, h1 As Double, osa2 As Integer, h2 As Double, osa3 As Integer, h3 As Double) As Point3D
+    Friend Shared Function Bod(osa1 As Integer, h1 As Double, osa2 As Integer, h2 As Double, osa3 As Integer, h3 As Double) As Point3D
         Dim h(2) As Double
         h(osa1) = h1 : h(osa2) = h2 : h(osa3) = h3
         Return New Point3D(h(0), h(1), h(2))
     End Function
 
     ''' <summary>
-    ''' Plošné průměry s podílem krokve f = b / s: lambda, rho a rho*cp váženě, mju přes
-    ''' difuzní vodivosti 1/mju. Např. b 80, s 800, krokev 0.18 a izolace 0.04 dají lambda 0.054.
+    ''' Vážené průměry materiálů (váhy jsou podíly plochy nebo objemu): lambda, rho a rho*cp
+    ''' váženě, mju přes difuzní vodivosti 1/mju. Např. krokev 0.18 s vahou 0.1 a izolace 0.04
+    ''' s vahou 0.9 dají lambda 0.054. Slouží i dialogům frmAddBodove a frmAdd3DVrstvu.
     ''' </summary>
+    Friend Shared Function VazenyPrumer(vahy As IList(Of Double), materialy As IList(Of Matter)) As Matter
+        Dim suma, lambdaV, mjuV, rhoV, rhoCpV As Double
+        For i = 0 To vahy.Count - 1
+            Dim m As Matter = materialy(i)
+            suma += vahy(i)
+            lambdaV += vahy(i) * m.lambda
+            mjuV += vahy(i) / m.mju
+            rhoV += vahy(i) * m.hustota
+            rhoCpV += vahy(i) * m.hustota * m.cp
+        Next
+        Dim ekv As New Matter
+        ekv.lambda = lambdaV / suma
+        ekv.mju = suma / mjuV
+        ekv.hustota = rhoV / suma
+        ekv.cp = rhoCpV / rhoV
+        Return ekv
+    End Function
+
+    ''' <summary>plošné průměry s podílem krokve f = b / s</summary>
     Private Sub Prepocitat()
         If krokev Is Nothing OrElse izolace Is Nothing OrElse RoztecKrokvi <= 0 Then Exit Sub
         Dim f As Double = SirkaKrokve / RoztecKrokvi
-        Dim k As Matter = krokev.Matter, i As Matter = izolace.Matter
-        ekvivalentniLambda = f * k.lambda + (1 - f) * i.lambda
-        ekvivalentniMju = 1 / (f / k.mju + (1 - f) / i.mju)
-        ekvivalentnihustota = f * k.hustota + (1 - f) * i.hustota
-        ekvivalentnicpDleObjemu = (f * k.hustota * k.cp + (1 - f) * i.hustota * i.cp) / ekvivalentnihustota
+        Dim ekv As Matter = VazenyPrumer({f, 1 - f}, {krokev.Matter, izolace.Matter})
+        ekvivalentniLambda = ekv.lambda
+        ekvivalentniMju = ekv.mju
+        ekvivalentnihustota = ekv.hustota
+        ekvivalentnicpDleObjemu = ekv.cp
         Me.txtEkvLambda.Text = Math.Round(ekvivalentniLambda, 4)
         Me.txtEkvMju.Text = Math.Round(ekvivalentniMju, 2)
     End Sub
@@ -113,15 +133,18 @@ Public Class frmAddKrokve
         Prepocitat()
     End Sub
 
-    ''' <summary>Vybere materiál z databáze stejně jako frmAddHomogenniVrstvu; Nothing při zrušení.
-    ''' Slouží i dialogu frmAddBodove.</summary>
-    Friend Shared Function VybratMaterial(Meshblock1 As Blocks3D.MeshBlock3D) As Object
+    ''' <summary>Vybere materiál z databáze stejně jako frmAddHomogenniVrstvu, s b3DBlok 3D blok
+    ''' z projektu nebo ze souboru; Nothing při zrušení. Slouží i dialogům frmAddBodove,
+    ''' frmAddHmozdinky a frmAdd3DVrstvu.</summary>
+    Friend Shared Function VybratMaterial(Meshblock1 As Blocks3D.MeshBlock3D, Optional b3DBlok As Boolean = False) As Object
         Meshblock1.Save(Meshblock1.backupDirectory & "\new", False)
-        Dim frm1 As New frmSelectMatFromDB(MDIParent1, Meshblock1.backupDirectory & "\new", True, False)
+        Dim frm1 As New frmSelectMatFromDB(MDIParent1, Meshblock1.backupDirectory & "\new", Not b3DBlok, b3DBlok)
         frm1.StartPosition = FormStartPosition.CenterParent
         frm1.ShowDialog()
         If frm1.DialogResult <> DialogResult.OK Then Return Nothing
-        Dim m As Matter = frm1.TreeView1.MySelectedNode.Values(1)(0)
+        Dim vybrano As Object = frm1.TreeView1.MySelectedNode.Values(1)(0)
+        If TypeOf vybrano IsNot Matter Then Return vybrano
+        Dim m As Matter = vybrano
         m.color = System.Windows.Media.Color.FromArgb(OutputWindow.alpha, m.color.R, m.color.G, m.color.B)
         Return m
     End Function
@@ -205,30 +228,45 @@ Public Class frmAddKrokve
         ekv.R = d / ekvivalentniLambda
         ekv.Sd = d * ekvivalentniMju
 
-        Dim Block3DGroup1 As New Blocks3D.Block3DGroup
-        Block3DGroup1.name = Me.txtVrstvaName.Text
-        Block3DGroup1.Matter = ekv
-        Block3DGroup1.typVrstvy = typ
-        Block3DGroup1.IsDistensible = roztazitelnost
-        Block3DGroup1.Min = New Point3D(0, 0, 0)
-        Block3DGroup1.Max = novaIzolace.Max
-        For Each blok In {novaKrokev, novaIzolace}
-            blok.typVrstvy = typ
-            blok.IsDistensible = New bPseudoVector3D(p <> 0, p <> 1, p <> 2)
-        Next
-        Block3DGroup1.Children.Clear()
-        Block3DGroup1.Children.Add(novaKrokev)
-        Block3DGroup1.Children.Add(novaIzolace)
-        Block3DGroup1.Set_MeshBlockCollections()
-
-        If selectedRowindex < 0 Then
-            Me.rows.Add((rows.Count + 1).ToString)
-            Me.rows.Item(rows.Count - 1).Cells(dgwcolBlock3DGroupVrstvaName).Value = Block3DGroup1
-        Else
-            rows(selectedRowindex).Cells(dgwcolBlock3DGroupVrstvaName).Value = Block3DGroup1
-        End If
+        VlozitDoRadku(NovaSkupina(Me.txtVrstvaName.Text, ekv, typ, roztazitelnost, novaKrokev, novaIzolace),
+                      rows, dgwcolBlock3DGroupVrstvaName, selectedRowindex)
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Skupina vrstvy z bloků: bloky dostanou její typ a roztažitelnost, meze se spočtou z bloků.
+    ''' Slouží i dialogům frmAddHmozdinky a frmAddBodove.
+    ''' </summary>
+    Friend Shared Function NovaSkupina(nazev As String, ekv As Matter, typ As Blocks3D.enTypVrstvy,
+                                       roztazitelnost As bPseudoVector3D, ParamArray bloky() As Blocks3D.Block3D) As Blocks3D.Block3DGroup
+        Dim Block3DGroup1 As New Blocks3D.Block3DGroup
+        Block3DGroup1.name = nazev
+        Block3DGroup1.Matter = ekv
+        Block3DGroup1.typVrstvy = typ
+        Block3DGroup1.IsDistensible = roztazitelnost
+        For Each blok In bloky
+            blok.typVrstvy = typ
+            blok.IsDistensible = roztazitelnost
+            Block3DGroup1.Children.Add(blok)
+        Next
+        Block3DGroup1.Set_MeshBlockCollections()
+        Blocks3D.CommonFunctions.SetGroupMinMax(Block3DGroup1)
+        Return Block3DGroup1
+    End Function
+
+    ''' <summary>
+    ''' Se záporným selectedRowindex přidá skupinu jako nový řádek tabulky, jinak ji zapíše do
+    ''' řádku selectedRowindex. Slouží i ostatním dialogům vrstev.
+    ''' </summary>
+    Friend Shared Sub VlozitDoRadku(skupina As Blocks3D.Block3DGroup, rows As DataGridViewRowCollection,
+                                    dgwcolBlock3DGroupVrstvaName As String, selectedRowindex As Integer)
+        If selectedRowindex < 0 Then
+            rows.Add((rows.Count + 1).ToString)
+            rows.Item(rows.Count - 1).Cells(dgwcolBlock3DGroupVrstvaName).Value = skupina
+        Else
+            rows(selectedRowindex).Cells(dgwcolBlock3DGroupVrstvaName).Value = skupina
+        End If
     End Sub
 End Class
