@@ -2,19 +2,13 @@
 ' the column vector and the LU decomposition with partial pivoting that Bratemex calls.
 Namespace Meta.Numerics.Matrices
 
-    ''' <summary>Sloupcový vektor s indexem od 0.</summary>
+    ''' <summary>A column vector indexed from 0.</summary>
     Public Class ColumnVector
         Private ReadOnly _hodnoty As Double()
 
         Public Sub New(dimension As Integer)
             _hodnoty = New Double(dimension - 1) {}
         End Sub
-
-        Public ReadOnly Property Dimension As Integer
-            Get
-                Return _hodnoty.Length
-            End Get
-        End Property
 
         Default Public Property Item(index As Integer) As Double
             Get
@@ -26,7 +20,7 @@ Namespace Meta.Numerics.Matrices
         End Property
     End Class
 
-    ''' <summary>Čtvercová matice n x n, indexy (řádek, sloupec) od 0.</summary>
+    ''' <summary>An n x n matrix, indexed (row, column) from 0.</summary>
     Public Class SquareMatrix
         Private ReadOnly _hodnoty As Double(,)
 
@@ -49,13 +43,13 @@ Namespace Meta.Numerics.Matrices
             End Set
         End Property
 
-        ''' <summary>LU rozklad s částečnou pivotací; singulární matice vyhodí DivideByZeroException.</summary>
+        ''' <summary>LU decomposition with partial pivoting; a singular matrix throws DivideByZeroException.</summary>
         Public Function LUDecomposition() As SquareLUDecomposition
             Return New SquareLUDecomposition(Me)
         End Function
     End Class
 
-    ''' <summary>Rozklad P·A = L·U; L (s jedničkami na diagonále) a U jsou v jedné matici.</summary>
+    ''' <summary>P·A = L·U; L (with ones on the diagonal) and U share one matrix.</summary>
     Public NotInheritable Class SquareLUDecomposition
         Private ReadOnly _lu As Double(,)
         Private ReadOnly _permutace As Integer()
@@ -71,7 +65,7 @@ Namespace Meta.Numerics.Matrices
                 Next
             Next
             For k As Integer = 0 To n - 1
-                ' pivot = největší absolutní hodnota ve sloupci k
+                ' The pivot is the largest absolute value in column k.
                 Dim p As Integer = k
                 For r As Integer = k + 1 To n - 1
                     If Math.Abs(_lu(r, k)) > Math.Abs(_lu(p, k)) Then p = r
@@ -92,7 +86,7 @@ Namespace Meta.Numerics.Matrices
             Next
         End Sub
 
-        ''' <summary>Řeší A·x = b dopřednou a zpětnou substitucí.</summary>
+        ''' <summary>Solves A·x = b by forward and back substitution.</summary>
         Public Function Solve(b As ColumnVector) As ColumnVector
             Dim n As Integer = _permutace.Length
             Dim x As New ColumnVector(n)

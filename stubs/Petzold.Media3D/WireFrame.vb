@@ -9,8 +9,8 @@ Namespace Petzold.Media3D
     ''' <summary>
     ''' A visual of straight line segments. Each pair of Points is one segment, drawn as a thin
     ''' square prism in the segment's Color. Thickness is the line's width in pixels: while a
-    ''' Viewport3D shows the visual, the prisms are built again whenever its camera or width
-    ''' changes (the visual's coordinates are taken as the scene's). Unseen, a pixel counts as a
+    ''' Viewport3D shows the visual, the prisms are built again whenever its perspective camera
+    ''' moves or its width changes (the visual's coordinates are taken as the scene's). Unseen, a pixel counts as a
     ''' millimetre of the model (the model is in metres).
     ''' </summary>
     Public Class WireFrame
@@ -26,7 +26,6 @@ Namespace Petzold.Media3D
         ' The camera and viewport width the prisms were last built for (width 0: built unseen).
         Private _kameraPozice As Point3D
         Private _kameraSmer As Vector3D
-        Private _kameraPole As Double
         Private _oknoSirka As Double
 
         Public Sub New()
@@ -76,8 +75,11 @@ Namespace Petzold.Media3D
             Next
         End Sub
 
-        ''' <summary>The camera of the viewport that shows this visual, and its width; Nothing when none does.</summary>
-        Private Function Kamera(ByRef sirka As Double) As ProjectionCamera
+        ''' <summary>
+        ''' The perspective camera of the viewport that shows this visual, and its width; Nothing when
+        ''' none does. Bratemex's one camera is a PerspectiveCamera of fixed field of view.
+        ''' </summary>
+        Private Function Kamera(ByRef sirka As Double) As PerspectiveCamera
             Dim o As DependencyObject = Me
             Do While TypeOf o Is Visual3D
                 o = VisualTreeHelper.GetParent(o)
@@ -85,40 +87,31 @@ Namespace Petzold.Media3D
             Dim vp As Viewport3DVisual = TryCast(o, Viewport3DVisual)
             If vp Is Nothing Then Return Nothing
             sirka = vp.Viewport.Width
-            Return TryCast(vp.Camera, ProjectionCamera)
-        End Function
-
-        Private Shared Function Pole(ByVal k As ProjectionCamera) As Double
-            If TypeOf k Is PerspectiveCamera Then Return CType(k, PerspectiveCamera).FieldOfView
-            If TypeOf k Is OrthographicCamera Then Return CType(k, OrthographicCamera).Width
-            Return 0
+            Return TryCast(vp.Camera, PerspectiveCamera)
         End Function
 
         Private Function PohledSeZmenil() As Boolean
             Dim sirka As Double = 0
-            Dim k As ProjectionCamera = Kamera(sirka)
+            Dim k As PerspectiveCamera = Kamera(sirka)
             If k Is Nothing OrElse sirka <= 0 Then Return False
-            Return sirka <> _oknoSirka OrElse k.Position <> _kameraPozice OrElse k.LookDirection <> _kameraSmer OrElse Pole(k) <> _kameraPole
+            Return sirka <> _oknoSirka OrElse k.Position <> _kameraPozice OrElse k.LookDirection <> _kameraSmer
         End Function
 
         ''' <summary>Model units that one pixel covers at point p; a millimetre where no camera shows it.</summary>
-        Private Shared Function NaPixel(ByVal k As ProjectionCamera, ByVal sirka As Double, ByVal p As Point3D) As Double
-            If TypeOf k Is PerspectiveCamera Then
-                Dim per As PerspectiveCamera = CType(k, PerspectiveCamera)
-                Dim smer As Vector3D = per.LookDirection
+        Private Shared Function NaPixel(ByVal k As PerspectiveCamera, ByVal sirka As Double, ByVal p As Point3D) As Double
+            If k IsNot Nothing Then
+                Dim smer As Vector3D = k.LookDirection
                 smer.Normalize()
-                Dim hloubka As Double = Vector3D.DotProduct(p - per.Position, smer)
-                If hloubka > 0 Then Return 2 * hloubka * Math.Tan(per.FieldOfView * Math.PI / 360) / sirka
-            ElseIf TypeOf k Is OrthographicCamera Then
-                Return CType(k, OrthographicCamera).Width / sirka
+                Dim hloubka As Double = Vector3D.DotProduct(p - k.Position, smer)
+                If hloubka > 0 Then Return 2 * hloubka * Math.Tan(k.FieldOfView * Math.PI / 360) / sirka
             End If
             Return 0.001
         End Function
 
         ''' <summary>Builds one mesh of all the segments and sets it as the visual's content.</summary>
-        Protected Sub Rebuild()
+        Private Sub Rebuild()
             Dim sirka As Double = 0
-            Dim k As ProjectionCamera = Kamera(sirka)
+            Dim k As PerspectiveCamera = Kamera(sirka)
             If k Is Nothing OrElse sirka <= 0 Then
                 k = Nothing
                 _oknoSirka = 0
@@ -126,7 +119,6 @@ Namespace Petzold.Media3D
                 _oknoSirka = sirka
                 _kameraPozice = k.Position
                 _kameraSmer = k.LookDirection
-                _kameraPole = Pole(k)
             End If
             Dim mesh As New MeshGeometry3D
             For n As Integer = 0 To _points.Count - 2 Step 2

@@ -4,71 +4,45 @@ Imports Petzold.Media3D
 
 Namespace Blocks3D
 ''' <summary>
-''' Kvadr materialu v 3D modelu (souradnice v metrech, hrany rovnobezne s osami). Je zakladem
-''' Block3DGroup, Boundary3D a MeshBlock3D. Potomky (Children) ma jen to, co se prave zobrazuje:
-''' konstrukce (steny a hrany), barevna mapa obdobi, zakladni a aktualni vypocetni sit.
+''' A box of material in the 3D model (coordinates in metres, edges parallel to the axes). It is
+''' the base of Block3DGroup, Boundary3D and MeshBlock3D. Its Children hold only what is shown:
+''' the construction (faces and edges), a period's colour map, and the basic and actual meshes.
 ''' </summary>
 Public Class Block3D
     Inherits ModelVisual3D
 
-#Region "Geometrie a vlastnosti vrstvy"
+#Region "Geometry and layer properties"
 
-    ''' <summary>Rozsahy indexu bloku ve vypocetnich sitich jednotlivych obdobi (index enObdobi).</summary>
+    ''' <summary>The block's index ranges in each period's grid (indexed by enObdobi).</summary>
     Public iMin(25), iMax(25), jMin(25), jMax(25), kMin(25), kMax(25) As Integer
 
     Public name As String
     Public typVrstvy As enTypVrstvy
-    ''' <summary>Ve kterych smerech lze blok roztahovat (vychozi ve vsech).</summary>
+    ''' <summary>The axes along which the block can be stretched (all by default).</summary>
     Public IsDistensible As New bPseudoVector3D(True, True, True)
-    ''' <summary>Bodovy cinitel prostupu tepla kotvy [W/K].</summary>
+    ''' <summary>Point thermal transmittance of one anchor [W/K].</summary>
     Public bodovyCinitelProstupuTepla As Double
-    ''' <summary>Deklarovana tepelna vodivost lambda0 [W/(mK)].</summary>
+    ''' <summary>Declared thermal conductivity lambda0 [W/(mK)].</summary>
     Public lambda0 As Double
-    ''' <summary>Pocet kotev na m2.</summary>
+    ''' <summary>Anchors per m2.</summary>
     Public pocetKotev_m2 As Integer
-    ''' <summary>Pocet potomku po posledni zmene Children.</summary>
+    ''' <summary>Children.Count after the last change of Children.</summary>
     Public ChildrenCount As Integer
-    ''' <summary>Rezijni blok, do jehoz site blok patri (nastavuje Set_MeshBlockCollections).</summary>
+    ''' <summary>The mesh block whose grid the block belongs to (set by Set_MeshBlockCollections).</summary>
     Public MyMeshBlock As MeshBlock3D
-    ''' <summary>Barva hran a sitoveho modelu.</summary>
+    ''' <summary>Colour of the edges and of the mesh wire frames.</summary>
     Public WireframeColor As Color = Colors.Black
 
-    Private _Min As Point3D
-    Private _Max As Point3D
-    Private _Matter As Matter
-
     Public Property Min As Point3D
-        Get
-            Return _Min
-        End Get
-        Set(value As Point3D)
-            _Min = value
-        End Set
-    End Property
-
     Public Property Max As Point3D
-        Get
-            Return _Max
-        End Get
-        Set(value As Point3D)
-            _Max = value
-        End Set
-    End Property
 
     ''' <summary>
-    ''' Material bloku. Barva se do sten promitne pri RefreshVisualModels (setter se vola i z vlakna vypoctu,
-    ''' proto nesaha na vizualni objekty).
+    ''' The block's material. Its colour reaches the faces at RefreshVisualModels: the calculation
+    ''' thread sets it too, so setting it touches no visuals.
     ''' </summary>
     Public Property Matter As Matter
-        Get
-            Return _Matter
-        End Get
-        Set(value As Matter)
-            _Matter = value
-        End Set
-    End Property
 
-    ''' <summary>Skupina, ve ktere blok lezi.</summary>
+    ''' <summary>The group the block lies in.</summary>
     Public ReadOnly Property MyBlock3DGroup As Block3DGroup
         Get
             Return CType(ParentOfType(Me, GetType(Block3DGroup)), Block3DGroup)
@@ -76,8 +50,8 @@ Public Class Block3D
     End Property
 
     ''' <summary>
-    ''' Otoci blok kolem osy Osa prochazejici bodem Bod o angle stupnu a posune jej o offset.
-    ''' Otoceny kvadr je opet rovnobezny s osami (otaci se po 90°), Min a Max se proto seradi.
+    ''' Rotates the block by angle degrees about the axis Osa through Bod, then moves it by offset.
+    ''' Rotations go in steps of 90°, so the box stays parallel to the axes; Min and Max are sorted.
     ''' </summary>
     Public Sub RotateBlock(Osa As Vector3D, Bod As Point3D, angle As Double, offset As Vector3D)
         Dim m As New Matrix3D
@@ -85,8 +59,8 @@ Public Class Block3D
         m.Translate(offset)
         Dim p1 As Point3D = m.Transform(Min)
         Dim p2 As Point3D = m.Transform(Max)
-        ' Zaokrouhleni na mikrometry odstrani zbytky typu 1E-17 z cos(90°), ktere by v siti vytvorily
-        ' zbytecne tenke bunky.
+        ' Rounding to micrometres removes remainders such as 1E-17 from cos(90°), which would make
+        ' needlessly thin cells in the grid.
         Min = New Point3D(Math.Round(Math.Min(p1.X, p2.X), 6), Math.Round(Math.Min(p1.Y, p2.Y), 6), Math.Round(Math.Min(p1.Z, p2.Z), 6))
         Max = New Point3D(Math.Round(Math.Max(p1.X, p2.X), 6), Math.Round(Math.Max(p1.Y, p2.Y), 6), Math.Round(Math.Max(p1.Z, p2.Z), 6))
     End Sub
@@ -97,20 +71,19 @@ Public Class Block3D
 
 #End Region
 
-#Region "Zobrazeni"
+#Region "Display"
 
     Private _steny As List(Of FaceOfBlock)
     Private _hrany As ModelVisual3D
     Private _zakladniSit As New WireFrame
     Private _aktualniSit As New WireFrame
     Private _mv3dkonstrukce As New ModelVisual3D
-    ''' <summary>Barevne mapy, klicem je obdobi a pohled (viz KlicMapy).</summary>
+    ''' <summary>Colour maps keyed by period and view (see KlicMapy).</summary>
     Private _mapy As New Dictionary(Of String, ModelVisual3D)
 
     Private _ViewMode As enViewMode
     Private _obdobiZobrazeni As enObdobi
     Private _bShowBasicMesh As Boolean
-    Private _bShowActualMesh As Boolean
     Private _Selected As Boolean
 
     Public Property bShowBasicMesh As Boolean
@@ -119,7 +92,7 @@ Public Class Block3D
         End Get
         Set(value As Boolean)
             _bShowBasicMesh = value
-            ' Zakladni sit se sestavi i blokum, ktere MeshBlock3D.CreateMV3dColorMaps neprochazi (okrajove podminky).
+            ' Builds the basic mesh also for blocks that MeshBlock3D.CreateMV3dColorMaps skips (boundary conditions).
             If value AndAlso MyMeshBlock IsNot Nothing AndAlso MyMeshBlock.X(enObdobi.BasicMesh) IsNot Nothing Then
                 CreateMV3dColorMaps(enObdobi.BasicMesh, enViewMode.sit)
             End If
@@ -127,15 +100,8 @@ Public Class Block3D
     End Property
 
     Public Property bShowActualMesh As Boolean
-        Get
-            Return _bShowActualMesh
-        End Get
-        Set(value As Boolean)
-            _bShowActualMesh = value
-        End Set
-    End Property
 
-    ''' <summary>Vybrany blok ma hrany zvyraznene.</summary>
+    ''' <summary>A selected block has its edges highlighted.</summary>
     Public Property Selected As Boolean
         Get
             Return _Selected
@@ -147,7 +113,8 @@ Public Class Block3D
     End Property
 
     ''' <summary>
-    ''' Steny bloku v barve materialu s hranami, a zakladni/aktualni sit, jsou-li zapnuty.
+    ''' The block's faces in the material's colour with its edges, and the basic and actual meshes
+    ''' when switched on.
     ''' </summary>
     Public ReadOnly Property mv3dkonstrukce As ModelVisual3D
         Get
@@ -155,7 +122,7 @@ Public Class Block3D
         End Get
     End Property
 
-    ''' <summary>Pohled bloku pro obdobi: nastavi potomky, ktere se maji zobrazit.</summary>
+    ''' <summary>The block's view for a period: sets the children to be shown.</summary>
     Public Overloads Property ViewMode(obdobi As enObdobi) As enViewMode
         Get
             Return _ViewMode
@@ -173,14 +140,14 @@ Public Class Block3D
                     Me.Children.Add(Sestav(False))
                     If bylaMapa Then Me.Children.Add(mapa)
                 Case Else
-                    ' Okrajove podminky lezi na stenach bloku, proto se zde kresli jen hrany a site.
+                    ' Boundary conditions lie on the block's faces, so only edges and meshes are drawn here.
                     Me.Children.Add(Sestav(False))
             End Select
             ChildrenCount = Me.Children.Count
         End Set
     End Property
 
-    ''' <summary>Pohled pro naposledy zobrazene obdobi.</summary>
+    ''' <summary>The view for the period shown last.</summary>
     Public Overloads Property ViewMode As enViewMode
         Get
             Return _ViewMode
@@ -191,9 +158,9 @@ Public Class Block3D
     End Property
 
     ''' <summary>
-    ''' Obnovi modely bloku. Barevne mapy a aktualni sit (vysledky predchoziho vypoctu) se vzdy zahodi;
-    ''' konstrukce = znovu sestavit steny a hrany z Min, Max a Matter; sit = zahodit i zakladni sit,
-    ''' kterou znovu vytvori CreateMV3dColorMaps(BasicMesh, sit).
+    ''' Refreshes the block's models. Colour maps and the actual mesh (results of the previous
+    ''' calculation) are always dropped; konstrukce rebuilds faces and edges from Min, Max and Matter;
+    ''' sit drops the basic mesh too, which CreateMV3dColorMaps(BasicMesh, sit) builds again.
     ''' </summary>
     Public Sub RefreshVisualModels(konstrukce As Boolean, sit As Boolean)
         For Each mapa In _mapy.Values
@@ -209,15 +176,16 @@ Public Class Block3D
     End Sub
 
     ''' <summary>
-    ''' Vytvori z uzlu site obdobi model bloku: pro pohled sit dratovy model site (pro BasicMesh
-    ''' zakladni sit, jinak aktualni), pro heatmap, moistmap a RhMap barevnou mapu na stenach bloku
-    ''' z barev uzlu (mapcolors, pripravi MeshBlock3D.PrepareHeatMapColour).
+    ''' Builds the block's model from the period's grid nodes: for the sit view a wire frame of the
+    ''' grid (the basic mesh for BasicMesh, the actual one otherwise); for heatmap, moistmap and RhMap
+    ''' a colour map on the block's faces from the nodes' colours (mapcolors, prepared by
+    ''' MeshBlock3D.PrepareHeatMapColour).
     ''' </summary>
     Public Sub CreateMV3dColorMaps(obdobi As enObdobi, ViewMode1 As enViewMode)
         Dim mb As MeshBlock3D = MyMeshBlock
         If ViewMode1 = enViewMode.sit Then
             Dim body As New Point3DCollection
-            ' Na kazde stene cary site v obou smerech.
+            ' Grid lines in both directions on every face.
             For i = iMin(obdobi) To iMax(obdobi)
                 Dim x As Double = mb.X(obdobi)(i)
                 For Each y In New Double() {Min.Y, Max.Y}
@@ -253,7 +221,7 @@ Public Class Block3D
 
         Dim mesh As New MeshGeometry3D
         Dim u = mb.uzly(obdobi)
-        ' Dve steny kolme na kazdou osu; (a, b) jsou indexy uzlu ve stene.
+        ' Two faces normal to each axis; (a, b) are the node indexes within the face.
         For Each i In New Integer() {iMin(obdobi), iMax(obdobi)}
             PridejStenu(mesh, jMin(obdobi), jMax(obdobi), kMin(obdobi), kMax(obdobi), Function(a, b) u(i, a, b), ViewMode1)
         Next
@@ -272,8 +240,8 @@ Public Class Block3D
     End Sub
 
     ''' <summary>
-    ''' Prida do mesh stenu z uzlu (a, b), a = aOd..aDo, b = bOd..bDo; texturova souradnice uzlu je
-    ''' poloha jeho barvy v texture pohledu.
+    ''' Adds to mesh a face of nodes (a, b), a = aOd..aDo, b = bOd..bDo; a node's texture coordinate
+    ''' is the position of its colour in the view's texture.
     ''' </summary>
     Private Shared Sub PridejStenu(mesh As MeshGeometry3D, aOd As Integer, aDo As Integer, bOd As Integer, bDo As Integer, uzel As Func(Of Integer, Integer, Uzel3D), pohled As enViewMode)
         Dim prvni As Integer = mesh.Positions.Count
@@ -299,16 +267,16 @@ Public Class Block3D
         Return obdobi.ToString & "_" & pohled.ToString
     End Function
 
-    ''' <summary>Kontejner modelu: steny (jsou-li pozadovany), hrany a zapnute site.</summary>
+    ''' <summary>The model container: faces (when asked for), edges and the meshes switched on.</summary>
     Private Function Sestav(steny As Boolean) As ModelVisual3D
         If _steny Is Nothing Then VytvorSteny()
         If _hrany Is Nothing Then VytvorHrany()
-        ' Model muze mit jen jednoho rodice, proto se kontejner nejprve odpoji a vyprazdni.
+        ' A visual can have only one parent, so the container is first detached and emptied.
         Dim rodic = TryCast(VisualTreeHelper.GetParent(_mv3dkonstrukce), ModelVisual3D)
         If rodic IsNot Nothing Then rodic.Children.Remove(_mv3dkonstrukce)
         _mv3dkonstrukce.Children.Clear()
-        ' Steny jsou primo v kontejneru: mezi stenou a blokem je tak jen jeden ModelVisual3D, ktery
-        ' vyber mysi (OutputWindow) preskakuje.
+        ' The faces sit directly in the container, so only one ModelVisual3D lies between a face and
+        ' the block, which mouse selection (OutputWindow) skips.
         If steny Then
             For Each stena In _steny
                 _mv3dkonstrukce.Children.Add(stena)
@@ -320,9 +288,9 @@ Public Class Block3D
         Return _mv3dkonstrukce
     End Function
 
-    ''' <summary>Sest sten kvadru v barve materialu.</summary>
+    ''' <summary>The box's six faces in the material's colour.</summary>
     Private Sub VytvorSteny()
-        ' Nove steny nahradi stare i v zobrazenem kontejneru.
+        ' The new faces replace the old ones in a shown container too.
         Dim zobrazeno As Boolean = _steny IsNot Nothing AndAlso _mv3dkonstrukce.Children.Contains(_steny(0))
         If _steny IsNot Nothing Then
             For Each stena In _steny
@@ -344,7 +312,7 @@ Public Class Block3D
         End If
     End Sub
 
-    ''' <summary>Dvanact hran kvadru jako WireLine (lze je vybrat mysi jako osu otaceni).</summary>
+    ''' <summary>The box's twelve edges as WireLines (the mouse can pick them as rotation axes).</summary>
     Private Sub VytvorHrany()
         If _hrany Is Nothing Then _hrany = New ModelVisual3D
         _hrany.Children.Clear()

@@ -88,7 +88,7 @@ Public Class Block3DGroup
     Public Property collOfBlock3D As New Collection
     Public Property collOfBoundary3D As New Collection
     ''' <summary>
-    ''' Bloky vzduchovych mezer s automaticky pocitanou lambdou (plni Set_MeshBlockCollections).
+    ''' Air gap blocks whose lambda is calculated (filled by Set_MeshBlockCollections).
     ''' </summary>
     Public Property collOfVzduchMezer As New Collection
 

@@ -1,9 +1,10 @@
 Namespace Blocks3D
 
     ''' <summary>
-    ''' Obdobi vypoctu. Hodnota je zaroven indexem do poli site (X, uzly, iMin, ...), ktera maji 26 prvku (0-25):
-    ''' 0 navrhove podminky, 1-12 mesice dle EN ISO 13788, 13 vypocet U (nasleduje po prosinci),
-    ''' 14-23 obdobi dle CSN 73 0540, 24 zakladni sit, 25 zahustena sit pro vedeni tepla.
+    ''' Calculation periods. The value is also the index into the grid arrays (X, uzly, iMin, ...),
+    ''' which have 26 entries (0-25): 0 design conditions, 1-12 the months of EN ISO 13788, 13 the
+    ''' U calculation (after December), 14-23 the periods of CSN 73 0540, 24 the basic mesh, 25 the
+    ''' mesh refined for heat conduction.
     ''' </summary>
     Public Enum enObdobi
         Navrhove = 0
@@ -34,7 +35,7 @@ Namespace Blocks3D
         HeatMesh = 25
         mesic1 = January
         mesic12 = December
-        ''' <summary>Posledni obdobi s okrajovymi podminkami (ukladani a cteni uloh).</summary>
+        ''' <summary>The last period with boundary conditions (saving and reading tasks).</summary>
         posledniObdobi = obdobi10
     End Enum
 
@@ -51,7 +52,7 @@ Namespace Blocks3D
         x
         y
         z
-        ''' <summary>Zadna osa (okrajova podminka neni rovinna).</summary>
+        ''' <summary>No axis (the boundary condition is not flat).</summary>
         zastupny_prvek
     End Enum
 
@@ -96,7 +97,8 @@ Namespace Blocks3D
     End Enum
 
     ''' <summary>
-    ''' Index potomka MeshBlock3D: Children(0) drzi skupiny bloku, Children(1) skupiny okrajovych podminek.
+    ''' Index of a MeshBlock3D child: Children(0) holds the block groups, Children(1) the boundary
+    ''' condition groups.
     ''' </summary>
     Public Enum enChild
         BoundaryGroups = 1

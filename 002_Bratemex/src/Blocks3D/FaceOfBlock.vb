@@ -3,16 +3,16 @@ Imports System.Windows.Media.Media3D
 
 Namespace Blocks3D
 ''' <summary>
-''' Obdelnikova stena bloku kolma na jednu osu (Min a Max se v ni shoduji). Lze ji vybrat mysi;
-''' jeji plocha a normala slouzi k pridani okrajove podminky nebo noveho bloku.
-''' Geometrie je v potomkovi, aby hit test nasel stenu jako rodice zasazeneho modelu.
+''' A rectangular face of a block, normal to one axis (Min and Max agree on it). The mouse can
+''' select it; its area and normal serve to add a boundary condition or a new block.
+''' The geometry is in a child, so a hit test finds the face as the parent of the model hit.
 ''' </summary>
 Public Class FaceOfBlock
     Inherits ModelVisual3D
 
     Public Property Min As Point3D
     Public Property Max As Point3D
-    ''' <summary>Vnejsi normala steny.</summary>
+    ''' <summary>The face's outward normal.</summary>
     Public Property Normal As Vector3D
 
     Private _barva As Color
@@ -25,7 +25,7 @@ Public Class FaceOfBlock
         Normal = _normal
         _barva = barva
         Dim mesh As New MeshGeometry3D
-        ' Rohy obdelniku v poradi kolem steny; osa normaly ma v Min i Max stejnou souradnici.
+        ' The rectangle's corners in order around the face; Min and Max share the normal's coordinate.
         If _normal.X <> 0 Then
             mesh.Positions = New Point3DCollection From {Min, New Point3D(Min.X, Max.Y, Min.Z), Max, New Point3D(Min.X, Min.Y, Max.Z)}
         ElseIf _normal.Y <> 0 Then
@@ -40,12 +40,12 @@ Public Class FaceOfBlock
         Me.Children.Add(_model)
     End Sub
 
-    ''' <summary>Otoceni steny otoci blok, jehoz je stenou.</summary>
+    ''' <summary>Rotating a face rotates its block.</summary>
     Public Sub Rotate(Osa As Vector3D, Bod As Point3D, angle As Double, offset As Vector3D)
         CType(CommonFunctions.ParentOfType(Me, GetType(Block3D)), Block3D).Rotate(Osa, Bod, angle, offset)
     End Sub
 
-    ''' <summary>Vybrana stena se zobrazi cervene.</summary>
+    ''' <summary>A selected face is shown red.</summary>
     Public Property Selected As Boolean
         Get
             Return _Selected
@@ -59,7 +59,7 @@ Public Class FaceOfBlock
     Private Sub NastavMaterial()
         Dim material As New DiffuseMaterial(New SolidColorBrush(If(_Selected, Color.FromArgb(_barva.A, 255, 0, 0), _barva)))
         Dim geometrie = CType(_model.Content, GeometryModel3D)
-        ' Steny se kresli z obou stran, aby byly videt i pri pruhlednych blocich.
+        ' Faces are drawn on both sides so that they show through transparent blocks too.
         geometrie.Material = material
         geometrie.BackMaterial = material
     End Sub

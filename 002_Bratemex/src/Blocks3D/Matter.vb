@@ -1,11 +1,11 @@
 ''' <summary>
-''' Materialove vlastnosti bloku: lambda [W/(mK)], mju [-], hustota [kg/m3], cp [J/(kgK)],
-''' R [m2K/W] a Sd [m] folii a nateru, emisivity povrchu vzduchove mezery a barva v 3D zobrazeni.
+''' A block's material: lambda [W/(mK)], mju [-], hustota [kg/m3], cp [J/(kgK)], R [m2K/W] and
+''' Sd [m] of foils and coatings, the emissivities of an air gap's surfaces, and the 3D colour.
 ''' </summary>
 <Serializable()> _
 Public Structure Matter
     Public Name As String
-    ''' <summary>ID materialu z databaze; "Folie..." pro folie a natery, nazev enTypVrstvy pro vzduchove mezery.</summary>
+    ''' <summary>The material's database ID; "Folie..." for foils and coatings, an enTypVrstvy name for air gaps.</summary>
     Public ID As String
     Public lambda As Double
     Public mju As Double
@@ -18,8 +18,8 @@ Public Structure Matter
     Public color As System.Windows.Media.Color
 
     ''' <summary>
-    ''' Argument se nepouziva (Structure nemuze mit vlastni konstruktor bez parametru).
-    ''' Nastavi obvyklou emisivitu stavebnich povrchu 0.9, kterou databaze nedodava.
+    ''' The argument is ignored (a Structure cannot have its own parameterless constructor). Sets the
+    ''' usual emissivity of building surfaces, 0.9, which the database does not supply.
     ''' </summary>
     Public Sub New(ByVal blbost As Object)
         emisivity1 = 0.9

@@ -7,9 +7,10 @@ Partial Public Class MeshBlock3D
     Implements IDisposable
 
     ''' <summary>
-    ''' Pro kazdy uzel a osu nastavi tepelnou vodivost vazby k dalsimu uzlu z az ctyr okolnich bunek
-    ''' (stejne jako CalculateBulkVapourConductivity), z ni tepelny odpor R vazby a plochu S jejiho
-    ''' prurezu v bunkach s materialem (ctvrtiny sten bunek).
+    ''' Sets, for each node and axis, the thermal conductance of the link to the next node from up
+    ''' to four surrounding cells (as CalculateBulkVapourConductivity does), from it the link's
+    ''' thermal resistance R, and the area S of its cross-section through material (quarters of
+    ''' the cells' faces).
     ''' </summary>
     Public Sub CalculateBulkHeatConductivity()
 
@@ -19,9 +20,9 @@ Partial Public Class MeshBlock3D
             For j = jMin(obdobi) To jMax(obdobi)
                 For k = kMin(obdobi) To kMax(obdobi)
                     Dim uzel As Uzel3D = uzly(obdobi)(i, j, k)
-                    Dim area As Double = 0, areaS As Double = 0
+                    Dim area, areaS As Double
 
-                    ' Posledni uzel na ose nema vazbu, jeho vodivost i plocha zustanou 0.
+                    ' The last node along an axis has no link; its conductance and area stay 0.
                     uzel.HeatConductivity.x = 0.0
                     area = 0.0 : areaS = 0.0
                     If i < iMax(obdobi) Then
@@ -30,7 +31,7 @@ Partial Public Class MeshBlock3D
                         If k > kMin(obdobi) AndAlso j < jMax(obdobi) Then PridejBunku(uzel.HeatConductivity.x, area, areaS, uzly(obdobi)(i, j, k - 1), dY(obdobi)(j) * dZ(obdobi)(k - 1))
                         If j > jMin(obdobi) AndAlso k > kMin(obdobi) Then PridejBunku(uzel.HeatConductivity.x, area, areaS, uzly(obdobi)(i, j - 1, k - 1), dY(obdobi)(j - 1) * dZ(obdobi)(k - 1))
                         uzel.HeatConductivity.x /= 4 * dX(obdobi)(i)
-                        ' Pro jeden material ve vsech bunkach R = dX / lambda.
+                        ' With one material in all four cells R = dX / lambda.
                         uzel.R.x = area / (4 * uzel.HeatConductivity.x)
                     End If
                     Dim Sx As Double = areaS / 4
@@ -67,7 +68,7 @@ Partial Public Class MeshBlock3D
 
     End Sub
 
-    ''' <summary>Pricte bunku (jejiho vlastnika) o plose steny plocha k vodivosti a plocham vazby.</summary>
+    ''' <summary>Adds a cell (given by its owner node) with face area plocha to the link's conductance and areas.</summary>
     Private Shared Sub PridejBunku(ByRef vodivost As Double, ByRef area As Double, ByRef areaS As Double, ByRef bunka As Uzel3D, ByVal plocha As Double)
         vodivost += bunka.Matter.lambda * plocha
         area += plocha
@@ -75,10 +76,11 @@ Partial Public Class MeshBlock3D
     End Sub
 
     ''' <summary>
-    ''' Pro kazdy uzel a osu urci plochu SBoundary steny uzlu kolme na osu (ctvrtiny sten okolnich
-    ''' bunek); u uzlu s okrajovou podminkou na teto ose jen ty steny, ktere na okrajove plose lezi
-    ''' (IshsDefinition jejich vlastnika). Z ni tepelnou vodivost k okrajove podmince hs * SBoundary
-    ''' a odpor pri prestupu tepla R = 1 / hs pro obdobi obdobi.
+    ''' Sets, for each node and axis, the area SBoundary of the node's face normal to the axis
+    ''' (quarters of the surrounding cells' faces); for a node with a boundary condition on that
+    ''' axis, only the faces lying on the boundary surface (IshsDefinition of their owner). From it
+    ''' the conductance to the boundary condition hs * SBoundary and the surface resistance
+    ''' R = 1 / hs for the period obdobi.
     ''' </summary>
     Public Sub CalculateBoundaryHeatConductivity()
 
@@ -110,9 +112,9 @@ Partial Public Class MeshBlock3D
     End Sub
 
     ''' <summary>
-    ''' Plocha steny uzlu (i, j, k) kolme na osu: ctvrtiny sten bunek v teto rovine, ktere vlastni
-    ''' uzly (a|a-1, b|b-1) v obou smerech roviny. Ma-li uzel na teto ose okrajovou podminku,
-    ''' pocitaji se jen steny lezici na okrajove plose.
+    ''' Area of the face of node (i, j, k) normal to the axis: quarters of the faces, in this plane,
+    ''' of the cells owned by nodes (a|a-1, b|b-1) in both directions of the plane. When the node
+    ''' has a boundary condition on this axis, only the faces lying on the boundary surface count.
     ''' </summary>
     Private Function PlochaSteny(ByVal osa As enAxes, ByVal i As Integer, ByVal j As Integer, ByVal k As Integer) As Double
         Dim plocha As Double = 0
@@ -125,7 +127,7 @@ Partial Public Class MeshBlock3D
                     Case enAxes.x
                         a = j + da : aMax = jMax(obdobi) : roztecA = dY(obdobi)
                         b = k + db : bMax = kMax(obdobi) : roztecB = dZ(obdobi)
-                        ' Bunka musi lezet v siti: vlastnik ma index od Min do Max - 1.
+                        ' The cell must lie in the grid: its owner's index runs from Min to Max - 1.
                         If a < jMin(obdobi) OrElse a >= aMax OrElse b < kMin(obdobi) OrElse b >= bMax Then Continue For
                         okraj = uzly(obdobi)(i, j, k).Boundary.x : okrajVlastnika = uzly(obdobi)(i, a, b).Boundary.x
                     Case enAxes.y
@@ -147,8 +149,9 @@ Partial Public Class MeshBlock3D
     End Function
 
     ''' <summary>
-    ''' Difuzni vodivost k okrajovym podminkam: vodivost podminky obdobi (delta0 / Sd) krat plocha
-    ''' SBoundary (urcena v CalculateBoundaryHeatConductivity) a Sd podminky.
+    ''' Vapour conductance to the boundary conditions: the condition's conductance in the period
+    ''' (delta0 / Sd) times the area SBoundary (set by CalculateBoundaryHeatConductivity), and the
+    ''' condition's Sd.
     ''' </summary>
     Public Sub CalculateBoundaryVapourConductivity()
 
@@ -178,8 +181,8 @@ Partial Public Class MeshBlock3D
     End Sub
 
     ''' <summary>
-    ''' Barva stupnice mapy pro pomernou hodnotu k (0 az 1). Je to stupnice textur TextureMapping,
-    ''' aby GetMappingPosition nasel barvu uzlu v texture mapy.
+    ''' The map scale's colour for a relative value k (0 to 1). It is TextureMapping's texture
+    ''' scale, so that GetMappingPosition finds a node's colour in the map's texture.
     ''' </summary>
     Public Shared Function PseudoColor(ByVal k As Double, ByVal _viewmode As enViewMode) As Color
         Return TextureMapping.PseudoColor(k, _viewmode)

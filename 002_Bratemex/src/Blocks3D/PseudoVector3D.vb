@@ -1,5 +1,5 @@
 ''' <summary>
-''' Trojice hodnot po osach x, y, z (napr. plochy okrajovych podminek kolmych k osam).
+''' Three values along x, y and z (e.g. the areas of boundary conditions normal to the axes).
 ''' </summary>
 <Serializable()> _
 Public Structure PseudoVector3D
@@ -19,8 +19,8 @@ Public Structure PseudoVector3D
 End Structure
 
 ''' <summary>
-''' Trojice priznaku po osach x, y, z (napr. ve kterych smerech lze blok roztahovat).
-''' Length je pocet os s priznakem True.
+''' Three flags along x, y and z (e.g. the axes along which a block can be stretched).
+''' Length is the number of axes flagged True.
 ''' </summary>
 <Serializable()> _
 Public Structure bPseudoVector3D
@@ -33,7 +33,7 @@ Public Structure bPseudoVector3D
     End Sub
 
     ''' <summary>
-    ''' Cte zapis z ToString, napr. "[1 0 1]".
+    ''' Reads the form ToString writes, e.g. "[1 0 1]".
     ''' </summary>
     Public Sub New(ByVal s As String)
         Dim p() As String = s.Trim("["c, "]"c, " "c).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)

@@ -3,8 +3,8 @@ Imports System.Windows.Media.Media3D
 Namespace Blocks3D
 
     ''' <summary>
-    ''' Hodnoty vazeb uzlu ve smerech x, y, z (vazba k sousednimu uzlu s vyssim indexem)
-    ''' a v Boundary vazba k okrajove podmince kolme na danou osu.
+    ''' Values of a node's links along x, y and z (the link to the neighbour with the higher index),
+    ''' and in Boundary the link to the boundary condition normal to each axis.
     ''' </summary>
     <Serializable()> _
     Public Structure HodnotyVeSmerech
@@ -15,7 +15,7 @@ Namespace Blocks3D
     End Structure
 
     ''' <summary>
-    ''' Okrajove podminky uzlu pro plochy kolme k osam x, y, z.
+    ''' A node's boundary conditions on the faces normal to x, y and z.
     ''' </summary>
     <Serializable()> _
     Public Structure OkrajovePodminkyUzlu
@@ -25,64 +25,64 @@ Namespace Blocks3D
     End Structure
 
     ''' <summary>
-    ''' Uzel vypocetni site. Uzel (i, j, k) vlastni bunku mezi uzly i..i+1, j..j+1, k..k+1:
-    ''' Matter je material teto bunky, vodivosti x, y, z patri vazbam k uzlum i+1, j+1, k+1.
-    ''' Je to hodnota: sit obdobi zkopirovana i s vlhkosti (CopyMeshFromObdobiToObdobi) ma vlastni
-    ''' teploty, tlaky a vlhkosti, takze vysledky drivejsich obdobi zustanou.
+    ''' A grid node. Node (i, j, k) owns the cell between nodes i..i+1, j..j+1, k..k+1: Matter is
+    ''' that cell's material, and the x, y, z conductivities belong to the links to nodes i+1, j+1,
+    ''' k+1. It is a value: a period's grid copied with its moisture (CopyMeshFromObdobiToObdobi)
+    ''' has its own temperatures, pressures and moisture, so earlier periods' results stay.
     ''' </summary>
     <Serializable()> _
     Public Structure Uzel3D
 
-        ''' <summary>Souradnice uzlu [m].</summary>
+        ''' <summary>Node position [m].</summary>
         Public point As Point3D
-        ''' <summary>Teplota [°C].</summary>
+        ''' <summary>Temperature [°C].</summary>
         Public temperature As Double
-        ''' <summary>Parcialni tlak vodni pary [Pa].</summary>
+        ''' <summary>Partial pressure of water vapour [Pa].</summary>
         Public pressure As Double
-        ''' <summary>Zkondenzovana vlhkost v kontrolnim objemu uzlu [kg].</summary>
+        ''' <summary>Condensed moisture in the node's control volume [kg].</summary>
         Public moist As Double
-        ''' <summary>Material bunky, kterou uzel vlastni (Name je Nothing mimo bloky).</summary>
+        ''' <summary>Material of the cell the node owns (Name is Nothing outside blocks).</summary>
         Public Matter As Matter
 
-        ''' <summary>Tepelne vodivosti vazeb [W/K], v Boundary k okrajovym podminkam.</summary>
+        ''' <summary>Thermal conductances of the links [W/K]; in Boundary, to the boundary conditions.</summary>
         Public HeatConductivity As HodnotyVeSmerech
-        ''' <summary>Difuzni vodivosti vazeb [kg/(s.Pa)], v Boundary k okrajovym podminkam.</summary>
+        ''' <summary>Vapour conductances of the links [kg/(s.Pa)]; in Boundary, to the boundary conditions.</summary>
         Public VapourConductivity As HodnotyVeSmerech
-        ''' <summary>Tepelne odpory vazeb [m2K/W], v Boundary odpory pri prestupu tepla Rs.</summary>
+        ''' <summary>Thermal resistances of the links [m2K/W]; in Boundary, the surface resistances Rs.</summary>
         Public R As HodnotyVeSmerech
-        ''' <summary>Ekvivalentni difuzni tloustky vazeb [m], v Boundary Sd okrajovych podminek.</summary>
+        ''' <summary>Equivalent air layer thicknesses of the links [m]; in Boundary, the conditions' Sd.</summary>
         Public Sd As HodnotyVeSmerech
 
-        ''' <summary>Okrajove podminky uzlu pro plochy kolme k osam.</summary>
+        ''' <summary>The node's boundary conditions on the faces normal to the axes.</summary>
         Public Boundary As OkrajovePodminkyUzlu
-        ''' <summary>Plochy prurezu vazeb s materialem [m2] (ctvrtiny sten prilehlych bunek).</summary>
+        ''' <summary>Cross-section areas of the links through material [m2] (quarters of the adjacent cells' faces).</summary>
         Public S As Vector3D
-        ''' <summary>Plochy okrajovych podminek prislusne uzlu [m2].</summary>
+        ''' <summary>The node's areas of boundary condition [m2].</summary>
         Public SBoundary As Vector3D
 
-        ''' <summary>Difuzni vodivost vzduchu delta0 [kg/(m.s.Pa)].</summary>
+        ''' <summary>Vapour permeability of air delta0 [kg/(m.s.Pa)].</summary>
         Public delta As Double
 
-        ''' <summary>Gradient teploty [K/m].</summary>
+        ''' <summary>Temperature gradient [K/m].</summary>
         Public gradientT As Vector3D
-        ''' <summary>Druhe derivace teploty podle os [K/m2].</summary>
+        ''' <summary>Second derivatives of temperature along the axes [K/m2].</summary>
         Public druhaDerivaceTeploty As PseudoVector3D
 
-        ''' <summary>Tok vodni pary vazbou ve smeru osy [kg/s] (index enAxes).</summary>
+        ''' <summary>Vapour flow through the link along each axis [kg/s] (indexed by enAxes).</summary>
         Public vapourFlow() As Double
-        ''' <summary>Zmeny toku tepla a vodni pary mezi stranami uzlu po osach (index enAxes) a tytez zmeny vazene roztecemi uzlu.</summary>
+        ''' <summary>Changes of heat and vapour flow across the node along each axis (indexed by enAxes), and the same weighted by node spacing.</summary>
         Public zmenaHeatFlow() As Double
         Public zmenaVapourFlow() As Double
         Public RelativniZmenaHeatFlow() As Double
         Public RelativniZmenaVapourFlow() As Double
 
-        ''' <summary>Barvy uzlu v barevnych mapach, klicem je nazev enViewMode.</summary>
+        ''' <summary>The node's colours in the colour maps, keyed by enViewMode name.</summary>
         Public mapcolors As Collection
 
-        ''' <summary>Spolecna prazdna okrajova podminka uzlu bez okraje (pole OkrajovaPodminka je jen cteno).</summary>
+        ''' <summary>The empty boundary condition shared by nodes off the boundary (its OkrajovaPodminka array is only read).</summary>
         Private Shared _bezOkrajovePodminky As BoundaryConditionDefinition
 
-        ''' <param name="pocetObdobi">Pocet obdobi, pro ktera se zaklada prazdna okrajova podminka.</param>
+        ''' <param name="pocetObdobi">Passed to the BoundaryConditionDefinition constructor, which ignores it.</param>
         Public Sub New(ByVal x As Double, ByVal y As Double, ByVal z As Double, ByVal pocetObdobi As Integer)
             point = New Point3D(x, y, z)
             delta = 0.0000000002
@@ -95,7 +95,8 @@ Namespace Blocks3D
         End Sub
 
         ''' <summary>
-        ''' Difuzni vodivost materialu bunky delta0 / mju [kg/(m.s.Pa)]; bunka bez materialu (mju 0) nevede.
+        ''' Vapour permeability of the cell's material delta0 / mju [kg/(m.s.Pa)]; a cell without
+        ''' material (mju 0) conducts nothing. The period is not used.
         ''' </summary>
         Public Function vapourVodivost(ByVal obdobi As enObdobi) As Double
             If Matter.mju <= 0 Then Return 0

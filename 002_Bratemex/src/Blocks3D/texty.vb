@@ -4,24 +4,24 @@ Imports System.Windows.Media
 Imports System.Windows.Media.Media3D
 
 ''' <summary>
-''' Popisek v 3D scene: text na obdelniku v rovine xy s levym dolnim rohem v poloze. Hit test jej
-''' preskakuje (CommonFunctions.MyHitTestFilter).
+''' A label in the 3D scene: text on a rectangle in the xy plane, its lower left corner at poloha.
+''' Hit tests skip it (CommonFunctions.MyHitTestFilter).
 ''' </summary>
 Public Class texty
     Inherits ModelVisual3D
 
-    ''' <param name="text">Zobrazeny text.</param>
-    ''' <param name="poloha">Levy dolni roh popisku [m].</param>
-    ''' <param name="vyska">Vyska pisma [m].</param>
-    ''' <param name="barva">Barva pisma.</param>
+    ''' <param name="text">The text shown.</param>
+    ''' <param name="poloha">The label's lower left corner [m].</param>
+    ''' <param name="vyska">Height of the lettering [m].</param>
+    ''' <param name="barva">Colour of the lettering.</param>
     Public Sub New(ByVal text As String, ByVal poloha As Point3D, ByVal vyska As Double, ByVal barva As Color)
         Dim tb As New TextBlock
         tb.Text = text
         tb.Foreground = New SolidColorBrush(barva)
         tb.FontFamily = New FontFamily("Arial")
-        ' Sirka obdelniku podle pomeru stran textu vysazeneho v bezne velikosti.
+        ' The rectangle's width follows the aspect ratio of the text set at its usual size.
         tb.Measure(New Size(Double.PositiveInfinity, Double.PositiveInfinity))
-        ' Text mimo vizualni strom se vykresli (a VisualBrush jej ukaze) az po Arrange.
+        ' Text outside the visual tree is rendered (and shown by the VisualBrush) only after Arrange.
         tb.Arrange(New Rect(tb.DesiredSize))
         Dim sirka As Double = vyska * tb.DesiredSize.Width / Math.Max(tb.DesiredSize.Height, 1)
         Dim mesh As New MeshGeometry3D
