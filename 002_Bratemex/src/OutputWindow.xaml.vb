@@ -431,7 +431,6 @@ Partial Public Class OutputWindow
             '.........  vymazání pomocných ukazatelů ....................
             mesBl1 = CType(Nothing, MeshBlock3D)
         End If
-
     End Sub
 
     ''' <summary>

@@ -141,19 +141,19 @@ Class frmAdd3DBlock
     ''' </summary>
     Private Function ValidateInput() As Boolean
 
-        If System.Math.Abs(+txtThicknessX.Text) < 0.1 AndAlso txtThicknessX.Enabled Then
+        If System.Math.Abs(CDbl(txtThicknessX.Text)) < 0.1 AndAlso txtThicknessX.Enabled Then
             mboxEx(My.Resources.str_Minimalni_rozmer_bloku_je_mm)
             txtThicknessX.Select()
             Return False
         End If
 
-        If System.Math.Abs(+txtHeightY.Text) < 0.1 AndAlso txtHeightY.Enabled Then
+        If System.Math.Abs(CDbl(txtHeightY.Text)) < 0.1 AndAlso txtHeightY.Enabled Then
             mboxEx(My.Resources.str_Minimalni_rozmer_bloku_je_mm)
             txtHeightY.Select()
             Return False
         End If
 
-        If System.Math.Abs(+txtWidthZ.Text) < 0.1 AndAlso txtWidthZ.Enabled Then
+        If System.Math.Abs(CDbl(txtWidthZ.Text)) < 0.1 AndAlso txtWidthZ.Enabled Then
             mboxEx(My.Resources.str_Minimalni_rozmer_bloku_je_mm)
             txtWidthZ.Select()
             Return False

@@ -11,16 +11,16 @@ Partial Public Class frmInput
         VypisPoliDrawCharts()
     End Sub
 
-    ''' <summary>vypočtená období v pořadí položek cbVypisObdobi</summary>
+    ''' <summary>The calculated periods in the order of the cbVypisObdobi items.</summary>
     Private vypisObdobi As New List(Of enObdobi)
 
-    ''' <summary>True, dokud kód plní kombo boxy výpisu; jejich handlery pak nic nekreslí</summary>
+    ''' <summary>True while code fills the listing combo boxes; their handlers then draw nothing.</summary>
     Private bPlnimVypis As Boolean
 
     ''' <summary>
-    ''' Naplní cbVypisObdobi vypočtenými obdobími ve stejném pořadí, v jakém se počítala (U,
-    ''' návrhové, měsíce 13788 od prvního do posledního, období 730540), a nabídne osy x, y, z.
-    ''' Vybere období zobrazené ve 3D okně, jinak první.
+    ''' Fills cbVypisObdobi with the calculated periods in the order they were calculated (U,
+    ''' design, the 13788 months from the first to the last, the 730540 periods) and offers the
+    ''' axes x, y, z. Selects the period shown in the 3D window, otherwise the first.
     ''' </summary>
     Private Sub NaplnitVypisObdobi()
         bPlnimVypis = True
@@ -49,7 +49,7 @@ Partial Public Class frmInput
         Next
 
         If cbVypisVeSmeru.Items.Count = 0 Then cbVypisVeSmeru.Items.AddRange({"x", "y", "z"})
-        ' Výchozí osa je směr tloušťky: u stěny x, jinak y.
+        ' The default axis is the thickness direction: x for a wall, y otherwise.
         If cbVypisVeSmeru.SelectedIndex < 0 Then cbVypisVeSmeru.SelectedIndex = If(OutputWindow1.MeshBlock1.typKce = enTypKonstrukce.wall, 0, 1)
 
         If vypisObdobi.Count > 0 Then
@@ -60,7 +60,8 @@ Partial Public Class frmInput
     End Sub
 
     ''' <summary>
-    ''' Naplní kombo boxy souřadnicemi uzlů sítě daného období v mm a vybere prostřední uzel.
+    ''' Fills the combo boxes with the mesh node coordinates of the period in mm and selects the
+    ''' middle node.
     ''' </summary>
     Private Sub NaplnitVypisSouradnice(obd As enObdobi)
         Dim bPlnil As Boolean = bPlnimVypis
@@ -80,11 +81,12 @@ Partial Public Class frmInput
     End Sub
 
     ''' <summary>
-    ''' Vypíše uzly sítě zvoleného období podél zvolené osy (ostatní dvě souřadnice dávají kombo
-    ''' boxy) do txtVypisPoli jako CSV se středníky a nakreslí teplotu a tlaky vodní páry podle
-    ''' tepelného odporu (ChartTeplotavsR) a podle ekvivalentní difuzní tloušťky (ChartTeplotavsSd)
-    ''' a relativní vlhkost podle souřadnice (ChartRhvsX). R a Sd se sčítají od prvního uzlu: úsek
-    ''' mezi dvěma uzly patří buňce dolního uzlu, tedy dx / lambda a dx * mju jeho materiálu.
+    ''' Lists the mesh nodes of the chosen period along the chosen axis (the combo boxes give the
+    ''' other two coordinates) into txtVypisPoli as semicolon CSV, and charts the temperature and
+    ''' the vapour pressures against thermal resistance (ChartTeplotavsR) and against equivalent
+    ''' diffusion thickness (ChartTeplotavsSd), and relative humidity against the coordinate
+    ''' (ChartRhvsX). R and Sd add up from the first node: the stretch between two nodes belongs to
+    ''' the cell of the lower node, so it adds dx / lambda and dx * mju of that cell's material.
     ''' </summary>
     Private Sub VypisPoliDrawCharts()
         If cbVypisObdobi.SelectedIndex < 0 Then
@@ -92,7 +94,7 @@ Partial Public Class frmInput
             Exit Sub
         End If
         Dim obd As enObdobi = vypisObdobi(cbVypisObdobi.SelectedIndex)
-        ' Nový výpočet kombo boxy souřadnic vyprázdní (bUlohaJeVypoctena).
+        ' A new calculation empties the coordinate combo boxes (bUlohaJeVypoctena).
         If cbVypisXValue.Items.Count = 0 Then NaplnitVypisSouradnice(obd)
 
         Dim mb As MeshBlock3D = OutputWindow1.MeshBlock1
@@ -104,14 +106,14 @@ Partial Public Class frmInput
             Dim pom = osaA : osaA = osaB : osaB = pom
         End If
 
-        ' Buňka vedle vyšetřované přímky: na horní hranici sítě se bere buňka pod ní.
+        ' The cell beside the listed line: on the upper mesh boundary the cell below it is taken.
         Dim bunka() As Integer = CType(idx.Clone, Integer())
         If bunka(osaA) = osy(osaA).Length - 1 AndAlso bunka(osaA) > 0 Then bunka(osaA) -= 1
         If bunka(osaB) = osy(osaB).Length - 1 AndAlso bunka(osaB) > 0 Then bunka(osaB) -= 1
 
         Dim hlavicky() As String = {My.Resources.str_Vypis_za_obdobi_Ve_smeru_osy_mm_mm, My.Resources.str_Vypis_za_obdobi_ve_smeru_osy_mm_mm1, My.Resources.str_Vypis_za_obdobi_ve_smeru_osy_mm_mm2}
         Dim vypis As New System.Text.StringBuilder
-        ' Hlavička nese sloupce období; osa; pevné souřadnice, pod ní jsou jejich hodnoty.
+        ' The header has the columns period; axis; fixed coordinates, with their values below it.
         vypis.AppendLine(hlavicky(smer))
         vypis.AppendLine(Blocks3D.CommonFunctions.ObdobiToString(obd) & ";;" & Math.Round(osy(osaA)(idx(osaA)) * 1000, 1) & ";" & Math.Round(osy(osaB)(idx(osaB)) * 1000, 1))
         vypis.AppendLine()
@@ -159,7 +161,7 @@ Partial Public Class frmInput
         Next
     End Sub
 
-    ''' <summary>Čárová řada grafu výpisu; tlaky patří na druhou osu Y.</summary>
+    ''' <summary>A line series of the listing charts; pressures go on the secondary Y axis.</summary>
     Private Function NovaRada(nazev As String, barva As Drawing.Color, bOsaY2 As Boolean) As Series
         Dim rada As New Series(nazev)
         rada.ChartType = SeriesChartType.Line
@@ -169,7 +171,7 @@ Partial Public Class frmInput
         Return rada
     End Function
 
-    ''' <summary>Uloží výpis (txtVypisPoli je CSV se středníky) do zvoleného souboru.</summary>
+    ''' <summary>Saves the listing (txtVypisPoli is semicolon CSV) into the chosen file.</summary>
     Private Sub btnVypisSaveCSV_Click(sender As Object, e As EventArgs) Handles btnVypisSaveCSV.Click
         Dim cesta As String = Services.SaveAs(My.Settings.WorkingDir, My.Resources.str_soubory_csv & " (*.csv)|*.csv", Nothing)
         If cesta <> "" Then IO.File.WriteAllText(cesta, txtVypisPoli.Text, System.Text.Encoding.UTF8)
@@ -180,7 +182,7 @@ Partial Public Class frmInput
         VypisPoliDrawCharts()
     End Sub
 
-    ''' <summary>Souřadnice ve směru výpisu se nevolí, proto je její kombo box vypnutý.</summary>
+    ''' <summary>The coordinate along the listing axis is not chosen, so its combo box is disabled.</summary>
     Private Sub cbVypisVeSmeru_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbVypisVeSmeru.SelectedIndexChanged
         cbVypisXValue.Enabled = cbVypisVeSmeru.SelectedIndex <> 0
         cbVypisYValue.Enabled = cbVypisVeSmeru.SelectedIndex <> 1
@@ -204,7 +206,7 @@ Partial Public Class frmInput
         ZoomReset(ChartRhvsX)
     End Sub
 
-    ''' <summary>Zruší všechna přiblížení os grafu, která uživatel udělal výběrem myší.</summary>
+    ''' <summary>Undoes every zoom the user made on the chart axes by selecting with the mouse.</summary>
     Private Sub ZoomReset(graf As Chart)
         With graf.ChartAreas("ChartArea1")
             .AxisX.ScaleView.ZoomReset(0)
@@ -214,7 +216,7 @@ Partial Public Class frmInput
     End Sub
 
     ''' <summary>
-    ''' Výpis polí má smysl jen pro vypočtenou úlohu; jinak se záložka neotevře.
+    ''' The field listing makes sense only for a calculated task; otherwise the tab does not open.
     ''' </summary>
     Private Sub tcKonstrukce_Selecting(sender As Object, e As TabControlCancelEventArgs) Handles tcKonstrukce.Selecting
         If e.TabPage Is tpVypisPoli AndAlso Not bUlohaJeVypoctena Then
@@ -224,8 +226,8 @@ Partial Public Class frmInput
     End Sub
 
     ''' <summary>
-    ''' Při otevření záložky výpisu se nabídnou vypočtená období; po novém výpočtu (prázdný výpis)
-    ''' se výpis rovnou vykreslí.
+    ''' Opening the listing tab offers the calculated periods; after a new calculation (empty
+    ''' listing) the listing is drawn at once.
     ''' </summary>
     Private Sub tcKonstrukce_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tcKonstrukce.SelectedIndexChanged
         If tcKonstrukce.SelectedTab Is tpVypisPoli Then

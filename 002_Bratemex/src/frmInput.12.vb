@@ -18,6 +18,55 @@ Partial Public Class frmInput
 #End Region
 
 #End Region
+
+    ''' <summary>
+    ''' The guide of the MDIParent1 menu (called late-bound on the active task window): shows the
+    ''' help panel of the 3D window.
+    ''' </summary>
+    Public Sub pruvodce()
+        OutputWindow1.help.Show()
+        OutputWindow1.help.BringToFront()
+    End Sub
+
+    ''' <summary>
+    ''' The help of the picture under the mouse (its tooltip) is shown in the help line of the 3D
+    ''' window, as frmKlimaVenkovni shows a tooltip in its status line.
+    ''' </summary>
+    Private Sub pbAdd_MouseMove(sender As Object, e As MouseEventArgs) Handles pbAdd3DVrstvu.MouseMove, pbAddBodove_mosty.MouseMove, pbAddHmozdinky.MouseMove, pbAddHomogenni.MouseMove, pbAddKlimaPlus.MouseMove, pbAddKrokve.MouseMove, pbAddStandardKlima.MouseMove
+        OutputWindow1.lblHelp.Content = ToolTip1.GetToolTip(CType(sender, Control))
+        bNapovedaObrazku = True
+    End Sub
+
+    ''' <summary>True while the help line shows the tooltip of a picture of this window.</summary>
+    Private bNapovedaObrazku As Boolean
+
+    ''' <summary>Off the pictures their help is cleared; another message (e.g. Hotovo) stays.</summary>
+    Private Sub frmInput_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
+        If bNapovedaObrazku Then
+            OutputWindow1.lblHelp.Content = ""
+            bNapovedaObrazku = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A changed dimension goes into the model: CreateMeshFromDgwRows reads the dimensions of the
+    ''' stretchable directions from these fields and then writes the model's real ones into them.
+    ''' </summary>
+    Private Sub txtRozmer_Leave(sender As Object, e As EventArgs) Handles txtRozmerX.Leave, txtRozmerY.Leave, txtRozmerZ.Leave
+        Dim rozmer As Double
+        With OutputWindow1.MeshBlock1
+            If sender Is txtRozmerX Then
+                rozmer = .Max.X - .Min.X
+            ElseIf sender Is txtRozmerY Then
+                rozmer = .Max.Y - .Min.Y
+            Else
+                rozmer = .Max.Z - .Min.Z
+            End If
+        End With
+        If Math.Round(rozmer * 1000, 1) = CDbl(CType(sender, MyControls.TextBox).GetText) Then Exit Sub
+        CreateMeshFromDgwRows()
+        bUlohaJeVypoctena = False
+    End Sub
 End Class
 ''' <summary>
 ''' Metoda zabranujici likaci threadu pri zmene stavu user controlky v s multiThread
@@ -45,63 +94,3 @@ Public Module ExtensionMethods
     End Sub
 #End Region
 End Module
-
-Partial Public Class frmInput
-    Inherits System.Windows.Forms.Form
-
-    ''' <summary>
-    ''' Průvodce z menu MDIParent1 (volaný pozdní vazbou na aktivním okně úlohy): ukáže panel
-    ''' nápovědy 3D okna.
-    ''' </summary>
-    Public Sub pruvodce()
-        OutputWindow1.help.Show()
-        OutputWindow1.help.BringToFront()
-    End Sub
-
-    ''' <summary>
-    ''' Pravé tlačítko na průvodci klimatem otevře panel nápovědy; levé spouští průvodce přes Click.
-    ''' </summary>
-    Private Sub btnKlimaPruvodce_MouseUp(sender As Object, e As MouseEventArgs) Handles btnKlimaPruvodce.MouseUp
-        If e.Button = MouseButtons.Right Then pruvodce()
-    End Sub
-
-    ''' <summary>
-    ''' Nápověda k obrázku pod myší (jeho tooltip) se ukáže v řádku nápovědy 3D okna, jako
-    ''' frmKlimaVenkovni ukazuje tooltip ve stavovém řádku.
-    ''' </summary>
-    Private Sub pbAdd_MouseMove(sender As Object, e As MouseEventArgs) Handles pbAdd3DVrstvu.MouseMove, pbAddBodove_mosty.MouseMove, pbAddHmozdinky.MouseMove, pbAddHomogenni.MouseMove, pbAddKlimaPlus.MouseMove, pbAddKrokve.MouseMove, pbAddStandardKlima.MouseMove
-        OutputWindow1.lblHelp.Content = ToolTip1.GetToolTip(CType(sender, Control))
-        bNapovedaObrazku = True
-    End Sub
-
-    ''' <summary>True, dokud řádek nápovědy ukazuje tooltip obrázku z tohoto okna</summary>
-    Private bNapovedaObrazku As Boolean
-
-    ''' <summary>Mimo obrázky se jejich nápověda smaže; jiné hlášení (např. Hotovo) zůstane.</summary>
-    Private Sub frmInput_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
-        If bNapovedaObrazku Then
-            OutputWindow1.lblHelp.Content = ""
-            bNapovedaObrazku = False
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' Změněný rozměr se promítne do modelu: CreateMeshFromDgwRows čte rozměry z těchto polí u
-    ''' roztažitelných směrů a pak do nich zapíše skutečné rozměry modelu.
-    ''' </summary>
-    Private Sub txtRozmer_Leave(sender As Object, e As EventArgs) Handles txtRozmerX.Leave, txtRozmerY.Leave, txtRozmerZ.Leave
-        Dim rozmer As Double
-        With OutputWindow1.MeshBlock1
-            If sender Is txtRozmerX Then
-                rozmer = .Max.X - .Min.X
-            ElseIf sender Is txtRozmerY Then
-                rozmer = .Max.Y - .Min.Y
-            Else
-                rozmer = .Max.Z - .Min.Z
-            End If
-        End With
-        If Math.Round(rozmer * 1000, 1) = CDbl(CType(sender, MyControls.TextBox).GetText) Then Exit Sub
-        CreateMeshFromDgwRows()
-        bUlohaJeVypoctena = False
-    End Sub
-End Class

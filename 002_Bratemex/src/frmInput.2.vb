@@ -132,14 +132,15 @@ Partial Public Class frmInput
     Public PrvniObdobiSOdparem730540 As enObdobi = enObdobi.Navrhove
 
     ''' <summary>
-    ''' True od prvního období 730540, ve kterém čistá kondenzace překročí 0.01 kg na m3 konstrukce;
-    ''' další období se pak počítají s odparem. Na začátku každého běhu 730540 se nuluje.
+    ''' True from the first 730540 period whose net condensation exceeds 0.01 kg per m3 of the
+    ''' construction; the later periods are then calculated with evaporation. Reset at the start of
+    ''' each 730540 run.
     ''' </summary>
     Public PredchoziObdobiOdpar730540 As Boolean = False
 
     ''' <summary>
-    ''' Období 730540 s největší vlhkostí v konstrukci (MaxPole nad Vlhkost_kg); z jeho sítě
-    ''' vycházejí všechna období s odparem.
+    ''' The 730540 period with the most moisture in the construction (MaxPole over Vlhkost_kg);
+    ''' every evaporation period starts from its mesh.
     ''' </summary>
     Public PosledniObdobiSDifuzi730540 As enObdobi = enObdobi.obdobi1
 

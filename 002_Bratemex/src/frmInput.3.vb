@@ -289,9 +289,9 @@ Partial Public Class frmInput
     End Sub
 
     ''' <summary>
-    ''' Sestaví tabulku vrstev znovu z modelu: každá skupina v MeshBlock1.Children(0) dá jeden
-    ''' řádek. Pořadí je to, ve kterém je CreateMeshFromDgwRows skládá: u stěny podle X od nuly,
-    ''' u střech a podlah shora dolů, protože tam se skládá od posledního řádku.
+    ''' Rebuilds the layer table from the model: each group in MeshBlock1.Children(0) gives one
+    ''' row. The order is the one CreateMeshFromDgwRows stacks them in: for a wall by X from zero,
+    ''' for roofs and floors from the top down, because there the stacking starts at the last row.
     ''' </summary>
     Public Sub CreateDgwRowsFromMesh()
         dgwSkladbaKce.Rows.Clear()
@@ -312,11 +312,11 @@ Partial Public Class frmInput
             Dim row As DataGridViewRow = dgwSkladbaKce.Rows(dgwSkladbaKce.Rows.Count - 1)
             row.Cells(dgwcolBlock3DGroupVrstva.Name).Value = skupina
 
-            ' tloušťka v m ve směru skládání vrstev
+            ' Thickness in m in the direction the layers are stacked.
             Dim d As Double = If(bStena, skupina.Max.X - skupina.Min.X, skupina.Max.Y - skupina.Min.Y)
 
-            ' Homogenní vrstva nese materiál ve svém jediném bloku, ostatní typy mají ve skupině
-            ' ekvivalentní hodnoty, které jim dal dialog.
+            ' A homogeneous layer keeps its material in its only block; the other types keep in
+            ' the group the equivalent values their dialog gave them.
             Dim m As Matter = skupina.Matter
             If skupina.typVrstvy = enTypVrstvy.homogenni OrElse m.lambda <= 0 Then m = skupina.collOfBlock3D(1).Matter
             Dim bVypocteno As Boolean = skupina.typVrstvy <> enTypVrstvy.homogenni
@@ -331,8 +331,9 @@ Partial Public Class frmInput
     End Sub
 
     ''' <summary>
-    ''' Zapíše do řádku název, tloušťku v mm a hodnoty materiálu; R = d / lambda a Sd = d * mju
-    ''' s d v metrech. Vypočtené (ekvivalentní) hodnoty se zašedí jako v EditDgwSkladbaKce.
+    ''' Writes the name, the thickness in mm and the material values into the row; R = d / lambda
+    ''' and Sd = d * mju with d in metres. Computed (equivalent) values are grayed as in
+    ''' EditDgwSkladbaKce.
     ''' </summary>
     Private Sub VyplnitRadekVrstvy(row As DataGridViewRow, nazev As String, tloustka_mm As Double, lambda As Double, rho As Double, cp As Double, mju As Double, bVypocteno As Boolean)
         row.Cells(dgwcolMaterial.Name).Value = nazev
@@ -353,11 +354,11 @@ Partial Public Class frmInput
     End Sub
 
     ''' <summary>
-    ''' Dá řádku obrázky pro úpravu, posun dolů, posun nahoru a smazání vrstvy; šipka dolů je
-    ''' převrácená šipka nahoru.
+    ''' Gives the row its pictures for editing, moving down, moving up and deleting the layer; the
+    ''' down arrow is the up arrow flipped.
     ''' </summary>
     Public Sub dgwRowShowPictures(ByVal rowIndex As Integer)
-        ' Kopie, protože ResourceManager vrací pro obrázek pokaždé tutéž instanci.
+        ' The flip works on a copy, so the up arrow stays as it is.
         Dim dolu As Bitmap = CType(My.Resources.up.Clone(), Bitmap)
         dolu.RotateFlip(RotateFlipType.RotateNoneFlipY)
         With dgwSkladbaKce.Rows(rowIndex)
@@ -369,11 +370,11 @@ Partial Public Class frmInput
     End Sub
 
     ''' <summary>
-    ''' Ekvivalentní lambda nevětrané vzduchové mezery tloušťky tl [m] (vrstva
-    ''' vzduchMezeraLambdaAutoPocitana), stejným postupem jako MeshBlock3D.haVzduchMezery:
-    ''' lambda = (alfaN + alfaR) * tl, sálání při 10 °C. Směr toku tepla dává typ konstrukce:
-    ''' stěna vodorovně, podlaha dolů, střechy nahoru. Zapíše do mat také mju, R a Sd.
-    ''' Příklad: stěna, 50 mm, emisivity 0.9 dají alfaN 1.25, alfaR 4.21 a lambda 0.273.
+    ''' Equivalent lambda of an unventilated air gap tl [m] thick (layer
+    ''' vzduchMezeraLambdaAutoPocitana), worked out as in MeshBlock3D.haVzduchMezery:
+    ''' lambda = (alfaN + alfaR) * tl, radiation at 10 °C. The construction type gives the heat
+    ''' flow direction: wall horizontal, floor down, roofs up. Also writes mju, R and Sd into mat.
+    ''' Example: wall, 50 mm, emissivities 0.9 give alfaN 1.25, alfaR 4.21 and lambda 0.273.
     ''' </summary>
     Public Sub lambdaEkvVzduchMezery(ByVal tl As Double, ByRef mat As Matter)
         Dim alfaR As Double = 1 / (1 / mat.emisivity1 + 1 / mat.emisivity2 - 1) * 5.670367E-08 * 4 * (10 + 273.15) ^ 3
@@ -389,7 +390,7 @@ Partial Public Class frmInput
                 alfaN = Math.Max(1.95, 0.025 / tl)
         End Select
         mat.lambda = (alfaN + alfaR) * tl
-        ' mju je 1 do tloušťky 10 mm a 0.01 / tl nad ní, jako v haVzduchMezery
+        ' mju is 1 up to 10 mm thick and 0.01 / tl above, as in haVzduchMezery.
         mat.mju = Math.Min(0.01, tl) / tl
         mat.R = tl / mat.lambda
         mat.Sd = tl * mat.mju
