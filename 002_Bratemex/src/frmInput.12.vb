@@ -29,6 +29,14 @@ Partial Public Class frmInput
     End Sub
 
     ''' <summary>
+    ''' The right button on the climate wizard opens the help panel; the left one runs the wizard
+    ''' through Click.
+    ''' </summary>
+    Private Sub btnKlimaPruvodce_MouseUp(sender As Object, e As MouseEventArgs) Handles btnKlimaPruvodce.MouseUp
+        If e.Button = MouseButtons.Right Then pruvodce()
+    End Sub
+
+    ''' <summary>
     ''' The help of the picture under the mouse (its tooltip) is shown in the help line of the 3D
     ''' window, as frmKlimaVenkovni shows a tooltip in its status line.
     ''' </summary>
