@@ -3,8 +3,8 @@ Imports Microsoft.Win32
 Namespace MyControls
 
     ''' <summary>
-    ''' Podnabídka naposledy otevřených souborů. Seznam se ukládá do registru
-    ''' (HKCU\Software\firma\produkt\MRU, hodnoty File1, File2, ...), nejnovější soubor je první.
+    ''' Submenu of recently opened files. The list is kept in the registry
+    ''' (HKCU\Software\company\product\MRU, values File1, File2, ...), the newest file first.
     ''' </summary>
     Public Class MRUMenu
 
@@ -13,7 +13,7 @@ Namespace MyControls
             Save
         End Enum
 
-        ''' <summary>Chyba při načtení nebo uložení seznamu.</summary>
+        ''' <summary>An error loading or saving the list.</summary>
         Public Class MruException
             Inherits Exception
 
@@ -56,7 +56,7 @@ Namespace MyControls
             End Set
         End Property
 
-        ''' <summary>Zda má podnabídka na konci položku (s tímto textem), která seznam vymaže.</summary>
+        ''' <summary>Whether the submenu ends with an item (with this text) that clears the list.</summary>
         Public Property ShowClearRecent(ByVal text As String) As Boolean
             Get
                 Return bShowClear
@@ -68,7 +68,7 @@ Namespace MyControls
             End Set
         End Property
 
-        ''' <summary>Přidá soubor na začátek seznamu (už uvedený se přesune).</summary>
+        ''' <summary>Puts the file first in the list (one already listed moves up).</summary>
         Public Sub AddItem(ByVal path As String)
             soubory.RemoveAll(Function(s) String.Equals(s, path, StringComparison.OrdinalIgnoreCase))
             soubory.Insert(0, path)
@@ -107,7 +107,7 @@ Namespace MyControls
             End Try
         End Sub
 
-        ''' <summary>Znovu sestaví položky podnabídky podle seznamu.</summary>
+        ''' <summary>Rebuilds the submenu items from the list.</summary>
         Private Sub Obnov()
             If menu Is Nothing Then Exit Sub
             menu.DropDownItems.Clear()

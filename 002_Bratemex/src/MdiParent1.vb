@@ -717,8 +717,8 @@ Public Class MDIParent1
     End Sub
 
     Public Sub DoUpgrade()
-        ' Spustí instalaci stažené aktualizace a zapomene ji, aby se nespouštěla znovu. Instalace
-        ' přepisuje soubory programu, proto program skončí.
+        ' Starts the downloaded update's setup and forgets it, so it does not run again. The setup
+        ' overwrites the program's files, so the program ends.
         Dim setup As String = My.Settings.PendingUpgrade
         My.Settings.PendingUpgrade = ""
         My.Settings.Save()

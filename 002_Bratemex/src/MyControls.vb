@@ -3,7 +3,7 @@ Imports System.Globalization
 
 Namespace MyControls
 
-    ''' <summary>Texty průvodce k ovládacímu prvku (nastavuje návrhář).</summary>
+    ''' <summary>Wizard texts of a control (set by the designer).</summary>
     <TypeConverter(GetType(ExpandableObjectConverter))>
     Public Class WizardInfo
         Public Property Title As String = ""
@@ -11,7 +11,7 @@ Namespace MyControls
         Public Property Image As Image
     End Class
 
-    ''' <summary>Popis a jednotky hodnoty pro tisk (nastavuje návrhář).</summary>
+    ''' <summary>Label and units of the value for printing (set by the designer).</summary>
     <TypeConverter(GetType(ExpandableObjectConverter))>
     Public Class PrintInfo
         Public Property Text As String = ""
@@ -19,13 +19,13 @@ Namespace MyControls
     End Class
 
     ''' <summary>
-    ''' Společná pravidla zadávání čísel pro TextBox a ComboBox.
+    ''' Number entry rules shared by TextBox and ComboBox.
     ''' </summary>
     Friend Module EntryRules
         ''' <summary>
-        ''' Propustí řídicí znaky a číslice, znaménko mínus a podle druhu i desetinný oddělovač.
-        ''' U desetinných čísel se tečka i čárka zapíše jako oddělovač aktuální kultury, u
-        ''' numberDotOnly je oddělovačem jen tečka.
+        ''' Lets through control keys, digits, the minus sign and, for decimal kinds, the decimal
+        ''' separator. For decimal numbers both dot and comma are written as the current culture's
+        ''' separator; for numberDotOnly only the dot is the separator.
         ''' </summary>
         Friend Sub FiltrujCislo(ByVal e As KeyPressEventArgs, ByVal desetinne As Boolean, ByVal jenTecka As Boolean)
             If Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) OrElse e.KeyChar = "-"c Then Exit Sub
@@ -42,13 +42,12 @@ Namespace MyControls
         End Sub
 
         ''' <summary>
-        ''' Text jako Double (tečka i čárka platí za desetinný oddělovač). Co nejde přečíst, je NaN;
-        ''' s convertNaNToZero se NaN vrací jako 0.
+        ''' The text as a Double (dot and comma both count as the decimal separator). What cannot be
+        ''' read is NaN; with convertNaNToZero NaN is returned as 0.
         ''' </summary>
         Friend Function NaCislo(ByVal text As String, ByVal convertNaNToZero As Boolean) As Double
             Dim d As Double
-            Dim sep As String = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
-            Dim t As String = text.Trim().Replace(".", sep).Replace(",", sep)
+            Dim t As String = CarkaToDot(text.Trim())
             If Not Double.TryParse(t, NumberStyles.Float, CultureInfo.CurrentCulture, d) Then d = Double.NaN
             If convertNaNToZero AndAlso Double.IsNaN(d) Then d = 0
             Return d
@@ -56,8 +55,8 @@ Namespace MyControls
     End Module
 
     ''' <summary>
-    ''' TextBox s druhem zadávané hodnoty. Zakázaný (Enabled = False) zůstává přístupný, jen je
-    ''' pouze pro čtení, a na stisk klávesy odpoví zprávou KeyPressMessageIfNotEnabled.
+    ''' TextBox with a kind of entered value. When disabled (Enabled = False) it stays reachable but
+    ''' read-only, and answers a key press with the message KeyPressMessageIfNotEnabled.
     ''' </summary>
     Public Class TextBox
         Inherits System.Windows.Forms.TextBox
@@ -114,7 +113,7 @@ Namespace MyControls
             End Get
         End Property
 
-        ''' <summary>Hodnota: u číselných druhů Double, jinak text.</summary>
+        ''' <summary>The value: a Double for the number kinds, otherwise the text.</summary>
         Public Function GetText() As Object
             If Not JeCislo Then Return Me.Text
             Return NaCislo(Me.Text, ConvertNaNToZero)
@@ -132,9 +131,9 @@ Namespace MyControls
     End Class
 
     ''' <summary>
-    ''' ComboBox s druhem zadávané hodnoty. Key převádí klíč (např. jméno enumu) na zobrazený
-    ''' text, Values drží hodnotu položky pod jejím zobrazeným textem. Zakázaný zůstává
-    ''' přístupný, ale nedá se měnit a na stisk klávesy či klik odpoví zprávou.
+    ''' ComboBox with a kind of entered value. Key maps a key (e.g. an enum name) to the displayed
+    ''' text, Values holds an item's value under its displayed text. When disabled it stays
+    ''' reachable but cannot be changed, and answers a key press or click with a message.
     ''' </summary>
     Public Class ComboBox
         Inherits System.Windows.Forms.ComboBox
@@ -147,7 +146,7 @@ Namespace MyControls
             DecimalNumber
         End Enum
 
-        ''' <summary>Položka pro DataSource: DisplayMember "TextToDisplay", ValueMember "Value".</summary>
+        ''' <summary>An item for DataSource: DisplayMember "TextToDisplay", ValueMember "Value".</summary>
         Public Class comboTextValuePairs
             Public Sub New(ByVal textToDisplay As String, ByVal value As Object)
                 Me.TextToDisplay = textToDisplay
@@ -168,7 +167,7 @@ Namespace MyControls
         Public Property EntryType As enEntryType = enEntryType.text
         <DefaultValue(False)>
         Public Property ConvertNaNToZero As Boolean
-        ''' <summary>Prázdný text dává v GetText nulu.</summary>
+        ''' <summary>An empty text gives zero in GetText.</summary>
         <DefaultValue(False)>
         Public Property ConvertEmptyValue As Boolean
         <DefaultValue("")>
@@ -194,7 +193,7 @@ Namespace MyControls
             End Set
         End Property
 
-        ''' <summary>Hodnota vybrané položky z Values (klíčem je text položky); Nothing bez výběru.</summary>
+        ''' <summary>The selected item's value from Values (keyed by the item's text); Nothing without a selection.</summary>
         <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
         Public ReadOnly Property SelectedValues As Object
             Get
@@ -220,7 +219,7 @@ Namespace MyControls
             End Get
         End Property
 
-        ''' <summary>Hodnota: u číselných druhů Double, jinak text.</summary>
+        ''' <summary>The value: a Double for the number kinds, otherwise the text.</summary>
         Public Function GetText() As Object
             If Not JeCislo Then Return Me.Text
             If ConvertEmptyValue AndAlso Me.Text.Trim() = "" Then Return 0.0
@@ -232,7 +231,7 @@ Namespace MyControls
         End Sub
 
         Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
-            ' Šipky, Delete apod. by měnily hodnotu i u zakázaného prvku; Tab, Enter a Esc projdou.
+            ' Arrows, Delete etc. would change the value even when disabled; Tab, Enter and Esc pass.
             If Not _enabled AndAlso e.KeyCode <> Keys.Tab AndAlso e.KeyCode <> Keys.Enter AndAlso e.KeyCode <> Keys.Escape Then
                 e.Handled = True
                 e.SuppressKeyPress = True
@@ -263,15 +262,15 @@ Namespace MyControls
         End Sub
     End Class
 
-    ''' <summary>Uzel stromu s hodnotami (Values) a klíči (Key) položky.</summary>
+    ''' <summary>Tree node with the item's values (Values) and keys (Key).</summary>
     Public Class TreeNode
         Inherits System.Windows.Forms.TreeNode
 
-        ''' <summary>Jméno uzlu je jeho text, aby šel uzel najít v Nodes(jméno).</summary>
         Public Sub New()
             MyBase.New()
         End Sub
 
+        ''' <summary>The node's name is its text, so that Nodes(name) finds it.</summary>
         Public Sub New(ByVal text As String)
             MyBase.New(text)
             Me.Name = text
@@ -281,7 +280,7 @@ Namespace MyControls
         Public Property Key As New Dictionary(Of String, String)
     End Class
 
-    ''' <summary>TreeView, jehož vybraný uzel je MyControls.TreeNode.</summary>
+    ''' <summary>TreeView whose selected node is a MyControls.TreeNode.</summary>
     Public Class TreeView
         Inherits System.Windows.Forms.TreeView
 

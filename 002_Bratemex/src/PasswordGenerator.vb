@@ -4,9 +4,9 @@ Imports System.Text
 Namespace Password
 
     ''' <summary>
-    ''' Registrační heslo k e-mailu uživatele a produktu. Heslo je odvozeno hašem SHA-256 z
-    ''' e-mailu (bez mezer na okrajích, malými písmeny) a názvu produktu a zapsáno jako čtyři
-    ''' skupiny po pěti znacích.
+    ''' Registration password for the user's e-mail and the product. It is derived by SHA-256 from
+    ''' the e-mail (trimmed, lower case) and the product name, and written as four groups of five
+    ''' characters.
     ''' </summary>
     Public Class Generator
         Private Const Znaky As String = "ABCDEFGHJKLMNPQRSTUVWXYZ23456789"

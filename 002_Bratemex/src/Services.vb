@@ -2,21 +2,21 @@ Imports System.IO
 Imports System.Text
 
 ''' <summary>
-''' Společné služby programu: zprávy uživateli, záznam chyb do logu, čtení a zápis INI souborů,
-''' dialog Uložit jako a číslo verze.
+''' Shared services of the program: messages to the user, errors written to the log, reading and
+''' writing INI files, the Save As dialog and the version number.
 ''' </summary>
 Public Module Services
 
 #Region "Verze"
-    ''' <summary>Nastavuje MDIParent1.New.</summary>
+    ''' <summary>Set by MDIParent1.New.</summary>
     Public MajorVersion As Integer
     Public MinorVersion As Integer
-    ''' <summary>Od tohoto dne se počítá číslo sestavení (build) ve verzi.</summary>
+    ''' <summary>The build number of the version counts days from this date.</summary>
     Public dateOfchangeOfMinorVersion As Date
 
     ''' <summary>
-    ''' Major.Minor.Build, kde Build je počet dní od změny minor verze do data sestavení programu
-    ''' (datum posledního zápisu spustitelného souboru).
+    ''' Major.Minor.Build, where Build is the number of days from the minor version change to the
+    ''' build date of the program (the last write time of the executable).
     ''' </summary>
     Public ReadOnly Property Version As System.Version
         Get
@@ -37,37 +37,37 @@ Public Module Services
         End Get
     End Property
 
-    ''' <summary>Informační zpráva.</summary>
+    ''' <summary>Information message.</summary>
     Public Sub mbox(ByVal text As String)
         MessageBox.Show(text, Titulek, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
-    ''' <summary>Informační zpráva nad zadaným oknem.</summary>
+    ''' <summary>Information message over the given window.</summary>
     Public Sub mbox(ByVal owner As IWin32Window, ByVal text As String)
         MessageBox.Show(owner, text, Titulek, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
-    ''' <summary>Upozornění (vykřičník).</summary>
+    ''' <summary>Warning (exclamation mark).</summary>
     Public Sub mboxEx(ByVal text As String)
         MessageBox.Show(text, Titulek, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
-    ''' <summary>Chybové hlášení.</summary>
+    ''' <summary>Error message.</summary>
     Public Sub mboxErr(ByVal text As String)
         MessageBox.Show(text, Titulek, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
-    ''' <summary>Otázka Ano/Ne.</summary>
+    ''' <summary>Yes/No question.</summary>
     Public Function mboxq(ByVal text As String, Optional ByVal defaultButton As MessageBoxDefaultButton = MessageBoxDefaultButton.Button1) As DialogResult
         Return MessageBox.Show(text, Titulek, MessageBoxButtons.YesNo, MessageBoxIcon.Question, defaultButton)
     End Function
 
-    ''' <summary>Otázka Ano/Ne s varováním.</summary>
+    ''' <summary>Yes/No question with a warning icon.</summary>
     Public Function mboxQEx(ByVal text As String) As DialogResult
         Return MessageBox.Show(text, Titulek, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
     End Function
 
-    ''' <summary>Výzva k zadání textu; vrací napsaný text ("" při zrušení).</summary>
+    ''' <summary>Asks for a text; returns what was typed ("" when cancelled).</summary>
     Public Function mboxIn(ByVal prompt As String, Optional ByVal defaultText As String = "") As String
         Return Interaction.InputBox(prompt, Titulek, defaultText)
     End Function
@@ -75,8 +75,9 @@ Public Module Services
 
 #Region "Chyby"
     ''' <summary>
-    ''' Zapíše chybu do logu (My.Settings.LogFilePath) a oznámí ji uživateli. Druhý parametr je
-    ''' cesta k logu nebo jiný popis místa, kde chyba vznikla; ten se zapíše spolu s chybou.
+    ''' Writes the error to the log (My.Settings.LogFilePath) and tells the user. The second
+    ''' parameter is the log path or another note of where the error arose; a note is written
+    ''' with the error.
     ''' </summary>
     Public Sub gShowError(ByVal ex As Exception, Optional ByVal kde As String = "", Optional ByVal uzivatel As String = "", Optional ByVal metoda As String = "", Optional ByVal bBezHlaseni As Boolean = False)
         Dim logFilePath As String = My.Settings.LogFilePath
@@ -102,7 +103,7 @@ Public Module Services
 #End Region
 
 #Region "INI"
-    ' Jednoduché textové INI soubory: [sekce] a řádky klic=hodnota.
+    ' Plain text INI files: [section] and key=value lines.
 
     Private Function NactiRadky(ByVal iniPath As String, ByRef kodovani As Encoding) As List(Of String)
         Dim radky As New List(Of String)
@@ -135,7 +136,7 @@ Public Module Services
         Return True
     End Function
 
-    ''' <summary>Vrací klíče sekce oddělené znakem NUL ("" když sekce neexistuje).</summary>
+    ''' <summary>Returns the keys of the section separated by NUL ("" when there is no such section).</summary>
     Public Function INIRead(ByVal iniPath As String, ByVal sekce As String) As String
         Dim kod As Encoding = Nothing
         Dim klice As New List(Of String)
@@ -151,7 +152,7 @@ Public Module Services
         Return String.Join(vbNullChar, klice)
     End Function
 
-    ''' <summary>Vrací hodnotu klíče v sekci, nebo výchozí hodnotu, když klíč není.</summary>
+    ''' <summary>Returns the value of the key in the section, or the default when the key is missing.</summary>
     Public Function INIRead(ByVal iniPath As String, ByVal sekce As String, ByVal klicHledany As String, Optional ByVal vychozi As String = "") As String
         Dim kod As Encoding = Nothing
         Dim jmeno As String = "", klic As String = "", hodnota As String = ""
@@ -166,7 +167,7 @@ Public Module Services
         Return vychozi
     End Function
 
-    ''' <summary>Zapíše (nebo přepíše) klíč v sekci; vrací, zda se zápis podařil.</summary>
+    ''' <summary>Writes (or overwrites) the key in the section; returns whether the write succeeded.</summary>
     Public Function INIWrite(ByVal iniPath As String, ByVal sekce As String, ByVal klicZapisovany As String, ByVal hodnotaZapisovana As String) As Boolean
         Try
             Dim kod As Encoding = Nothing
@@ -207,7 +208,7 @@ Public Module Services
 #End Region
 
     ''' <summary>
-    ''' Dialog Uložit jako; vrací zvolenou cestu, nebo "" když uživatel dialog zrušil.
+    ''' Save As dialog; returns the chosen path, or "" when the user cancels it.
     ''' </summary>
     Public Function SaveAs(ByVal initialDirectory As String, ByVal filter As String, Optional ByVal fileName As String = Nothing) As String
         Using dlg As New SaveFileDialog

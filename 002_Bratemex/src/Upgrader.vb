@@ -84,8 +84,8 @@ Public Class Upgrader
     End Function
 
     ''' <summary>
-    ''' Stáhne soubor z url do path; vrací, zda soubor dorazil. Neúplný soubor se po chybě smaže;
-    ''' s bShowError se chyba navíc zapíše do logu a oznámí.
+    ''' Downloads url to path; returns whether the file arrived. After an error a partial file is
+    ''' deleted; with bShowError the error is also logged and reported.
     ''' </summary>
     Public Function DownloadFile(ByVal url As String, ByVal path As String, ByVal bShowError As Boolean) As Boolean
         Try

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Kontakty na výrobce: domovská stránka a e-mailové adresy; klik na odkaz je otevře.
+''' Contacts of the maker: home page and e-mail addresses; clicking a link opens it.
 ''' </summary>
 Public Class frmKontakty
 
@@ -10,7 +10,7 @@ Public Class frmKontakty
         NastavOdkaz(llKontaktyMail2, My.Resources.str_mailto_petra_dvorakova)
     End Sub
 
-    ''' <summary>Odkaz otevírá adresu v Tag; zobrazuje ji bez předpony mailto:.</summary>
+    ''' <summary>The link opens the address in Tag and shows it without the mailto: prefix.</summary>
     Private Sub NastavOdkaz(ByVal odkaz As LinkLabel, ByVal adresa As String)
         odkaz.Tag = adresa
         odkaz.Text = If(adresa, "").Replace("mailto:", "")

@@ -1,9 +1,9 @@
 ''' <summary>
-''' Mapa klimatických oblastí; obrázek do pbMapa vkládá frmKlimaVenkovni.
+''' Map of the climate regions; frmKlimaVenkovni puts the picture into pbMapa.
 ''' </summary>
 Public Class frmMapa
 
-    ''' <summary>Okno se přizpůsobí velikosti mapy, nejvýše pracovní ploše obrazovky.</summary>
+    ''' <summary>The window fits the map's size, at most the screen's working area.</summary>
     Private Sub frmMapa_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         If pbMapa.Image Is Nothing Then Exit Sub
         Dim plocha As Rectangle = Screen.FromControl(Me).WorkingArea

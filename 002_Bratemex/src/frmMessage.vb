@@ -1,6 +1,6 @@
 ''' <summary>
-''' Okno se zprávou (lblMessage) a případně obrázkem. Modálně se zavře tlačítkem OK; nemodální
-''' okno se tlačítkem i křížkem jen skryje, aby je šlo znovu ukázat (frmInput.frmMessage1).
+''' A window with a message (lblMessage) and optionally a picture. Shown modally, OK closes it; a
+''' modeless one is only hidden by OK or the close box, so it can be shown again (frmInput.frmMessage1).
 ''' </summary>
 Public Class frmMessage
 

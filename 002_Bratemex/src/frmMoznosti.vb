@@ -1,13 +1,13 @@
 Imports System.IO
 
 ''' <summary>
-''' Možnosti a registrace: jazyk (cs-CZ, en-US), pracovní složka, e-mail a registrační heslo.
-''' Vrací OK jen s platnou pracovní složkou (založí ji, když chybí) a s heslem, které odpovídá
-''' e-mailu; bez hesla jen ve zkušební době.
+''' Options and registration: language (cs-CZ, en-US), working folder, e-mail and registration
+''' password. Returns OK only with a valid working folder (created when missing) and a password
+''' that matches the e-mail; without a password only during the trial.
 ''' </summary>
 Public Class frmMoznosti
 
-    ' Stejný název produktu, s jakým heslo ověřuje MDIParent1.New.
+    ' The same product name MDIParent1.New checks the password with.
     Private Const Produkt As String = "KIReal"
     Private ReadOnly Kultury As String() = {"cs-CZ", "en-US"}
 
@@ -17,8 +17,8 @@ Public Class frmMoznosti
     End Sub
 
     ''' <summary>
-    ''' Zkušební měsíc od instalace uplynul. Datum starší pěti let MDIParent1.New nastavuje na dnešek
-    ''' (začíná zkušební doba), proto se tu nepočítá.
+    ''' The trial month since installation is over. A date older than five years is reset to today
+    ''' by MDIParent1.New (the trial starts again), so it does not count here.
     ''' </summary>
     Private ReadOnly Property ZkusebniDobaUplynula As Boolean
         Get
@@ -55,7 +55,7 @@ Public Class frmMoznosti
             Exit Sub
         End Try
 
-        ' Zadané heslo se vždy ověří; po zkušební době je povinné.
+        ' A password given is always checked; after the trial it is required.
         If heslo <> "" OrElse ZkusebniDobaUplynula Then
             If email = "" Then
                 Services.mboxEx(My.Resources.str_Chyba_nebyla_zadana_adresa_pro)

@@ -1,7 +1,7 @@
 Namespace My
     Partial Class MyApplication
         ''' <summary>
-        ''' Složka dat aplikace pro místního uživatele (stejná jako Application.LocalUserAppDataPath).
+        ''' The local user's application data folder (the same as Application.LocalUserAppDataPath).
         ''' </summary>
         Public ReadOnly Property LocalUserAppDataPath As String
             Get
