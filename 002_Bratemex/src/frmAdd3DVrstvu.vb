@@ -2,10 +2,10 @@ Imports System.Windows.Forms
 Imports System.Windows.Media.Media3D
 
 ''' <summary>
-''' 3D vrstva: nehomogenní blok (skupina bloků) vybraný z aktuálního projektu nebo ze souboru
-''' projektu přes frmSelectMatFromDB. Tloušťku lze změnit jen u bloku roztažitelného ve směru
-''' tloušťky. Skupina dostane jako Matter objemové průměry svých bloků, které tabulka vrstev
-''' ukazuje jako hrubý odhad.
+''' 3D layer: an inhomogeneous block (a group of blocks) picked from the current project or from a
+''' project file through frmSelectMatFromDB. The thickness can change only if the block can stretch
+''' along the thickness. The group gets the volume-weighted averages of its blocks as its Matter,
+''' which the layer table shows as a rough estimate.
 ''' </summary>
 Public Class frmAdd3DVrstvu
     Private rows As DataGridViewRowCollection
@@ -16,8 +16,8 @@ Public Class frmAdd3DVrstvu
     Private skupina As Blocks3D.Block3DGroup
 
     ''' <summary>
-    ''' Se záporným SelectedRowindex1 se vrstva přidá jako nový řádek, jinak se načte z řádku a na
-    ''' OK se v něm přepíše.
+    ''' A negative SelectedRowindex1 means the layer is appended as a new row. Otherwise it is loaded
+    ''' from that row and overwritten there on OK.
     ''' </summary>
     Sub New(_meshblock As Blocks3D.MeshBlock3D _
             , dgwcolBlock3DGroupVrstvaName1 As String _
@@ -40,7 +40,7 @@ Public Class frmAdd3DVrstvu
         End If
     End Sub
 
-    ''' <summary>tloušťka skupiny v m: u stěny ve směru x, jinak y</summary>
+    ''' <summary>Thickness of the group in m: along x in walls, otherwise along y.</summary>
     Private Function Tloustka() As Double
         If typKce = Blocks3D.enTypKonstrukce.wall Then Return skupina.Max.X - skupina.Min.X
         Return skupina.Max.Y - skupina.Min.Y
@@ -56,13 +56,13 @@ Public Class frmAdd3DVrstvu
     Private Sub btnSelect3DBlok_Click(sender As Object, e As EventArgs) Handles btnSelect3DBlok.Click
         Dim vybrano As Object = frmAddKrokve.VybratMaterial(Meshblock1, True)
         If TypeOf vybrano Is Blocks3D.Block3DGroup Then
-            ' Meze skupiny se přepočtou z jejích bloků dříve, než se z nich čte tloušťka.
+            ' The group bounds are recomputed from its blocks before the thickness is read from them.
             Blocks3D.CommonFunctions.SetGroupMinMax(vybrano)
             NacistSkupinu(vybrano)
         End If
     End Sub
 
-    ''' <summary>objemové průměry bloků skupiny</summary>
+    ''' <summary>Volume-weighted averages of the blocks of the group.</summary>
     Private Function EkvivalentniMatter() As Matter
         Dim objemy As New List(Of Double), materialy As New List(Of Matter)
         For Each blok As Blocks3D.Block3D In skupina.collOfBlock3D
@@ -84,9 +84,9 @@ Public Class frmAdd3DVrstvu
             Services.mboxEx(My.Resources.str_Zadejte_tloustku_vrstvy) : Me.txtWidth.Select() : Exit Sub
         End If
 
-        ' Skupina se posune do počátku a ve směru tloušťky dostane zadanou tloušťku; Expand vrátí
-        ' zprávu, pokud ji ve směru tloušťky roztáhnout nelze.
-        ' Tloušťka zobrazená zaokrouhleně na 0.1 mm znamená beze změny.
+        ' The group is moved to the origin and gets the entered thickness along the thickness
+        ' direction. Expand returns a message if it cannot stretch that way. A thickness equal to the
+        ' shown one, rounded to 0.1 mm, means no change.
         Dim rozmer As Vector3D = skupina.Max - skupina.Min
         If Math.Round(Tloustka() * 1000, 1) = Me.txtWidth.GetText Then
         ElseIf typKce = Blocks3D.enTypKonstrukce.wall Then

@@ -2,10 +2,11 @@ Imports System.Windows.Forms
 Imports System.Windows.Media.Media3D
 
 ''' <summary>
-''' Vrstva s bodovými tepelnými mosty, jeden charakteristický výsek: most průřezu a x b prochází
-''' celou tloušťkou a opakuje se po vzdálenostech sA a sB. Výsek tvoří tři bloky (most a dva bloky
-''' materiálu vrstvy kolem něj) a roztažitelná je jen tloušťka. Ekvivalentní hodnoty jsou plošné
-''' průměry s podílem mostu f = a * b / (sA * sB).
+''' A layer with point thermal bridges, as one representative section: a bridge of cross-section
+''' a x b runs through the full thickness and repeats at spacings sA and sB. The section is three
+''' blocks (the bridge and two blocks of the layer material around it), and only the thickness can
+''' stretch. Equivalent values are area-weighted averages with the bridge fraction
+''' f = a * b / (sA * sB).
 ''' </summary>
 Public Class frmAddBodove
     Private rows As DataGridViewRowCollection
@@ -21,8 +22,8 @@ Public Class frmAddBodove
     Private ekv As Matter
 
     ''' <summary>
-    ''' Se záporným SelectedRowindex1 se vrstva přidá jako nový řádek, jinak se načte z řádku a na
-    ''' OK se v něm přepíše.
+    ''' A negative SelectedRowindex1 means the layer is appended as a new row. Otherwise it is loaded
+    ''' from that row and overwritten there on OK.
     ''' </summary>
     Sub New(_meshblock As Blocks3D.MeshBlock3D _
             , dgwcolBlock3DGroupVrstvaName1 As String _
@@ -59,20 +60,21 @@ Public Class frmAddBodove
         Prepocitat()
     End Sub
 
-    ''' <summary>osa tloušťky, osa a, osa b (0 = x, 1 = y, 2 = z): u stěny x, y, z, jinak y, x, z</summary>
+    ''' <summary>Thickness axis, a axis, b axis (0 = x, 1 = y, 2 = z): x, y, z in walls, otherwise y, x, z.</summary>
     Private Function OsyVrstvy() As Integer()
         If typKce = Blocks3D.enTypKonstrukce.wall Then Return {0, 1, 2}
         Return {1, 0, 2}
     End Function
 
-    ''' <summary>bod se souřadnicemi t ve směru tloušťky, a a b v rovině vrstvy</summary>
+    ''' <summary>Point with t along the thickness and a and b in the plane of the layer.</summary>
     Private Function Bod(t As Double, a As Double, b As Double) As Point3D
         Dim osy() As Integer = OsyVrstvy()
         Return frmAddKrokve.Bod(osy(0), t, osy(1), a, osy(2), b)
     End Function
 
     ''' <summary>
-    ''' Plošné průměry s podílem mostu f. Např. most 50 x 50 mm po 500 x 500 mm dá f 0.01.
+    ''' Area-weighted averages with the bridge fraction f. Example: a 50 x 50 mm bridge every
+    ''' 500 x 500 mm gives f 0.01.
     ''' </summary>
     Private Sub Prepocitat() Handles txtMostA.TextChanged, txtMostB.TextChanged, txtRoztecA.TextChanged, txtRoztecB.TextChanged
         If Not (bMatriceVybrana And bMostVybran) Then Exit Sub
@@ -124,8 +126,8 @@ Public Class frmAddBodove
     End Function
 
     ''' <summary>
-    ''' Bloky výseku: most [0, a] x [0, b], materiál vrstvy [a, sA] x [0, sB] a [0, a] x [b, sB],
-    ''' všechny přes celou tloušťku.
+    ''' Blocks of the section: bridge [0, a] x [0, b], layer material [a, sA] x [0, sB] and
+    ''' [0, a] x [b, sB], all through the full thickness.
     ''' </summary>
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         If ValidateInput() = False Then Exit Sub

@@ -2,11 +2,11 @@ Imports System.Windows.Forms
 Imports System.Windows.Media.Media3D
 
 ''' <summary>
-''' Kvazihomogenní vrstva izolace s kotvami (hmoždinkami): jeden blok izolace, jehož lambda je
-''' zvětšena o vliv kotev. Přirážka k součiniteli prostupu tepla je n * chi (počet kotev na m2
-''' krát bodový činitel prostupu tepla jedné kotvy); ekvivalentní lambda je taková, aby odpor
-''' vrstvy klesl právě o tolik, o kolik klesne celkový odpor konstrukce. Tloušťku vrstvy pak
-''' nelze roztahovat, ostatní směry ano.
+''' Quasi-homogeneous insulation layer with anchors: one insulation block whose λ is raised by the
+''' effect of the anchors. The addition to the thermal transmittance is n * chi (anchors per m2
+''' times the point thermal transmittance of one anchor). The equivalent λ makes the layer's
+''' resistance drop by exactly as much as the total resistance of the construction drops. The
+''' layer thickness then cannot stretch, the other directions can.
 ''' </summary>
 Public Class frmAddHmozdinky
     Private rows As DataGridViewRowCollection
@@ -14,17 +14,17 @@ Public Class frmAddHmozdinky
     Private typKce As Blocks3D.enTypKonstrukce
     Private selectedRowindex As Integer
     Private Meshblock1 As Blocks3D.MeshBlock3D
-    ''' <summary>materiál izolace z databáze nebo z upravované vrstvy</summary>
+    ''' <summary>Insulation material from the database or from the layer being edited.</summary>
     Private izolace As Matter
     Private bIzolaceVybrana As Boolean
-    ''' <summary>bodové činitele kotev [W/K] v pořadí položek cbTypKotvy</summary>
+    ''' <summary>Point transmittances of the anchors [W/K], in the order of the cbTypKotvy items.</summary>
     Private chiKotev As New List(Of Double)
-    ''' <summary>odhad celkového odporu konstrukce bez této vrstvy [m2K/W]</summary>
+    ''' <summary>Estimated total resistance of the construction without this layer [m2K/W].</summary>
     Private RostatnichVrstev As Double
 
     ''' <summary>
-    ''' OdhadR je odhad celkového odporu konstrukce (povrchy a všechny řádky tabulky) před touto
-    ''' úpravou. U upravované vrstvy se od něj její dosavadní odpor odečte.
+    ''' OdhadR is the estimated total resistance of the construction (surfaces and all table rows)
+    ''' before this edit. For a layer being edited, its current resistance is subtracted from it.
     ''' </summary>
     Sub New(_meshblock As Blocks3D.MeshBlock3D _
             , dgwcolBlock3DGroupVrstvaName1 As String _
@@ -44,7 +44,7 @@ Public Class frmAddHmozdinky
         selectedRowindex = SelectedRowindex1
         RostatnichVrstev = OdhadR
 
-        ' Typy kotev a jejich bodové činitele z tabulky Hmoždinky databáze.
+        ' Anchor types and their point transmittances come from the database's Hmoždinky table.
         For Each radek As DataGridViewRow In MDIParent1.Databaze.dgwHmozdinky.Rows
             If radek.IsNewRow Then Continue For
             Me.cbTypKotvy.Items.Add(radek.Cells(MDIParent1.Databaze.dgwcolHmozdinkaTyp.Name).Value)
@@ -72,9 +72,9 @@ Public Class frmAddHmozdinky
     End Sub
 
     ''' <summary>
-    ''' Ekvivalentní lambda: Rt = R ostatních + d / lambda izolace, U' = 1 / Rt + n * chi a vrstva
-    ''' dostane odpor d / lambda - (Rt - 1 / U'). Např. Rt 5, n 6, chi 0.002 dají dU 0.012 a odpor
-    ''' vrstvy menší o 0.28.
+    ''' Equivalent λ: Rt = R of the other layers + d / λ of the insulation, U' = 1 / Rt + n * chi,
+    ''' and the layer gets the resistance d / λ - (Rt - 1 / U'). Example: Rt 5, n 6 and chi 0.002
+    ''' give dU 0.012 and a layer resistance lower by 0.28.
     ''' </summary>
     Private Sub Prepocitat() Handles txtWidth.TextChanged, txtLambdaIz.TextChanged, txtPocetKotev.TextChanged, txtChi.TextChanged
         Dim d As Double = Me.txtWidth.GetText / 1000
@@ -113,15 +113,16 @@ Public Class frmAddHmozdinky
         ElseIf Me.txtChi.GetText < 0 Or Me.txtPocetKotev.GetText < 0 Then
             Services.mboxEx(My.Resources.str_Zadejte_bodovy_cinitel_prostupu) : Me.txtChi.Select() : Return False
         ElseIf Me.txtEkvivalLambda.GetText <= 0 Then
-            ' Kotvy by ubraly víc, než je odpor izolace.
+            ' The anchors would take away more than the resistance of the insulation.
             Services.mboxEx(My.Resources.str_Zadejte_bodovy_cinitel_prostupu) : Me.txtChi.Select() : Return False
         End If
         Return True
     End Function
 
     ''' <summary>
-    ''' Blok izolace s ekvivalentní lambdou; lambda0 nese lambdu samotné izolace a kotvy jejich počet
-    ''' a bodový činitel, aby šla vrstva znovu upravit.
+    ''' Insulation block with the equivalent λ. lambda0 keeps the λ of the insulation alone, and
+    ''' pocetKotev_m2 and bodovyCinitelProstupuTepla keep the anchor count and point transmittance,
+    ''' so the layer can be edited again.
     ''' </summary>
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         Prepocitat()

@@ -2,10 +2,11 @@ Imports System.Windows.Forms
 Imports System.Windows.Media.Media3D
 
 ''' <summary>
-''' Vrstva s krokvemi (nebo latěmi) a výplní mezi nimi, jeden charakteristický výsek: krokev šířky
-''' SirkaKrokve a výplň do osové vzdálenosti RoztecKrokvi. Krokve mají pevnou vzdálenost ve směru
-''' z, latě u stěny ve směru y a u střech a podlah ve směru x; ostatní směry jsou roztažitelné.
-''' Ekvivalentní hodnoty jsou plošné průměry obou částí (paralelní tok), tedy jen hrubý odhad.
+''' A layer of rafters (or battens) with infill between them, as one representative section: a
+''' rafter of width SirkaKrokve and infill up to the centre spacing RoztecKrokvi. Rafters have a
+''' fixed spacing along z, battens along y in walls and along x in roofs and floors. The other
+''' directions can stretch. Equivalent values are area-weighted averages of both parts (parallel
+''' flow), so they are only a rough estimate.
 ''' </summary>
 Public Class frmAddKrokve
     Private rows As DataGridViewRowCollection
@@ -14,25 +15,25 @@ Public Class frmAddKrokve
     Private selectedRowindex As Integer
     Private Meshblock1 As Blocks3D.MeshBlock3D
 
-    ''' <summary>blok krokve (první dítě skupiny); jeho Matter čte i frmInput.FazovyPosun</summary>
+    ''' <summary>The rafter block (first child of the group). frmInput.FazovyPosun also reads its Matter.</summary>
     Public krokev As Blocks3D.Block3D
-    ''' <summary>blok výplně mezi krokvemi (druhé dítě skupiny)</summary>
+    ''' <summary>The infill block between the rafters (second child of the group).</summary>
     Public izolace As Blocks3D.Block3D
-    ''' <summary>osová vzdálenost krokví [m]</summary>
+    ''' <summary>Centre spacing of the rafters [m].</summary>
     Public RoztecKrokvi As Double
-    ''' <summary>šířka krokve [m]</summary>
+    ''' <summary>Rafter width [m].</summary>
     Public SirkaKrokve As Double
 
     Public ekvivalentniLambda As Double
     Public ekvivalentniMju As Double
     Public ekvivalentnihustota As Double
-    ''' <summary>cp taková, aby hustota * cp byla objemovým průměrem tepelných kapacit obou částí</summary>
+    ''' <summary>cp such that hustota * cp is the volume-weighted average heat capacity of both parts.</summary>
     Public ekvivalentnicpDleObjemu As Double
 
     ''' <summary>
-    ''' Se záporným SelectedRowindex1 se vrstva přidá jako nový řádek, jinak se načte z řádku a na
-    ''' OK se v něm přepíše. Konstruktor sám naplní krokev, izolace, rozměry a ekvivalentní hodnoty,
-    ''' takže je lze číst i bez zobrazení formuláře.
+    ''' A negative SelectedRowindex1 means the layer is appended as a new row. Otherwise it is loaded
+    ''' from that row and overwritten there on OK. The constructor itself fills krokev, izolace, the
+    ''' dimensions and the equivalent values, so they can be read without showing the form.
     ''' </summary>
     Sub New(_meshblock As Blocks3D.MeshBlock3D _
             , dgwcolBlock3DGroupVrstvaName1 As String _
@@ -71,7 +72,7 @@ Public Class frmAddKrokve
         Prepocitat()
     End Sub
 
-    ''' <summary>0 = x, 1 = y, 2 = z; tloušťka je u stěny v x, jinak v y</summary>
+    ''' <summary>0 = x, 1 = y, 2 = z. Thickness runs along x in walls, otherwise along y.</summary>
     Private Function OsaTloustky() As Integer
         Return If(typKce = Blocks3D.enTypKonstrukce.wall, 0, 1)
     End Function
@@ -92,9 +93,10 @@ Public Class frmAddKrokve
     End Function
 
     ''' <summary>
-    ''' Vážené průměry materiálů (váhy jsou podíly plochy nebo objemu): lambda, rho a rho*cp
-    ''' váženě, mju přes difuzní vodivosti 1/mju. Např. krokev 0.18 s vahou 0.1 a izolace 0.04
-    ''' s vahou 0.9 dají lambda 0.054. Slouží i dialogům frmAddBodove a frmAdd3DVrstvu.
+    ''' Weighted averages of the materials (weights are area or volume fractions). λ, ρ and ρ*cp are
+    ''' averaged directly, μ through the diffusion conductances 1/μ. Example: a rafter of 0.18 with
+    ''' weight 0.1 and insulation of 0.04 with weight 0.9 give λ 0.054. Also used by frmAddBodove
+    ''' and frmAdd3DVrstvu.
     ''' </summary>
     Friend Shared Function VazenyPrumer(vahy As IList(Of Double), materialy As IList(Of Matter)) As Matter
         Dim suma, lambdaV, mjuV, rhoV, rhoCpV As Double
@@ -114,7 +116,7 @@ Public Class frmAddKrokve
         Return ekv
     End Function
 
-    ''' <summary>plošné průměry s podílem krokve f = b / s</summary>
+    ''' <summary>Area-weighted averages with the rafter fraction f = b / s.</summary>
     Private Sub Prepocitat()
         If krokev Is Nothing OrElse izolace Is Nothing OrElse RoztecKrokvi <= 0 Then Exit Sub
         Dim f As Double = SirkaKrokve / RoztecKrokvi
@@ -133,9 +135,9 @@ Public Class frmAddKrokve
         Prepocitat()
     End Sub
 
-    ''' <summary>Vybere materiál z databáze stejně jako frmAddHomogenniVrstvu, s b3DBlok 3D blok
-    ''' z projektu nebo ze souboru; Nothing při zrušení. Slouží i dialogům frmAddBodove,
-    ''' frmAddHmozdinky a frmAdd3DVrstvu.</summary>
+    ''' <summary>Picks a material from the database as frmAddHomogenniVrstvu does, or with b3DBlok a
+    ''' 3D block from the project or from a file. Returns Nothing on cancel. Also used by
+    ''' frmAddBodove, frmAddHmozdinky and frmAdd3DVrstvu.</summary>
     Friend Shared Function VybratMaterial(Meshblock1 As Blocks3D.MeshBlock3D, Optional b3DBlok As Boolean = False) As Object
         Meshblock1.Save(Meshblock1.backupDirectory & "\new", False)
         Dim frm1 As New frmSelectMatFromDB(MDIParent1, Meshblock1.backupDirectory & "\new", Not b3DBlok, b3DBlok)
@@ -191,8 +193,9 @@ Public Class frmAddKrokve
     End Function
 
     ''' <summary>
-    ''' Postaví skupinu ze dvou nových bloků (krokev od 0 do b, výplň od b do s ve směru roztečí,
-    ''' oba přes celou tloušťku a 0.5 m ve zbylém směru) a vloží ji do řádku tabulky.
+    ''' Builds a group of two new blocks (rafter from 0 to b, infill from b to s along the spacing,
+    ''' both through the full thickness and 0.5 m in the remaining direction) and puts it into the
+    ''' table row.
     ''' </summary>
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         If ValidateInput() = False Then Exit Sub
@@ -236,8 +239,8 @@ Public Class frmAddKrokve
     End Sub
 
     ''' <summary>
-    ''' Skupina vrstvy z bloků: bloky dostanou její typ a roztažitelnost, meze se spočtou z bloků.
-    ''' Slouží i dialogům frmAddHmozdinky a frmAddBodove.
+    ''' Layer group made of the blocks. The blocks get its type and stretchability, and its bounds
+    ''' are computed from the blocks. Also used by frmAddHmozdinky and frmAddBodove.
     ''' </summary>
     Friend Shared Function NovaSkupina(nazev As String, ekv As Matter, typ As Blocks3D.enTypVrstvy,
                                        roztazitelnost As bPseudoVector3D, ParamArray bloky() As Blocks3D.Block3D) As Blocks3D.Block3DGroup
@@ -257,8 +260,8 @@ Public Class frmAddKrokve
     End Function
 
     ''' <summary>
-    ''' Se záporným selectedRowindex přidá skupinu jako nový řádek tabulky, jinak ji zapíše do
-    ''' řádku selectedRowindex. Slouží i ostatním dialogům vrstev.
+    ''' A negative selectedRowindex appends the group as a new table row. Otherwise the group is
+    ''' written into row selectedRowindex. Also used by the other layer dialogs.
     ''' </summary>
     Friend Shared Sub VlozitDoRadku(skupina As Blocks3D.Block3DGroup, rows As DataGridViewRowCollection,
                                     dgwcolBlock3DGroupVrstvaName As String, selectedRowindex As Integer)
