@@ -23,6 +23,7 @@ Partial Class frmAdd3DVrstvu
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmAdd3DVrstvu))
         Me.btnSelect3DBlok = New System.Windows.Forms.Button()
         Me.lblVrstvaName = New System.Windows.Forms.Label()
         Me.txtVrstvaName = New Bratemex.MyControls.TextBox()
@@ -38,7 +39,7 @@ Partial Class frmAdd3DVrstvu
         Me.btnSelect3DBlok.Name = "btnSelect3DBlok"
         Me.btnSelect3DBlok.Size = New System.Drawing.Size(210, 23)
         Me.btnSelect3DBlok.TabIndex = 0
-        Me.btnSelect3DBlok.Text = "3D blok z projektu nebo souboru..."
+        resources.ApplyResources(Me.btnSelect3DBlok, "btnSelect3DBlok")
         Me.btnSelect3DBlok.UseVisualStyleBackColor = True
         '
         'lblVrstvaName
@@ -48,7 +49,7 @@ Partial Class frmAdd3DVrstvu
         Me.lblVrstvaName.Name = "lblVrstvaName"
         Me.lblVrstvaName.Size = New System.Drawing.Size(210, 18)
         Me.lblVrstvaName.TabIndex = 1
-        Me.lblVrstvaName.Text = "Název vrstvy"
+        resources.ApplyResources(Me.lblVrstvaName, "lblVrstvaName")
         '
         'txtVrstvaName
         '
@@ -66,7 +67,7 @@ Partial Class frmAdd3DVrstvu
         Me.lblWidth.Name = "lblWidth"
         Me.lblWidth.Size = New System.Drawing.Size(210, 18)
         Me.lblWidth.TabIndex = 3
-        Me.lblWidth.Text = "Tloušťka vrstvy d (mm)"
+        resources.ApplyResources(Me.lblWidth, "lblWidth")
         '
         'txtWidth
         '
@@ -83,7 +84,7 @@ Partial Class frmAdd3DVrstvu
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(90, 25)
         Me.btnOK.TabIndex = 5
-        Me.btnOK.Text = "OK"
+        resources.ApplyResources(Me.btnOK, "btnOK")
         Me.btnOK.UseVisualStyleBackColor = True
         '
         'frmAdd3DVrstvu
@@ -103,7 +104,7 @@ Partial Class frmAdd3DVrstvu
         Me.MinimizeBox = False
         Me.Name = "frmAdd3DVrstvu"
         Me.ShowInTaskbar = False
-        Me.Text = "3D vrstva"
+        resources.ApplyResources(Me, "$this")
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

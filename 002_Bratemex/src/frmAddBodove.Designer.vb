@@ -23,6 +23,7 @@ Partial Class frmAddBodove
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmAddBodove))
         Me.btnSelectMatrice = New System.Windows.Forms.Button()
         Me.txtMatrice = New Bratemex.MyControls.TextBox()
         Me.btnSelectMost = New System.Windows.Forms.Button()
@@ -53,14 +54,14 @@ Partial Class frmAddBodove
         Me.btnSelectMatrice.Name = "btnSelectMatrice"
         Me.btnSelectMatrice.Size = New System.Drawing.Size(210, 23)
         Me.btnSelectMatrice.TabIndex = 0
-        Me.btnSelectMatrice.Text = "Materiál vrstvy z databáze..."
+        resources.ApplyResources(Me.btnSelectMatrice, "btnSelectMatrice")
         Me.btnSelectMatrice.UseVisualStyleBackColor = True
         '
         'txtMatrice
         '
         Me.txtMatrice.ConvertNaNToZero = True
         Me.txtMatrice.EntryType = Bratemex.MyControls.TextBox.enEntryType.ReadOnly
-        Me.txtMatrice.KeyPressMessageIfNotEnabled = "Hodnotu nelze měnit, je určena výběrem z databáze."
+        resources.ApplyResources(Me.txtMatrice, "txtMatrice")
         Me.txtMatrice.Location = New System.Drawing.Point(230, 13)
         Me.txtMatrice.Name = "txtMatrice"
         Me.txtMatrice.Size = New System.Drawing.Size(250, 20)
@@ -72,14 +73,14 @@ Partial Class frmAddBodove
         Me.btnSelectMost.Name = "btnSelectMost"
         Me.btnSelectMost.Size = New System.Drawing.Size(210, 23)
         Me.btnSelectMost.TabIndex = 2
-        Me.btnSelectMost.Text = "Materiál mostu z databáze..."
+        resources.ApplyResources(Me.btnSelectMost, "btnSelectMost")
         Me.btnSelectMost.UseVisualStyleBackColor = True
         '
         'txtMost
         '
         Me.txtMost.ConvertNaNToZero = True
         Me.txtMost.EntryType = Bratemex.MyControls.TextBox.enEntryType.ReadOnly
-        Me.txtMost.KeyPressMessageIfNotEnabled = "Hodnotu nelze měnit, je určena výběrem z databáze."
+        resources.ApplyResources(Me.txtMost, "txtMost")
         Me.txtMost.Location = New System.Drawing.Point(230, 41)
         Me.txtMost.Name = "txtMost"
         Me.txtMost.Size = New System.Drawing.Size(250, 20)
@@ -92,7 +93,7 @@ Partial Class frmAddBodove
         Me.lblNazev.Name = "lblNazev"
         Me.lblNazev.Size = New System.Drawing.Size(210, 18)
         Me.lblNazev.TabIndex = 4
-        Me.lblNazev.Text = "Název vrstvy"
+        resources.ApplyResources(Me.lblNazev, "lblNazev")
         '
         'lblVrstvaName
         '
@@ -110,7 +111,7 @@ Partial Class frmAddBodove
         Me.lblWidth.Name = "lblWidth"
         Me.lblWidth.Size = New System.Drawing.Size(210, 18)
         Me.lblWidth.TabIndex = 6
-        Me.lblWidth.Text = "Tloušťka vrstvy d (mm)"
+        resources.ApplyResources(Me.lblWidth, "lblWidth")
         '
         'txtWidth
         '
@@ -128,7 +129,7 @@ Partial Class frmAddBodove
         Me.lblMostA.Name = "lblMostA"
         Me.lblMostA.Size = New System.Drawing.Size(210, 18)
         Me.lblMostA.TabIndex = 8
-        Me.lblMostA.Text = "Rozměr mostu a (mm)"
+        resources.ApplyResources(Me.lblMostA, "lblMostA")
         '
         'txtMostA
         '
@@ -146,7 +147,7 @@ Partial Class frmAddBodove
         Me.lblMostB.Name = "lblMostB"
         Me.lblMostB.Size = New System.Drawing.Size(210, 18)
         Me.lblMostB.TabIndex = 10
-        Me.lblMostB.Text = "Rozměr mostu b (mm)"
+        resources.ApplyResources(Me.lblMostB, "lblMostB")
         '
         'txtMostB
         '
@@ -164,7 +165,7 @@ Partial Class frmAddBodove
         Me.lblRoztecA.Name = "lblRoztecA"
         Me.lblRoztecA.Size = New System.Drawing.Size(210, 18)
         Me.lblRoztecA.TabIndex = 12
-        Me.lblRoztecA.Text = "Vzdálenost mostů ve směru a (mm)"
+        resources.ApplyResources(Me.lblRoztecA, "lblRoztecA")
         '
         'txtRoztecA
         '
@@ -182,7 +183,7 @@ Partial Class frmAddBodove
         Me.lblRoztecB.Name = "lblRoztecB"
         Me.lblRoztecB.Size = New System.Drawing.Size(210, 18)
         Me.lblRoztecB.TabIndex = 14
-        Me.lblRoztecB.Text = "Vzdálenost mostů ve směru b (mm)"
+        resources.ApplyResources(Me.lblRoztecB, "lblRoztecB")
         '
         'txtRoztecB
         '
@@ -200,13 +201,13 @@ Partial Class frmAddBodove
         Me.lblEkvLambda.Name = "lblEkvLambda"
         Me.lblEkvLambda.Size = New System.Drawing.Size(210, 18)
         Me.lblEkvLambda.TabIndex = 16
-        Me.lblEkvLambda.Text = "Ekvivalentní λ (W/(m·K))"
+        resources.ApplyResources(Me.lblEkvLambda, "lblEkvLambda")
         '
         'txtEkvLambda
         '
         Me.txtEkvLambda.ConvertNaNToZero = True
         Me.txtEkvLambda.EntryType = Bratemex.MyControls.TextBox.enEntryType.ReadOnly
-        Me.txtEkvLambda.KeyPressMessageIfNotEnabled = "Hodnotu nelze měnit, je stanovena výpočtem!"
+        resources.ApplyResources(Me.txtEkvLambda, "txtEkvLambda")
         Me.txtEkvLambda.Location = New System.Drawing.Point(230, 236)
         Me.txtEkvLambda.Name = "txtEkvLambda"
         Me.txtEkvLambda.Size = New System.Drawing.Size(150, 20)
@@ -219,13 +220,13 @@ Partial Class frmAddBodove
         Me.lblEkvMju.Name = "lblEkvMju"
         Me.lblEkvMju.Size = New System.Drawing.Size(210, 18)
         Me.lblEkvMju.TabIndex = 18
-        Me.lblEkvMju.Text = "Ekvivalentní µ (-)"
+        resources.ApplyResources(Me.lblEkvMju, "lblEkvMju")
         '
         'txtEkvMju
         '
         Me.txtEkvMju.ConvertNaNToZero = True
         Me.txtEkvMju.EntryType = Bratemex.MyControls.TextBox.enEntryType.ReadOnly
-        Me.txtEkvMju.KeyPressMessageIfNotEnabled = "Hodnotu nelze měnit, je stanovena výpočtem!"
+        resources.ApplyResources(Me.txtEkvMju, "txtEkvMju")
         Me.txtEkvMju.Location = New System.Drawing.Point(230, 264)
         Me.txtEkvMju.Name = "txtEkvMju"
         Me.txtEkvMju.Size = New System.Drawing.Size(150, 20)
@@ -237,7 +238,7 @@ Partial Class frmAddBodove
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(90, 25)
         Me.btnOK.TabIndex = 20
-        Me.btnOK.Text = "OK"
+        resources.ApplyResources(Me.btnOK, "btnOK")
         Me.btnOK.UseVisualStyleBackColor = True
         '
         'frmAddBodove
@@ -272,7 +273,7 @@ Partial Class frmAddBodove
         Me.MinimizeBox = False
         Me.Name = "frmAddBodove"
         Me.ShowInTaskbar = False
-        Me.Text = "Vrstva s bodovými tepelnými mosty"
+        resources.ApplyResources(Me, "$this")
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

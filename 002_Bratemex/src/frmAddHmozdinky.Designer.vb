@@ -23,6 +23,7 @@ Partial Class frmAddHmozdinky
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmAddHmozdinky))
         Me.btnSelectMatFromDB = New System.Windows.Forms.Button()
         Me.txtVrstvaName = New Bratemex.MyControls.TextBox()
         Me.lblWidth = New System.Windows.Forms.Label()
@@ -53,14 +54,14 @@ Partial Class frmAddHmozdinky
         Me.btnSelectMatFromDB.Name = "btnSelectMatFromDB"
         Me.btnSelectMatFromDB.Size = New System.Drawing.Size(210, 23)
         Me.btnSelectMatFromDB.TabIndex = 0
-        Me.btnSelectMatFromDB.Text = "Izolace z databáze..."
+        resources.ApplyResources(Me.btnSelectMatFromDB, "btnSelectMatFromDB")
         Me.btnSelectMatFromDB.UseVisualStyleBackColor = True
         '
         'txtVrstvaName
         '
         Me.txtVrstvaName.ConvertNaNToZero = True
         Me.txtVrstvaName.EntryType = Bratemex.MyControls.TextBox.enEntryType.ReadOnly
-        Me.txtVrstvaName.KeyPressMessageIfNotEnabled = "Hodnotu nelze měnit, je určena výběrem z databáze."
+        resources.ApplyResources(Me.txtVrstvaName, "txtVrstvaName")
         Me.txtVrstvaName.Location = New System.Drawing.Point(230, 13)
         Me.txtVrstvaName.Name = "txtVrstvaName"
         Me.txtVrstvaName.Size = New System.Drawing.Size(250, 20)
@@ -73,7 +74,7 @@ Partial Class frmAddHmozdinky
         Me.lblWidth.Name = "lblWidth"
         Me.lblWidth.Size = New System.Drawing.Size(210, 18)
         Me.lblWidth.TabIndex = 2
-        Me.lblWidth.Text = "Tloušťka vrstvy d (mm)"
+        resources.ApplyResources(Me.lblWidth, "lblWidth")
         '
         'txtWidth
         '
@@ -91,7 +92,7 @@ Partial Class frmAddHmozdinky
         Me.lblLambdaIz.Name = "lblLambdaIz"
         Me.lblLambdaIz.Size = New System.Drawing.Size(210, 18)
         Me.lblLambdaIz.TabIndex = 4
-        Me.lblLambdaIz.Text = "λ izolace (W/(m·K))"
+        resources.ApplyResources(Me.lblLambdaIz, "lblLambdaIz")
         '
         'txtLambdaIz
         '
@@ -109,7 +110,7 @@ Partial Class frmAddHmozdinky
         Me.lblMjuIz.Name = "lblMjuIz"
         Me.lblMjuIz.Size = New System.Drawing.Size(210, 18)
         Me.lblMjuIz.TabIndex = 6
-        Me.lblMjuIz.Text = "µ izolace (-)"
+        resources.ApplyResources(Me.lblMjuIz, "lblMjuIz")
         '
         'txtMjuIz
         '
@@ -127,7 +128,7 @@ Partial Class frmAddHmozdinky
         Me.lblRhoIz.Name = "lblRhoIz"
         Me.lblRhoIz.Size = New System.Drawing.Size(210, 18)
         Me.lblRhoIz.TabIndex = 8
-        Me.lblRhoIz.Text = "ρ izolace (kg/m3)"
+        resources.ApplyResources(Me.lblRhoIz, "lblRhoIz")
         '
         'txtRhoIz
         '
@@ -145,7 +146,7 @@ Partial Class frmAddHmozdinky
         Me.lblcpIz.Name = "lblcpIz"
         Me.lblcpIz.Size = New System.Drawing.Size(210, 18)
         Me.lblcpIz.TabIndex = 10
-        Me.lblcpIz.Text = "c izolace (J/(kg·K))"
+        resources.ApplyResources(Me.lblcpIz, "lblcpIz")
         '
         'txtcpIz
         '
@@ -163,7 +164,7 @@ Partial Class frmAddHmozdinky
         Me.lblPocetKotev.Name = "lblPocetKotev"
         Me.lblPocetKotev.Size = New System.Drawing.Size(210, 18)
         Me.lblPocetKotev.TabIndex = 12
-        Me.lblPocetKotev.Text = "Počet kotev n (ks/m2)"
+        resources.ApplyResources(Me.lblPocetKotev, "lblPocetKotev")
         '
         'txtPocetKotev
         '
@@ -181,7 +182,7 @@ Partial Class frmAddHmozdinky
         Me.lblTypKotvy.Name = "lblTypKotvy"
         Me.lblTypKotvy.Size = New System.Drawing.Size(210, 18)
         Me.lblTypKotvy.TabIndex = 14
-        Me.lblTypKotvy.Text = "Typ kotvy z databáze"
+        resources.ApplyResources(Me.lblTypKotvy, "lblTypKotvy")
         '
         'cbTypKotvy
         '
@@ -199,7 +200,7 @@ Partial Class frmAddHmozdinky
         Me.lblChi.Name = "lblChi"
         Me.lblChi.Size = New System.Drawing.Size(210, 18)
         Me.lblChi.TabIndex = 16
-        Me.lblChi.Text = "Bodový činitel kotvy χ (W/K)"
+        resources.ApplyResources(Me.lblChi, "lblChi")
         '
         'txtChi
         '
@@ -217,13 +218,13 @@ Partial Class frmAddHmozdinky
         Me.lblEkvivalLambda.Name = "lblEkvivalLambda"
         Me.lblEkvivalLambda.Size = New System.Drawing.Size(210, 18)
         Me.lblEkvivalLambda.TabIndex = 18
-        Me.lblEkvivalLambda.Text = "Ekvivalentní λ (W/(m·K))"
+        resources.ApplyResources(Me.lblEkvivalLambda, "lblEkvivalLambda")
         '
         'txtEkvivalLambda
         '
         Me.txtEkvivalLambda.ConvertNaNToZero = True
         Me.txtEkvivalLambda.EntryType = Bratemex.MyControls.TextBox.enEntryType.ReadOnly
-        Me.txtEkvivalLambda.KeyPressMessageIfNotEnabled = "Hodnotu nelze měnit, je stanovena výpočtem!"
+        resources.ApplyResources(Me.txtEkvivalLambda, "txtEkvivalLambda")
         Me.txtEkvivalLambda.Location = New System.Drawing.Point(230, 264)
         Me.txtEkvivalLambda.Name = "txtEkvivalLambda"
         Me.txtEkvivalLambda.Size = New System.Drawing.Size(150, 20)
@@ -235,7 +236,7 @@ Partial Class frmAddHmozdinky
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(90, 25)
         Me.btnOK.TabIndex = 20
-        Me.btnOK.Text = "OK"
+        resources.ApplyResources(Me.btnOK, "btnOK")
         Me.btnOK.UseVisualStyleBackColor = True
         '
         'frmAddHmozdinky
@@ -270,7 +271,7 @@ Partial Class frmAddHmozdinky
         Me.MinimizeBox = False
         Me.Name = "frmAddHmozdinky"
         Me.ShowInTaskbar = False
-        Me.Text = "Vrstva izolace s kotvami"
+        resources.ApplyResources(Me, "$this")
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

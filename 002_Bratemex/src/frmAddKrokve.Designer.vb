@@ -23,6 +23,7 @@ Partial Class frmAddKrokve
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmAddKrokve))
         Me.btnSelectKrokev = New System.Windows.Forms.Button()
         Me.txtKrokev = New Bratemex.MyControls.TextBox()
         Me.btnSelectIzolace = New System.Windows.Forms.Button()
@@ -51,14 +52,14 @@ Partial Class frmAddKrokve
         Me.btnSelectKrokev.Name = "btnSelectKrokev"
         Me.btnSelectKrokev.Size = New System.Drawing.Size(210, 23)
         Me.btnSelectKrokev.TabIndex = 0
-        Me.btnSelectKrokev.Text = "Krokve / latě z databáze..."
+        resources.ApplyResources(Me.btnSelectKrokev, "btnSelectKrokev")
         Me.btnSelectKrokev.UseVisualStyleBackColor = True
         '
         'txtKrokev
         '
         Me.txtKrokev.ConvertNaNToZero = True
         Me.txtKrokev.EntryType = Bratemex.MyControls.TextBox.enEntryType.ReadOnly
-        Me.txtKrokev.KeyPressMessageIfNotEnabled = "Hodnotu nelze měnit, je určena výběrem z databáze."
+        resources.ApplyResources(Me.txtKrokev, "txtKrokev")
         Me.txtKrokev.Location = New System.Drawing.Point(230, 13)
         Me.txtKrokev.Name = "txtKrokev"
         Me.txtKrokev.Size = New System.Drawing.Size(250, 20)
@@ -70,14 +71,14 @@ Partial Class frmAddKrokve
         Me.btnSelectIzolace.Name = "btnSelectIzolace"
         Me.btnSelectIzolace.Size = New System.Drawing.Size(210, 23)
         Me.btnSelectIzolace.TabIndex = 2
-        Me.btnSelectIzolace.Text = "Výplň mezi nimi z databáze..."
+        resources.ApplyResources(Me.btnSelectIzolace, "btnSelectIzolace")
         Me.btnSelectIzolace.UseVisualStyleBackColor = True
         '
         'txtIzolace
         '
         Me.txtIzolace.ConvertNaNToZero = True
         Me.txtIzolace.EntryType = Bratemex.MyControls.TextBox.enEntryType.ReadOnly
-        Me.txtIzolace.KeyPressMessageIfNotEnabled = "Hodnotu nelze měnit, je určena výběrem z databáze."
+        resources.ApplyResources(Me.txtIzolace, "txtIzolace")
         Me.txtIzolace.Location = New System.Drawing.Point(230, 41)
         Me.txtIzolace.Name = "txtIzolace"
         Me.txtIzolace.Size = New System.Drawing.Size(250, 20)
@@ -89,7 +90,7 @@ Partial Class frmAddKrokve
         Me.rbKrokve.Name = "rbKrokve"
         Me.rbKrokve.Size = New System.Drawing.Size(210, 20)
         Me.rbKrokve.TabIndex = 4
-        Me.rbKrokve.Text = "Krokve (nosné prvky)"
+        resources.ApplyResources(Me.rbKrokve, "rbKrokve")
         Me.rbKrokve.UseVisualStyleBackColor = True
         '
         'rbLate
@@ -98,7 +99,7 @@ Partial Class frmAddKrokve
         Me.rbLate.Name = "rbLate"
         Me.rbLate.Size = New System.Drawing.Size(250, 20)
         Me.rbLate.TabIndex = 5
-        Me.rbLate.Text = "Latě (příčné prvky)"
+        resources.ApplyResources(Me.rbLate, "rbLate")
         Me.rbLate.UseVisualStyleBackColor = True
         '
         'lblVrstvaName
@@ -108,7 +109,7 @@ Partial Class frmAddKrokve
         Me.lblVrstvaName.Name = "lblVrstvaName"
         Me.lblVrstvaName.Size = New System.Drawing.Size(210, 18)
         Me.lblVrstvaName.TabIndex = 6
-        Me.lblVrstvaName.Text = "Název vrstvy"
+        resources.ApplyResources(Me.lblVrstvaName, "lblVrstvaName")
         '
         'txtVrstvaName
         '
@@ -126,7 +127,7 @@ Partial Class frmAddKrokve
         Me.lblWidth.Name = "lblWidth"
         Me.lblWidth.Size = New System.Drawing.Size(210, 18)
         Me.lblWidth.TabIndex = 8
-        Me.lblWidth.Text = "Tloušťka vrstvy d (mm)"
+        resources.ApplyResources(Me.lblWidth, "lblWidth")
         '
         'txtWidth
         '
@@ -144,7 +145,7 @@ Partial Class frmAddKrokve
         Me.lblSirkaKrokve.Name = "lblSirkaKrokve"
         Me.lblSirkaKrokve.Size = New System.Drawing.Size(210, 18)
         Me.lblSirkaKrokve.TabIndex = 10
-        Me.lblSirkaKrokve.Text = "Šířka krokve b (mm)"
+        resources.ApplyResources(Me.lblSirkaKrokve, "lblSirkaKrokve")
         '
         'txtSirkaKrokve
         '
@@ -162,7 +163,7 @@ Partial Class frmAddKrokve
         Me.lblRoztecKrokvi.Name = "lblRoztecKrokvi"
         Me.lblRoztecKrokvi.Size = New System.Drawing.Size(210, 18)
         Me.lblRoztecKrokvi.TabIndex = 12
-        Me.lblRoztecKrokvi.Text = "Osová vzdálenost krokví s (mm)"
+        resources.ApplyResources(Me.lblRoztecKrokvi, "lblRoztecKrokvi")
         '
         'txtRoztecKrokvi
         '
@@ -180,13 +181,13 @@ Partial Class frmAddKrokve
         Me.lblEkvLambda.Name = "lblEkvLambda"
         Me.lblEkvLambda.Size = New System.Drawing.Size(210, 18)
         Me.lblEkvLambda.TabIndex = 14
-        Me.lblEkvLambda.Text = "Ekvivalentní λ (W/(m·K))"
+        resources.ApplyResources(Me.lblEkvLambda, "lblEkvLambda")
         '
         'txtEkvLambda
         '
         Me.txtEkvLambda.ConvertNaNToZero = True
         Me.txtEkvLambda.EntryType = Bratemex.MyControls.TextBox.enEntryType.ReadOnly
-        Me.txtEkvLambda.KeyPressMessageIfNotEnabled = "Hodnotu nelze měnit, je stanovena výpočtem!"
+        resources.ApplyResources(Me.txtEkvLambda, "txtEkvLambda")
         Me.txtEkvLambda.Location = New System.Drawing.Point(230, 208)
         Me.txtEkvLambda.Name = "txtEkvLambda"
         Me.txtEkvLambda.Size = New System.Drawing.Size(150, 20)
@@ -199,13 +200,13 @@ Partial Class frmAddKrokve
         Me.lblEkvMju.Name = "lblEkvMju"
         Me.lblEkvMju.Size = New System.Drawing.Size(210, 18)
         Me.lblEkvMju.TabIndex = 16
-        Me.lblEkvMju.Text = "Ekvivalentní µ (-)"
+        resources.ApplyResources(Me.lblEkvMju, "lblEkvMju")
         '
         'txtEkvMju
         '
         Me.txtEkvMju.ConvertNaNToZero = True
         Me.txtEkvMju.EntryType = Bratemex.MyControls.TextBox.enEntryType.ReadOnly
-        Me.txtEkvMju.KeyPressMessageIfNotEnabled = "Hodnotu nelze měnit, je stanovena výpočtem!"
+        resources.ApplyResources(Me.txtEkvMju, "txtEkvMju")
         Me.txtEkvMju.Location = New System.Drawing.Point(230, 236)
         Me.txtEkvMju.Name = "txtEkvMju"
         Me.txtEkvMju.Size = New System.Drawing.Size(150, 20)
@@ -217,7 +218,7 @@ Partial Class frmAddKrokve
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(90, 25)
         Me.btnOK.TabIndex = 18
-        Me.btnOK.Text = "OK"
+        resources.ApplyResources(Me.btnOK, "btnOK")
         Me.btnOK.UseVisualStyleBackColor = True
         '
         'frmAddKrokve
@@ -250,7 +251,7 @@ Partial Class frmAddKrokve
         Me.MinimizeBox = False
         Me.Name = "frmAddKrokve"
         Me.ShowInTaskbar = False
-        Me.Text = "Vrstva s krokvemi nebo latěmi"
+        resources.ApplyResources(Me, "$this")
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

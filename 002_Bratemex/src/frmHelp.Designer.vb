@@ -22,6 +22,7 @@ Partial Class frmHelp
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmHelp))
         Me.txtHelp = New System.Windows.Forms.TextBox()
         Me.SuspendLayout()
         '
@@ -48,7 +49,7 @@ Partial Class frmHelp
         Me.Name = "frmHelp"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
-        Me.Text = "Nápověda"
+        resources.ApplyResources(Me, "$this")
         Me.TopMost = True
         Me.ResumeLayout(False)
         Me.PerformLayout()

@@ -19,6 +19,7 @@ Partial Class frmMessage
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMessage))
         Me.pbObrazek = New System.Windows.Forms.PictureBox()
         Me.flpMessage = New System.Windows.Forms.FlowLayoutPanel()
         Me.lblMessage = New System.Windows.Forms.Label()
@@ -61,7 +62,7 @@ Partial Class frmMessage
         Me.btnMessageOK.Name = "btnMessageOK"
         Me.btnMessageOK.Size = New System.Drawing.Size(75, 23)
         Me.btnMessageOK.TabIndex = 0
-        Me.btnMessageOK.Text = "OK"
+        resources.ApplyResources(Me.btnMessageOK, "btnMessageOK")
         '
         'frmMessage
         '
