@@ -1,6 +1,6 @@
 ' Tests of the protocol's styles (Styles.DefineStyles) on a MigraDoc document, rendered to PDF as
 ' Tisk does: with the program's FontResolver, which must find a face for Arial on a machine that has
-' only DejaVu fonts.
+' only DejaVu fonts; and of the period number Tisk reads back from ObdobiToString.
 Imports System.IO
 Imports Bratemex
 Imports MigraDoc.DocumentObjectModel
@@ -63,6 +63,22 @@ Public Class ProtocolTests
             Assert.Equal("%PDF-", System.Text.Encoding.ASCII.GetString(head))
         Finally
             File.Delete(pdf)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ObdobiToString_OfA730540Period_GivesTiskItsNumberBack_InCsAndEn()
+        Dim t = Threading.Thread.CurrentThread, c = t.CurrentCulture, ui = t.CurrentUICulture
+        Try
+            For Each name In {"cs-CZ", "en-US"}
+                t.CurrentCulture = New Globalization.CultureInfo(name)
+                t.CurrentUICulture = t.CurrentCulture
+                ' As Tisk reads the period's number back for the row label and the chart's span.
+                Assert.Equal(3, CInt(MyMath.ExtractNumbers(Blocks3D.CommonFunctions.ObdobiToString(Blocks3D.enObdobi.obdobi3)).Replace(".", "")))
+            Next
+        Finally
+            t.CurrentCulture = c
+            t.CurrentUICulture = ui
         End Try
     End Sub
 End Class
