@@ -76,12 +76,13 @@ Public Class frmAddBodove
     ''' Area-weighted averages with the bridge fraction f. Example: a 50 x 50 mm bridge every
     ''' 500 x 500 mm gives f 0.01.
     ''' </summary>
-    Private Sub Prepocitat() Handles txtMostA.TextChanged, txtMostB.TextChanged, txtRoztecA.TextChanged, txtRoztecB.TextChanged
+    Private Sub Prepocitat() Handles txtMostA.TextChanged, txtMostB.TextChanged, txtRoztecA.TextChanged, txtRoztecB.TextChanged, txtWidth.TextChanged
         If Not (bMatriceVybrana And bMostVybran) Then Exit Sub
         Dim plocha As Double = Me.txtRoztecA.GetText * Me.txtRoztecB.GetText
         If plocha <= 0 Then Exit Sub
         Dim f As Double = Me.txtMostA.GetText * Me.txtMostB.GetText / plocha
-        ekv = frmAddKrokve.VazenyPrumer({f, 1 - f}, {most, matrice})
+        Dim d As Double = Me.txtWidth.GetText / 1000
+        ekv = frmAddKrokve.VazenyPrumer({f, 1 - f}, {frmAddKrokve.DoplnitFolii(most, d), frmAddKrokve.DoplnitFolii(matrice, d)})
         ekvivalentniLambda = ekv.lambda
         ekvivalentniMju = ekv.mju
         Me.txtEkvLambda.Text = Math.Round(ekvivalentniLambda, 4)
@@ -118,9 +119,24 @@ Public Class frmAddBodove
         ElseIf Me.txtWidth.GetText <= 0 Then
             Services.mboxEx(My.Resources.str_Zadejte_tloustku_vrstvy) : Me.txtWidth.Select() : Return False
         ElseIf Me.txtMostA.GetText <= 0 Or Me.txtRoztecA.GetText <= Me.txtMostA.GetText Then
-            Services.mboxEx("Rozměr mostu musí být kladný a menší než vzdálenost mostů.") : Me.txtMostA.Select() : Return False
+            Services.mboxEx(My.Resources.str_Rozmer_mostu_musi_byt_kladny) : Me.txtMostA.Select() : Return False
         ElseIf Me.txtMostB.GetText <= 0 Or Me.txtRoztecB.GetText <= Me.txtMostB.GetText Then
-            Services.mboxEx("Rozměr mostu musí být kladný a menší než vzdálenost mostů.") : Me.txtMostB.Select() : Return False
+            Services.mboxEx(My.Resources.str_Rozmer_mostu_musi_byt_kladny) : Me.txtMostB.Select() : Return False
+        ElseIf frmAddKrokve.JeVzduchovaMezera(matrice) Then
+            Services.mboxEx(My.Resources.str_Vzduchovou_mezeru_nelze_jako_izolaci) : Me.btnSelectMatrice.Select() : Return False
+        End If
+        ' The bridge is checked with the rafter's messages and the layer material with the
+        ' insulation's; foils and coatings with the λ and µ of this thickness.
+        Dim d As Double = Me.txtWidth.GetText / 1000
+        Dim mMost As Matter = frmAddKrokve.DoplnitFolii(most, d), mMatrice As Matter = frmAddKrokve.DoplnitFolii(matrice, d)
+        If mMost.lambda <= 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_soucinitel_tepelne_Kr) : Me.btnSelectMost.Select() : Return False
+        ElseIf mMost.mju <= 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_faktor_difuzniho_odporu_Kr) : Me.btnSelectMost.Select() : Return False
+        ElseIf mMatrice.lambda <= 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_soucinitel_tepelne_Iz) : Me.btnSelectMatrice.Select() : Return False
+        ElseIf mMatrice.mju <= 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_faktor_difuzniho_odporu_Iz) : Me.btnSelectMatrice.Select() : Return False
         End If
         Return True
     End Function
@@ -139,9 +155,9 @@ Public Class frmAddBodove
         Dim roztazitelnost = If(typKce = Blocks3D.enTypKonstrukce.wall, New bPseudoVector3D(True, False, False), New bPseudoVector3D(False, True, False))
 
         Dim bloky As New List(Of Blocks3D.Block3D)
-        For Each rozsah In {New With {.m = most, .min = Bod(0, 0, 0), .max = Bod(d, a, b)},
-                            New With {.m = matrice, .min = Bod(0, a, 0), .max = Bod(d, sA, sB)},
-                            New With {.m = matrice, .min = Bod(0, 0, b), .max = Bod(d, a, sB)}}
+        For Each rozsah In {New With {.m = frmAddKrokve.DoplnitFolii(most, d), .min = Bod(0, 0, 0), .max = Bod(d, a, b)},
+                            New With {.m = frmAddKrokve.DoplnitFolii(matrice, d), .min = Bod(0, a, 0), .max = Bod(d, sA, sB)},
+                            New With {.m = frmAddKrokve.DoplnitFolii(matrice, d), .min = Bod(0, 0, b), .max = Bod(d, a, sB)}}
             Dim blok As New Blocks3D.Block3D
             blok.Matter = rozsah.m
             blok.name = rozsah.m.Name

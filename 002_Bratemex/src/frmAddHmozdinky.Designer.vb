@@ -168,7 +168,7 @@ Partial Class frmAddHmozdinky
         'txtPocetKotev
         '
         Me.txtPocetKotev.ConvertNaNToZero = True
-        Me.txtPocetKotev.EntryType = Bratemex.MyControls.TextBox.enEntryType.Num
+        Me.txtPocetKotev.EntryType = Bratemex.MyControls.TextBox.enEntryType.IntegerNumber
         Me.txtPocetKotev.Location = New System.Drawing.Point(230, 180)
         Me.txtPocetKotev.Name = "txtPocetKotev"
         Me.txtPocetKotev.Size = New System.Drawing.Size(150, 20)

@@ -44,11 +44,13 @@ Public Class frmAddHmozdinky
         selectedRowindex = SelectedRowindex1
         RostatnichVrstev = OdhadR
 
-        ' Anchor types and their point transmittances come from the database's Hmoždinky table.
+        ' Anchor types and their point transmittances come from the database's Hmoždinky table. A
+        ' missing χ is read as 0, as frmDatabaze's Load does.
         For Each radek As DataGridViewRow In MDIParent1.Databaze.dgwHmozdinky.Rows
             If radek.IsNewRow Then Continue For
             Me.cbTypKotvy.Items.Add(radek.Cells(MDIParent1.Databaze.dgwcolHmozdinkaTyp.Name).Value)
-            chiKotev.Add(radek.Cells(MDIParent1.Databaze.dgwcolBodovýČinitelProstupuTepla.Name).Value)
+            Dim chi As Object = radek.Cells(MDIParent1.Databaze.dgwcolBodovýČinitelProstupuTepla.Name).Value
+            chiKotev.Add(If(DBNull.Value.Equals(chi), 0, chi))
         Next
 
         If selectedRowindex >= 0 Then
@@ -104,6 +106,8 @@ Public Class frmAddHmozdinky
     Private Function ValidateInput() As Boolean
         If Not bIzolaceVybrana Then
             Services.mboxEx(My.Resources.str_Vyberte_material_izolace_databaze) : Me.btnSelectMatFromDB.Select() : Return False
+        ElseIf frmAddKrokve.JeVzduchovaMezera(izolace) Then
+            Services.mboxEx(My.Resources.str_Vzduchovou_mezeru_nelze_jako_izolaci) : Me.btnSelectMatFromDB.Select() : Return False
         ElseIf Me.txtWidth.GetText <= 0 Then
             Services.mboxEx(My.Resources.str_Zadejte_tloustku_vrstvy) : Me.txtWidth.Select() : Return False
         ElseIf Me.txtLambdaIz.GetText <= 0 Then
@@ -149,6 +153,9 @@ Public Class frmAddHmozdinky
         End If
         block3d.Matter = mat1
         block3d.name = mat1.Name
+        ' Unlike the other layer blocks, the anchor block keeps the stretchability of its group:
+        ' SetDistensibility and OtocitKonstrukci read it there.
+        block3d.IsDistensible = roztazitelnost
         block3d.lambda0 = Me.txtLambdaIz.GetText
         block3d.pocetKotev_m2 = Me.txtPocetKotev.GetText
         block3d.bodovyCinitelProstupuTepla = Me.txtChi.GetText

@@ -120,7 +120,8 @@ Public Class frmAddKrokve
     Private Sub Prepocitat()
         If krokev Is Nothing OrElse izolace Is Nothing OrElse RoztecKrokvi <= 0 Then Exit Sub
         Dim f As Double = SirkaKrokve / RoztecKrokvi
-        Dim ekv As Matter = VazenyPrumer({f, 1 - f}, {krokev.Matter, izolace.Matter})
+        Dim d As Double = Me.txtWidth.GetText / 1000
+        Dim ekv As Matter = VazenyPrumer({f, 1 - f}, {DoplnitFolii(krokev.Matter, d), DoplnitFolii(izolace.Matter, d)})
         ekvivalentniLambda = ekv.lambda
         ekvivalentniMju = ekv.mju
         ekvivalentnihustota = ekv.hustota
@@ -129,7 +130,7 @@ Public Class frmAddKrokve
         Me.txtEkvMju.Text = Math.Round(ekvivalentniMju, 2)
     End Sub
 
-    Private Sub txtRozmery_TextChanged(sender As Object, e As EventArgs) Handles txtSirkaKrokve.TextChanged, txtRoztecKrokvi.TextChanged
+    Private Sub txtRozmery_TextChanged(sender As Object, e As EventArgs) Handles txtSirkaKrokve.TextChanged, txtRoztecKrokvi.TextChanged, txtWidth.TextChanged
         SirkaKrokve = Me.txtSirkaKrokve.GetText / 1000
         RoztecKrokvi = Me.txtRoztecKrokvi.GetText / 1000
         Prepocitat()
@@ -149,6 +150,24 @@ Public Class frmAddKrokve
         Dim m As Matter = vybrano
         m.color = System.Windows.Media.Color.FromArgb(OutputWindow.alpha, m.color.R, m.color.G, m.color.B)
         Return m
+    End Function
+
+    ''' <summary>
+    ''' A foil or coating (ID "Folie…") as frmAddHomogenniVrstvu completes it for the layer thickness
+    ''' d [m]: λ = d / R and µ = Sd / d. Other materials are returned as they are. Also used by
+    ''' frmAddBodove.
+    ''' </summary>
+    Friend Shared Function DoplnitFolii(m As Matter, d As Double) As Matter
+        If m.ID IsNot Nothing AndAlso m.ID.Contains("Folie") Then
+            m.lambda = d / m.R
+            m.mju = m.Sd / d
+        End If
+        Return m
+    End Function
+
+    ''' <summary>Both air gaps of the picker (their ID is an enTypVrstvy name). Also used by frmAddBodove and frmAddHmozdinky.</summary>
+    Friend Shared Function JeVzduchovaMezera(m As Matter) As Boolean
+        Return m.ID = Blocks3D.enTypVrstvy.vzduchMezeraLambdaAutoPocitana.ToString OrElse m.ID = Blocks3D.enTypVrstvy.vzduchMezeraLambdaKonst.ToString
     End Function
 
     Private Sub btnSelectKrokev_Click(sender As Object, e As EventArgs) Handles btnSelectKrokev.Click
@@ -185,9 +204,23 @@ Public Class frmAddKrokve
         ElseIf Me.txtWidth.GetText <= 0 Then
             Services.mboxEx(My.Resources.str_Zadejte_tloustku_vrstvy) : Me.txtWidth.Select() : Return False
         ElseIf SirkaKrokve <= 0 Then
-            Services.mboxEx("Zadejte šířku krokve.") : Me.txtSirkaKrokve.Select() : Return False
+            Services.mboxEx(My.Resources.str_Zadejte_sirku_linearnich_most) : Me.txtSirkaKrokve.Select() : Return False
         ElseIf RoztecKrokvi <= SirkaKrokve Then
-            Services.mboxEx("Osová vzdálenost krokví musí být větší než šířka krokve.") : Me.txtRoztecKrokvi.Select() : Return False
+            Services.mboxEx(My.Resources.str_Osova_vzdalenost_krokvi_musi_byt) : Me.txtRoztecKrokvi.Select() : Return False
+        ElseIf JeVzduchovaMezera(izolace.Matter) Then
+            Services.mboxEx(My.Resources.str_Vzduchovou_mezeru_nelze_jako_izolaci) : Me.btnSelectIzolace.Select() : Return False
+        End If
+        ' Foils and coatings are checked with the λ and µ of this thickness.
+        Dim d As Double = Me.txtWidth.GetText / 1000
+        Dim mKrokev As Matter = DoplnitFolii(krokev.Matter, d), mIzolace As Matter = DoplnitFolii(izolace.Matter, d)
+        If mKrokev.lambda <= 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_soucinitel_tepelne_Kr) : Me.btnSelectKrokev.Select() : Return False
+        ElseIf mKrokev.mju <= 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_faktor_difuzniho_odporu_Kr) : Me.btnSelectKrokev.Select() : Return False
+        ElseIf mIzolace.lambda <= 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_soucinitel_tepelne_Iz) : Me.btnSelectIzolace.Select() : Return False
+        ElseIf mIzolace.mju <= 0 Then
+            Services.mboxEx(My.Resources.str_Zadejte_faktor_difuzniho_odporu_Iz) : Me.btnSelectIzolace.Select() : Return False
         End If
         Return True
     End Function
@@ -207,13 +240,13 @@ Public Class frmAddKrokve
         Dim roztazitelnost As New bPseudoVector3D(p <> 0, p <> 1, p <> 2)
 
         Dim novaKrokev As New Blocks3D.Block3D
-        novaKrokev.Matter = krokev.Matter
+        novaKrokev.Matter = DoplnitFolii(krokev.Matter, d)
         novaKrokev.name = krokev.Matter.Name
         novaKrokev.Min = New Point3D(0, 0, 0)
         novaKrokev.Max = Bod(t, d, p, SirkaKrokve, q, 0.5)
 
         Dim novaIzolace As New Blocks3D.Block3D
-        novaIzolace.Matter = izolace.Matter
+        novaIzolace.Matter = DoplnitFolii(izolace.Matter, d)
         novaIzolace.name = izolace.Matter.Name
         novaIzolace.Min = Bod(t, 0, p, SirkaKrokve, q, 0)
         novaIzolace.Max = Bod(t, d, p, RoztecKrokvi, q, 0.5)
@@ -239,8 +272,9 @@ Public Class frmAddKrokve
     End Sub
 
     ''' <summary>
-    ''' Layer group made of the blocks. The blocks get its type and stretchability, and its bounds
-    ''' are computed from the blocks. Also used by frmAddHmozdinky and frmAddBodove.
+    ''' Layer group made of the blocks. The blocks get its type, the stretchability is set on the
+    ''' group only (as in frmAddHomogenniVrstvu), and its bounds are computed from the blocks. Also
+    ''' used by frmAddHmozdinky and frmAddBodove.
     ''' </summary>
     Friend Shared Function NovaSkupina(nazev As String, ekv As Matter, typ As Blocks3D.enTypVrstvy,
                                        roztazitelnost As bPseudoVector3D, ParamArray bloky() As Blocks3D.Block3D) As Blocks3D.Block3DGroup
@@ -251,7 +285,6 @@ Public Class frmAddKrokve
         Block3DGroup1.IsDistensible = roztazitelnost
         For Each blok In bloky
             blok.typVrstvy = typ
-            blok.IsDistensible = roztazitelnost
             Block3DGroup1.Children.Add(blok)
         Next
         Block3DGroup1.Set_MeshBlockCollections()

@@ -8,7 +8,7 @@ INSERT INTO [Izolace] VALUES (4, 'XPS 300', 'extrudovaný polystyren', 0.034, 10
 INSERT INTO [Izolace] VALUES (5, 'Fasádní deska z minerální vlny', 'minerální vlna', 0.036, 1, 0.9, 840, 135, 'http://www.product.example/izolace/mw-fasada', 'Khaki', 0, '40;50;60;80;100;120;140;160;180;200', 2016);
 INSERT INTO [Izolace] VALUES (6, 'PIR deska s hliníkovou fólií', 'polyisokyanurát', 0.022, 60, 0.05, 1400, 32, 'http://www.product.example/izolace/pir-al', 'LightGoldenrodYellow', 0, '40;60;80;100;120;140;160', 2018);
 INSERT INTO [Izolace] VALUES (7, 'Návlek na potrubí z pěnového PE', 'pěnový polyetylen', 0.040, 5000, 0.9, 1800, 30, 'http://www.product.example/izolace/pe-potrubi', 'SlateGray', 1, '6;9;13;20', 2015);
-INSERT INTO [Fólie] VALUES (1, 'Parozábrana PE 0,2 mm', 60, 0, 'LightGreen');
-INSERT INTO [Fólie] VALUES (2, 'Parobrzda', 2, 0, 'LightBlue');
-INSERT INTO [Fólie] VALUES (3, 'Difúzně otevřená fólie', 0.02, 0, 'Silver');
-INSERT INTO [Fólie] VALUES (4, 'Reflexní parozábrana s hliníkovou vrstvou', 1500, 0, 'Gold');
+INSERT INTO [Fólie] VALUES (1, 'Parozábrana PE 0,2 mm', 60, 0.001, 'LightGreen');
+INSERT INTO [Fólie] VALUES (2, 'Parobrzda', 2, 0.001, 'LightBlue');
+INSERT INTO [Fólie] VALUES (3, 'Difúzně otevřená fólie', 0.02, 0.002, 'Silver');
+INSERT INTO [Fólie] VALUES (4, 'Reflexní parozábrana s hliníkovou vrstvou', 1500, 0.002, 'Gold');

@@ -10,9 +10,9 @@ INSERT INTO [Materiál] VALUES (7, 'Ocel uhlíková', 50, 50, 1000000, 7850, 440
 INSERT INTO [Hmoždinky] VALUES (1, 'Talířová hmoždinka s plastovým trnem', 0.001);
 INSERT INTO [Hmoždinky] VALUES (2, 'Talířová hmoždinka s ocelovým trnem, zapuštěná', 0.002);
 INSERT INTO [Hmoždinky] VALUES (3, 'Talířová hmoždinka s ocelovým trnem, povrchová', 0.004);
-INSERT INTO [Nátěry] VALUES (1, 'Silikátový nátěr', 0.05, 0, 'Ivory');
-INSERT INTO [Nátěry] VALUES (2, 'Akrylátový nátěr', 0.3, 0, 'LightYellow');
-INSERT INTO [Nátěry] VALUES (3, 'Asfaltový nátěr', 20, 0, 'Black');
+INSERT INTO [Nátěry] VALUES (1, 'Silikátový nátěr', 0.05, 0.001, 'Ivory');
+INSERT INTO [Nátěry] VALUES (2, 'Akrylátový nátěr', 0.3, 0.001, 'LightYellow');
+INSERT INTO [Nátěry] VALUES (3, 'Asfaltový nátěr', 20, 0.01, 'Black');
 INSERT INTO [Povrchy] VALUES (1, 'Omítka', 0.93);
 INSERT INTO [Povrchy] VALUES (2, 'Pozinkovaný plech', 0.25);
 INSERT INTO [Povrchy] VALUES (3, 'Hliník lesklý', 0.05);

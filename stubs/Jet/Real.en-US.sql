@@ -10,9 +10,9 @@ INSERT INTO [Materiál] VALUES (7, 'Carbon steel', 50, 50, 1000000, 7850, 440, '
 INSERT INTO [Hmoždinky] VALUES (1, 'Plate anchor, plastic pin', 0.001);
 INSERT INTO [Hmoždinky] VALUES (2, 'Plate anchor, steel pin, recessed', 0.002);
 INSERT INTO [Hmoždinky] VALUES (3, 'Plate anchor, steel pin, surface-mounted', 0.004);
-INSERT INTO [Nátěry] VALUES (1, 'Silicate paint', 0.05, 0, 'Ivory');
-INSERT INTO [Nátěry] VALUES (2, 'Acrylic paint', 0.3, 0, 'LightYellow');
-INSERT INTO [Nátěry] VALUES (3, 'Bitumen coating', 20, 0, 'Black');
+INSERT INTO [Nátěry] VALUES (1, 'Silicate paint', 0.05, 0.001, 'Ivory');
+INSERT INTO [Nátěry] VALUES (2, 'Acrylic paint', 0.3, 0.001, 'LightYellow');
+INSERT INTO [Nátěry] VALUES (3, 'Bitumen coating', 20, 0.01, 'Black');
 INSERT INTO [Povrchy] VALUES (1, 'Plaster', 0.93);
 INSERT INTO [Povrchy] VALUES (2, 'Galvanised sheet steel', 0.25);
 INSERT INTO [Povrchy] VALUES (3, 'Polished aluminium', 0.05);
