@@ -1316,10 +1316,10 @@ Friend Class Tisk
                     ' The attenuation is 1 / (|Ytb,12| × Gama). Gama is read from the internal
                     ' climate grid's dgwcolVrstvaRsFazPosun column. With a modulus of 0.05 and
                     ' Gama = 0.13 the result is about 153.8.
-                    statement = String.Format(My.Resources.str_Teplotni_utlum_toku_vysekem_tepelnym & " = {0:0.0} ", Math.Abs(1 / (Input.Ytb(0, 1).Modul * Gama))) & vbCrLf
+                    statement = String.Format(My.Resources.str_Teplotni_utlum_toku_vysekem_tepelnym1 & " = {0:0.0} ", Math.Abs(1 / (Input.Ytb(0, 1).Modul * Gama))) & vbCrLf
                     paragraph = document.LastSection.AddParagraph(statement, "Vysledek")
 
-                    statement = String.Format(My.Resources.str_Teplotni_utlum_toku_vysekem_mezi & "  νm = {0:0.0} ", Math.Abs(1 / (Input.Ym(0, 1).Modul * Gama))) & vbCrLf
+                    statement = String.Format(My.Resources.str_Teplotni_utlum_toku_vysekem_mezi1 & "  νm = {0:0.0} ", Math.Abs(1 / (Input.Ym(0, 1).Modul * Gama))) & vbCrLf
                     paragraph = document.LastSection.AddParagraph(statement, "Vysledek")
 
                     '## teplotní útlum s negativním fázovým posunem
