@@ -247,4 +247,32 @@ Public Class ServicesTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The language set as the options dialog sets it (the UI culture) picks the texts: the
+    ''' dialog's refusal and the materials database's title are English under en-US, Czech under
+    ''' cs-CZ.
+    ''' </summary>
+    <Fact>
+    Public Sub Language_MessageAndFormTextFollowUiCulture()
+        Using settings As New SettingsScope, boxes As New MessageBoxCloser
+            Dim s = SettingsScope.S
+            s.WorkingDir = temp : s.Emajl = "" : s.Heslo = ""
+            s.DateOfInstalation = Today.AddMonths(-1).AddDays(-1)
+            For Each texty In {({"cs-CZ", "Zadali jste špatné přihlašovací údaje.", "Databáze materiálů"}),
+                               ({"en-US", "You have entered incorrect login details.", "Materials database"})}
+                Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo(texty(0))
+                Using frm = ShowOptions()
+                    frm.txtMoznostiEmail.Text = "user@example.cz"
+                    frm.txtMoznostiHeslo.Text = "AAAAA-AAAAA-AAAAA-AAAAA"
+                    boxes.Texts.Clear()
+                    frm.btnMoznostiOK.PerformClick()
+                    Assert.Equal({texty(1)}, boxes.Texts)
+                End Using
+                Using f As New frmDatabaze
+                    Assert.Equal(texty(2), f.Text)
+                End Using
+            Next
+        End Using
+    End Sub
+
 End Class
