@@ -419,6 +419,7 @@ Partial Public Class frmKlimaVenkovni
             Next
 
             ' CollOblasti is filled inside Klima, so this loop must come after the Klima call.
+            cbOblast.Items.Clear()
             For Each record In CollOblasti
                 If record(0) <> "" Then cbOblast.Items.Add(record(0))
 

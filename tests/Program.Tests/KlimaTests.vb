@@ -22,7 +22,8 @@ Public Class KlimaTests
     ''' Liberec (Česká republika) takes its region, altitude, design temperature and heating season
     ''' from the localities file; the design temperature is the file's -18, not the region formula's
     ''' -17 for 357 m. An altitude typed by hand, 300 m, gives floor(a + b * 2) with the region's a
-    ''' and b from the regions file: -17 in region C, -13 in region A.
+    ''' and b from the regions file: -17 in region C, -13 in region A. After a change of country to
+    ''' Slovenská republika the region list holds that country's regions only, and Oblasť III gives -15.
     ''' </summary>
     <Fact>
     Public Sub Wizard_CountryLocality_GivesDesignTemperatureFromCsv()
@@ -48,6 +49,12 @@ Public Class KlimaTests
                 Assert.Equal("-17", f.txtTeplotaVenkovni.Text)
                 f.cbOblast.SelectedItem = "Oblast A"
                 Assert.Equal("-13", f.txtTeplotaVenkovni.Text)
+
+                t.GetField("langDir", flags).SetValue(f, AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & "\Slovenská republika")
+                t.GetMethod("fillCollLokality", flags).Invoke(f, Nothing)
+                Assert.Equal(New Object() {"Oblasť I", "Oblasť II", "Oblasť III", "Oblasť IV"}, f.cbOblast.Items.Cast(Of Object).ToArray())
+                f.cbOblast.SelectedItem = "Oblasť III"
+                Assert.Equal("-15", f.txtTeplotaVenkovni.Text)
                 Assert.Empty(boxes.Texts)
             End Using
         Finally
