@@ -118,10 +118,10 @@ Partial Public Class frmInput
         'listenery v OutputWindow1
 
         Select Case OutputWindow1.MeshBlock1.typKce
-            Case enTypKonstrukce.typPodlahaDeskove
+            Case enTypKonstrukce.typPodlahaDeskove, enTypKonstrukce.free_3D
 
-                ' Boundaries are re-pointed to the new definitions only for slab floors. Other
-                ' construction types keep their previous references.
+                ' Boundaries are re-pointed to the new definitions only for slab floors and free 3D
+                ' tasks. Other construction types keep their previous references.
                 For Each bcd As BoundaryConditionDefinition In OutputWindow1.MeshBlock1.collOfBoundaryDefinitions
 
                     For Each b As Boundary3D In OutputWindow1.MeshBlock1.collOfBoundary3D
@@ -141,7 +141,10 @@ Partial Public Class frmInput
         End Select
 
         'poslední věc!!!
-        CreateMeshFromDgwRows()
+        ' For free_3D the existing mesh is kept.
+        If OutputWindow1.MeshBlock1.typKce <> enTypKonstrukce.free_3D Then
+            CreateMeshFromDgwRows()
+        End If
     End Sub
 
     Private Sub CreateDGWFromConditionDefinition()
