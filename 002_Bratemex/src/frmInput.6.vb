@@ -405,8 +405,9 @@ Partial Public Class frmInput
                             .obdobi = jakeObdobi
                             PrvniObdobiSOdparem730540 = jakeObdobi
 
-                            ' Only the 730540 periods count; the months of 13788 share the array.
-                            MaxPole(.Vlhkost_kg.Skip(Blocks3D.enObdobi.obdobi1).ToArray, PosledniObdobiSDifuzi730540, Double.PositiveInfinity)
+                            ' Only the 730540 periods of this run count (obdobi1 to jakeObdobi); the
+                            ' months of 13788 share the array and later slots keep an earlier run's values.
+                            MaxPole(.Vlhkost_kg.Skip(Blocks3D.enObdobi.obdobi1).Take(jakeObdobi - Blocks3D.enObdobi.obdobi1 + 1).ToArray, PosledniObdobiSDifuzi730540, Double.PositiveInfinity)
                             PosledniObdobiSDifuzi730540 += Blocks3D.enObdobi.obdobi1
                             txtVysledkyConsole.Text = txtVysledkyConsole.Text & String.Format(str_jiz_nedochazi_ke_kondenzaci_Pocitam, Blocks3D.CommonFunctions.ObdobiToString(PrvniObdobiSOdparem730540), Blocks3D.CommonFunctions.ObdobiToString(PrvniObdobiSOdparem730540 - 2)) & vbNewLine & vbNewLine
                         Else
