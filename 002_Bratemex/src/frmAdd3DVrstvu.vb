@@ -56,6 +56,9 @@ Public Class frmAdd3DVrstvu
     Private Sub btnSelect3DBlok_Click(sender As Object, e As EventArgs) Handles btnSelect3DBlok.Click
         Dim vybrano As Object = frmAddKrokve.VybratMaterial(Meshblock1, True)
         If TypeOf vybrano Is Blocks3D.Block3DGroup Then
+            ' A picked sub-group is still a child of the group that was read; it is detached from it,
+            ' as frmAdd3DBlock does, so that the scene can take it.
+            If vybrano.MyBlock3DGroup IsNot Nothing Then vybrano.MyBlock3DGroup.Children.Remove(vybrano)
             ' The group bounds are recomputed from its blocks before the thickness is read from them.
             Blocks3D.CommonFunctions.SetGroupMinMax(vybrano)
             NacistSkupinu(vybrano)
