@@ -151,7 +151,8 @@ Public Class MDIParent1
         ChildForm.OutputWindow1.Show()
         ChildForm.OutputWindow1.Activate()
         ChildForm.btnZobrazitWPFWindow.Text = My.Resources.str_Zobrazit_editor
-        ShowFrm("new", ChildForm)
+        ' The starting model "new" ships beside the program.
+        ShowFrm(Application.StartupPath & "\new", ChildForm)
         ' Cleared after ShowFrm so the new 3D task has no file and stays unsaved.
         ChildForm.OutputWindow1.MeshBlock1.UlohaFullPath = ""
     End Sub
