@@ -328,6 +328,12 @@ Partial Public Class frmInput
             VyplnitRadekVrstvy(row, skupina.name, Math.Round(d * 1000, 1), m.lambda, m.hustota, m.cp, m.mju, bVypocteno)
             dgwRowShowPictures(row.Index)
         Next
+        ' The size boxes get the model's extents in mm, as CreateMeshFromDgwRows writes and reads them.
+        With OutputWindow1.MeshBlock1
+            txtRozmerX.Text = Math.Round((.Max.X - .Min.X) * 1000, 1)
+            txtRozmerY.Text = Math.Round((.Max.Y - .Min.Y) * 1000, 1)
+            txtRozmerZ.Text = Math.Round((.Max.Z - .Min.Z) * 1000, 1)
+        End With
     End Sub
 
     ''' <summary>
