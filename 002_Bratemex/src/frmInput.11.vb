@@ -117,11 +117,12 @@ Partial Public Class frmInput
         vypis.AppendLine(hlavicky(smer))
         vypis.AppendLine(Blocks3D.CommonFunctions.ObdobiToString(obd) & ";;" & Math.Round(osy(osaA)(idx(osaA)) * 1000, 1) & ";" & Math.Round(osy(osaB)(idx(osaB)) * 1000, 1))
         vypis.AppendLine()
-        Dim nazvyOs() As String = {"x", "y", "z"}
-        vypis.AppendLine(nazvyOs(smer) & " (mm);θ (°C);p (Pa);psat (Pa);φ (%);R (m2K/W);Sd (m);λ (W/mK);µ (-)")
+        ' The node columns: node index; coordinate along the axis; R; Sd; temperature; psat; p.
+        Dim sloupce() As String = {My.Resources.str_index_uzlu_mm_Km_Sd_teplota_sat_Pa_Pa, My.Resources.str_index_uzlu_mm_Km_Sd_teplota_sat_Pa_Pa1, My.Resources.str_index_uzlu_mm_Km_Sd_teplota_sat_Pa_Pa2}
+        vypis.AppendLine(sloupce(smer))
 
-        Dim rTeplotaR = NovaRada("θ (°C)", Drawing.Color.Red, False), rTlakR = NovaRada("p (Pa)", MDIParent1.Modra, True), rPsatR = NovaRada("psat (Pa)", MDIParent1.Oranzova, True)
-        Dim rTeplotaSd = NovaRada("θ (°C)", Drawing.Color.Red, False), rTlakSd = NovaRada("p (Pa)", MDIParent1.Modra, True), rPsatSd = NovaRada("psat (Pa)", MDIParent1.Oranzova, True)
+        Dim rTeplotaR = NovaRada(My.Resources.str_teplota, Drawing.Color.Red, False), rTlakR = NovaRada(My.Resources.str_tlak_par, MDIParent1.Modra, True), rPsatR = NovaRada(My.Resources.str_tlak_sytych_par, MDIParent1.Oranzova, True)
+        Dim rTeplotaSd = NovaRada(My.Resources.str_teplota, Drawing.Color.Red, False), rTlakSd = NovaRada(My.Resources.str_tlak_par, MDIParent1.Modra, True), rPsatSd = NovaRada(My.Resources.str_tlak_sytych_par, MDIParent1.Oranzova, True)
         Dim rRh = NovaRada("φ (%)", MDIParent1.Modra, False)
 
         Dim R As Double = 0, Sd As Double = 0
@@ -134,14 +135,12 @@ Partial Public Class frmInput
                 Sd += dx * m.mju
             End If
             idx(smer) = n
-            bunka(smer) = Math.Min(n, osy(smer).Length - 2)
-            Dim mat As Matter = mb.uzly(obd)(bunka(0), bunka(1), bunka(2)).Matter
             Dim uzel As Uzel3D = mb.uzly(obd)(idx(0), idx(1), idx(2))
             Dim psat As Double = MyMath.P_sat(uzel.temperature)
             Dim rh As Double = 100 * uzel.pressure / psat
 
-            Dim radek() As Double = {Math.Round(osy(smer)(n) * 1000, 1), Math.Round(uzel.temperature, 2), Math.Round(uzel.pressure, 1), Math.Round(psat, 1), Math.Round(rh, 1),
-                                     Math.Round(R, 3), Math.Round(Sd, 3), mat.lambda, mat.mju}
+            Dim radek() As Double = {n, Math.Round(osy(smer)(n) * 1000, 1), Math.Round(R, 3), Math.Round(Sd, 3),
+                                     Math.Round(uzel.temperature, 2), Math.Round(psat, 1), Math.Round(uzel.pressure, 1)}
             vypis.AppendLine(String.Join(";", Array.ConvertAll(radek, Function(v) CStr(v))))
 
             rTeplotaR.Points.AddXY(R, uzel.temperature) : rTlakR.Points.AddXY(R, uzel.pressure) : rPsatR.Points.AddXY(R, psat)
