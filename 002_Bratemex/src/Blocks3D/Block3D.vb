@@ -76,7 +76,8 @@ Public Class Block3D
     Private _steny As List(Of FaceOfBlock)
     Private _hrany As ModelVisual3D
     Private _zakladniSit As New WireFrame
-    Private _aktualniSit As New WireFrame
+    ''' <summary>The actual (calculation) meshes by period, kept as the colour maps are.</summary>
+    Private _aktualniSite As New Dictionary(Of enObdobi, WireFrame)
     Private _mv3dkonstrukce As New ModelVisual3D
     ''' <summary>Colour maps keyed by period and view (see KlicMapy).</summary>
     Private _mapy As New Dictionary(Of String, ModelVisual3D)
@@ -158,7 +159,7 @@ Public Class Block3D
     End Property
 
     ''' <summary>
-    ''' Refreshes the block's models. Colour maps and the actual mesh (results of the previous
+    ''' Refreshes the block's models. Colour maps and actual meshes (results of the previous
     ''' calculation) are always dropped; konstrukce rebuilds faces and edges from Min, Max and Matter;
     ''' sit drops the basic mesh too, which CreateMV3dColorMaps(BasicMesh, sit) builds again.
     ''' </summary>
@@ -167,7 +168,10 @@ Public Class Block3D
             mapa.Content = Nothing
         Next
         _mapy.Clear()
-        _aktualniSit.Points = New Point3DCollection
+        For Each sitObdobi In _aktualniSite.Values
+            sitObdobi.Points = New Point3DCollection
+        Next
+        _aktualniSite.Clear()
         If sit Then _zakladniSit.Points = New Point3DCollection
         If konstrukce Then
             VytvorSteny()
@@ -213,7 +217,8 @@ Public Class Block3D
                     body.Add(New Point3D(Min.X, y, z)) : body.Add(New Point3D(Max.X, y, z))
                 Next
             Next
-            Dim sitObdobi As WireFrame = If(obdobi = enObdobi.BasicMesh, _zakladniSit, _aktualniSit)
+            If obdobi <> enObdobi.BasicMesh AndAlso Not _aktualniSite.ContainsKey(obdobi) Then _aktualniSite.Add(obdobi, New WireFrame)
+            Dim sitObdobi As WireFrame = If(obdobi = enObdobi.BasicMesh, _zakladniSit, _aktualniSite(obdobi))
             sitObdobi.Color = WireframeColor
             sitObdobi.Points = body
             Return
@@ -284,7 +289,8 @@ Public Class Block3D
         End If
         _mv3dkonstrukce.Children.Add(_hrany)
         If _bShowBasicMesh Then _mv3dkonstrukce.Children.Add(_zakladniSit)
-        If _bShowActualMesh Then _mv3dkonstrukce.Children.Add(_aktualniSit)
+        ' The actual mesh of the period shown.
+        If _bShowActualMesh AndAlso _aktualniSite.ContainsKey(_obdobiZobrazeni) Then _mv3dkonstrukce.Children.Add(_aktualniSite(_obdobiZobrazeni))
         Return _mv3dkonstrukce
     End Function
 
