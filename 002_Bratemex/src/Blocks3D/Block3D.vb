@@ -161,7 +161,8 @@ Public Class Block3D
     ''' <summary>
     ''' Refreshes the block's models. Colour maps and actual meshes (results of the previous
     ''' calculation) are always dropped; konstrukce rebuilds faces and edges from Min, Max and Matter;
-    ''' sit drops the basic mesh too, which CreateMV3dColorMaps(BasicMesh, sit) builds again.
+    ''' sit drops the basic mesh too unless it is shown, as not every caller builds it again
+    ''' (bShowBasicMesh builds it when it is switched on).
     ''' </summary>
     Public Sub RefreshVisualModels(konstrukce As Boolean, sit As Boolean)
         For Each mapa In _mapy.Values
@@ -172,7 +173,7 @@ Public Class Block3D
             sitObdobi.Points = New Point3DCollection
         Next
         _aktualniSite.Clear()
-        If sit Then _zakladniSit.Points = New Point3DCollection
+        If sit AndAlso Not _bShowBasicMesh Then _zakladniSit.Points = New Point3DCollection
         If konstrukce Then
             VytvorSteny()
             VytvorHrany()
