@@ -295,27 +295,27 @@ Public Class Block3D
         Return _mv3dkonstrukce
     End Function
 
-    ''' <summary>The box's six faces in the material's colour.</summary>
+    ''' <summary>
+    ''' The box's six faces in the material's colour. A refresh sets the faces anew rather than
+    ''' replacing them, so that a selected face stays the block's face.
+    ''' </summary>
     Private Sub VytvorSteny()
-        ' The new faces replace the old ones in a shown container too.
-        Dim zobrazeno As Boolean = _steny IsNot Nothing AndAlso _mv3dkonstrukce.Children.Contains(_steny(0))
-        If _steny IsNot Nothing Then
-            For Each stena In _steny
-                _mv3dkonstrukce.Children.Remove(stena)
-            Next
-        End If
-        _steny = New List(Of FaceOfBlock)
+        If _steny Is Nothing Then _steny = New List(Of FaceOfBlock)
         Dim barva As Color = Matter.color
-        _steny.Add(New FaceOfBlock(Min, New Point3D(Min.X, Max.Y, Max.Z), New Vector3D(-1, 0, 0), barva))
-        _steny.Add(New FaceOfBlock(New Point3D(Max.X, Min.Y, Min.Z), Max, New Vector3D(1, 0, 0), barva))
-        _steny.Add(New FaceOfBlock(Min, New Point3D(Max.X, Min.Y, Max.Z), New Vector3D(0, -1, 0), barva))
-        _steny.Add(New FaceOfBlock(New Point3D(Min.X, Max.Y, Min.Z), Max, New Vector3D(0, 1, 0), barva))
-        _steny.Add(New FaceOfBlock(Min, New Point3D(Max.X, Max.Y, Min.Z), New Vector3D(0, 0, -1), barva))
-        _steny.Add(New FaceOfBlock(New Point3D(Min.X, Min.Y, Max.Z), Max, New Vector3D(0, 0, 1), barva))
-        If zobrazeno Then
-            For n = 0 To _steny.Count - 1
-                _mv3dkonstrukce.Children.Insert(n, _steny(n))
-            Next
+        NastavStenu(0, Min, New Point3D(Min.X, Max.Y, Max.Z), New Vector3D(-1, 0, 0), barva)
+        NastavStenu(1, New Point3D(Max.X, Min.Y, Min.Z), Max, New Vector3D(1, 0, 0), barva)
+        NastavStenu(2, Min, New Point3D(Max.X, Min.Y, Max.Z), New Vector3D(0, -1, 0), barva)
+        NastavStenu(3, New Point3D(Min.X, Max.Y, Min.Z), Max, New Vector3D(0, 1, 0), barva)
+        NastavStenu(4, Min, New Point3D(Max.X, Max.Y, Min.Z), New Vector3D(0, 0, -1), barva)
+        NastavStenu(5, New Point3D(Min.X, Min.Y, Max.Z), Max, New Vector3D(0, 0, 1), barva)
+    End Sub
+
+    ''' <summary>Sets the face n anew, or makes it when the block has none yet.</summary>
+    Private Sub NastavStenu(n As Integer, a As Point3D, b As Point3D, normala As Vector3D, barva As Color)
+        If n < _steny.Count Then
+            _steny(n).Nastav(a, b, normala, barva)
+        Else
+            _steny.Add(New FaceOfBlock(a, b, normala, barva))
         End If
     End Sub
 

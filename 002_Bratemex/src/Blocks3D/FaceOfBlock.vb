@@ -20,6 +20,12 @@ Public Class FaceOfBlock
     Private _model As New ModelVisual3D
 
     Public Sub New(_min As Point3D, _max As Point3D, _normal As Vector3D, barva As Color)
+        Nastav(_min, _max, _normal, barva)
+        Me.Children.Add(_model)
+    End Sub
+
+    ''' <summary>Sets the face's rectangle and colour: when made, and anew at its block's refresh.</summary>
+    Public Sub Nastav(_min As Point3D, _max As Point3D, _normal As Vector3D, barva As Color)
         Min = _min
         Max = _max
         Normal = _normal
@@ -37,7 +43,6 @@ Public Class FaceOfBlock
         mesh.TriangleIndices = New Int32Collection From {0, 1, 2, 0, 2, 3}
         _model.Content = New GeometryModel3D(mesh, Nothing)
         NastavMaterial()
-        Me.Children.Add(_model)
     End Sub
 
     ''' <summary>Rotating a face rotates its block.</summary>
