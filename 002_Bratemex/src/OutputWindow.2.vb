@@ -154,7 +154,9 @@ Partial Public Class OutputWindow
     End Sub
 
     Private Sub btnEditBlock_Click(ByVal sender As System.Object, ByVal e As System.Windows.RoutedEventArgs) Handles cmnuEditBlock.Click, btnEditBlock.Click
-        Dim dlg As New frmAdd3DBlock(MeshBlock1, selectedVisual, MDIParent, New Vector3D(1, 1, 1), True)
+        ' A selected face edits its block, as it turns its block (FaceOfBlock.Rotate).
+        Dim blok As Object = If(TypeOf selectedVisual Is FaceOfBlock, Blocks3D.CommonFunctions.ParentOfType(selectedVisual, GetType(Block3D)), selectedVisual)
+        Dim dlg As New frmAdd3DBlock(MeshBlock1, blok, MDIParent, New Vector3D(1, 1, 1), True)
         dlg.ShowDialog()
         If dlg.DialogResult = Forms.DialogResult.OK Then
             BackupAndRefresh(True, False)
