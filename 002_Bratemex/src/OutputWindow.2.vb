@@ -532,7 +532,7 @@ Partial Public Class OutputWindow
                 If btnRedo.IsEnabled Then btnredo_Click(btnRedo, e)
             Case Key.Delete
                 If ctrl Then
-                    MouseMode = enMouseMode.delete
+                    If btnDeleteByMouse.IsEnabled Then MouseMode = enMouseMode.delete
                 Else
                     RotateVertical(-uhel)
                 End If

@@ -503,6 +503,8 @@ Partial Public Class OutputWindow
         cmnuEditBlock.IsEnabled = lzeEditovat
         cmnuEditBoundary.IsEnabled = lzeEditovat
         cmnuRotateBlock.IsEnabled = lzeEditovat
+        btnDeleteByMouse.IsEnabled = lzeEditovat
+        btnDeleteByMouse1.IsEnabled = lzeEditovat
 
         ' Only the result maps differ from period to period.
         If ViewMode = enViewMode.heatmap Or ViewMode = enViewMode.moistmap Or ViewMode = enViewMode.RhMap Then
