@@ -539,9 +539,9 @@ Partial Public Class OutputWindow
             Case Key.D
                 MouseMode = enMouseMode.temporaryDelete
             Case Key.Up
-                MoveVertical(krok)
-            Case Key.Down
                 MoveVertical(-krok)
+            Case Key.Down
+                MoveVertical(krok)
             Case Key.NumPad4, Key.M
                 RotateHorizontal(-uhel)
             Case Key.NumPad5, Key.J

@@ -570,13 +570,17 @@ Partial Public Class OutputWindow
         CameraCentreOfRotation += doprava * _delta
     End Sub
 
-    ''' <summary>Moves the camera and its centre of rotation up (negative: down) by _delta metres.</summary>
+    ''' <summary>
+    ''' Moves the camera and its centre of rotation down (negative: up) by _delta metres, the way the
+    ''' screen's y runs (as MoveHorizontal goes with its x): a drag passes minus the mouse's move,
+    ''' so the model follows the mouse.
+    ''' </summary>
     Public Sub MoveVertical(ByVal _delta As Double)
         Dim doprava As Vector3D = Vector3D.CrossProduct(Camera1.LookDirection, Camera1.UpDirection)
         Dim nahoru As Vector3D = Vector3D.CrossProduct(doprava, Camera1.LookDirection)
         nahoru.Normalize()
-        Camera1.Position += nahoru * _delta
-        CameraCentreOfRotation += nahoru * _delta
+        Camera1.Position -= nahoru * _delta
+        CameraCentreOfRotation -= nahoru * _delta
     End Sub
 
     ''' <summary>Orbits the camera about CameraCentreOfRotation round its up direction; _angle in radians.</summary>
