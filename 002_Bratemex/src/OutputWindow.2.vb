@@ -205,11 +205,12 @@ Partial Public Class OutputWindow
         End If
         If KeyboardInfo.GetKeyState(Windows.Forms.Keys.Right).IsPressed Then
             ' Both arrows call the same handler, and the sender tells it which direction to use.
-            btnMinus_Click(btnPlus, New RoutedEventArgs)
+            ' Like their buttons they are off while a calculation runs, whose period it is too.
+            If btnPlus.IsEnabled Then btnMinus_Click(btnPlus, New RoutedEventArgs)
             Exit Sub
         End If
         If KeyboardInfo.GetKeyState(Windows.Forms.Keys.Left).IsPressed Then
-            btnMinus_Click(btnMinus, New RoutedEventArgs)
+            If btnMinus.IsEnabled Then btnMinus_Click(btnMinus, New RoutedEventArgs)
             Exit Sub
         End If
 

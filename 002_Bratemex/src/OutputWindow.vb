@@ -367,17 +367,17 @@ Partial Public Class OutputWindow
         End Set
     End Property
 
-    Private _obdobi As enObdobi = enObdobi.Navrhove
     ''' <summary>
-    ''' The period whose results the maps show. Setting it writes its name into txtObdobi and
-    ''' redraws the model for that period in the current view mode.
+    ''' The period whose results the maps show: MeshBlock1's one, which BackupAndRefresh sets to the
+    ''' design period and a calculation to the period it works on. Setting it writes its name into
+    ''' txtObdobi and redraws the model for that period in the current view mode.
     ''' </summary>
     Public Property obdobi As enObdobi
         Get
-            Return _obdobi
+            Return MeshBlock1.obdobi
         End Get
         Set(value As enObdobi)
-            _obdobi = value
+            MeshBlock1.obdobi = value
             txtObdobi.Text = Blocks3D.CommonFunctions.ObdobiToString(value)
             MeshBlock1.ViewMode(value) = ViewMode
         End Set
