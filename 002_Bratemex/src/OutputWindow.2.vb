@@ -154,7 +154,9 @@ Partial Public Class OutputWindow
     End Sub
 
     Private Sub btnEditBlock_Click(ByVal sender As System.Object, ByVal e As System.Windows.RoutedEventArgs) Handles cmnuEditBlock.Click, btnEditBlock.Click
-        Dim dlg As New frmAdd3DBlock(MeshBlock1, selectedVisual, MDIParent, New Vector3D(1, 1, 1), True)
+        ' A selected face edits its block, as it turns its block (FaceOfBlock.Rotate).
+        Dim blok As Object = If(TypeOf selectedVisual Is FaceOfBlock, Blocks3D.CommonFunctions.ParentOfType(selectedVisual, GetType(Block3D)), selectedVisual)
+        Dim dlg As New frmAdd3DBlock(MeshBlock1, blok, MDIParent, New Vector3D(1, 1, 1), True)
         dlg.ShowDialog()
         If dlg.DialogResult = Forms.DialogResult.OK Then
             BackupAndRefresh(True, False)
@@ -203,11 +205,12 @@ Partial Public Class OutputWindow
         End If
         If KeyboardInfo.GetKeyState(Windows.Forms.Keys.Right).IsPressed Then
             ' Both arrows call the same handler, and the sender tells it which direction to use.
-            btnMinus_Click(btnPlus, New RoutedEventArgs)
+            ' Like their buttons they are off while a calculation runs, whose period it is too.
+            If btnPlus.IsEnabled Then btnMinus_Click(btnPlus, New RoutedEventArgs)
             Exit Sub
         End If
         If KeyboardInfo.GetKeyState(Windows.Forms.Keys.Left).IsPressed Then
-            btnMinus_Click(btnMinus, New RoutedEventArgs)
+            If btnMinus.IsEnabled Then btnMinus_Click(btnMinus, New RoutedEventArgs)
             Exit Sub
         End If
 
@@ -530,16 +533,16 @@ Partial Public Class OutputWindow
                 If btnRedo.IsEnabled Then btnredo_Click(btnRedo, e)
             Case Key.Delete
                 If ctrl Then
-                    MouseMode = enMouseMode.delete
+                    If btnDeleteByMouse.IsEnabled Then MouseMode = enMouseMode.delete
                 Else
                     RotateVertical(-uhel)
                 End If
             Case Key.D
                 MouseMode = enMouseMode.temporaryDelete
             Case Key.Up
-                MoveVertical(krok)
-            Case Key.Down
                 MoveVertical(-krok)
+            Case Key.Down
+                MoveVertical(krok)
             Case Key.NumPad4, Key.M
                 RotateHorizontal(-uhel)
             Case Key.NumPad5, Key.J

@@ -367,17 +367,17 @@ Partial Public Class OutputWindow
         End Set
     End Property
 
-    Private _obdobi As enObdobi = enObdobi.Navrhove
     ''' <summary>
-    ''' The period whose results the maps show. Setting it writes its name into txtObdobi and
-    ''' redraws the model for that period in the current view mode.
+    ''' The period whose results the maps show: MeshBlock1's one, which BackupAndRefresh sets to the
+    ''' design period and a calculation to the period it works on. Setting it writes its name into
+    ''' txtObdobi and redraws the model for that period in the current view mode.
     ''' </summary>
     Public Property obdobi As enObdobi
         Get
-            Return _obdobi
+            Return MeshBlock1.obdobi
         End Get
         Set(value As enObdobi)
-            _obdobi = value
+            MeshBlock1.obdobi = value
             txtObdobi.Text = Blocks3D.CommonFunctions.ObdobiToString(value)
             MeshBlock1.ViewMode(value) = ViewMode
         End Set
@@ -503,6 +503,8 @@ Partial Public Class OutputWindow
         cmnuEditBlock.IsEnabled = lzeEditovat
         cmnuEditBoundary.IsEnabled = lzeEditovat
         cmnuRotateBlock.IsEnabled = lzeEditovat
+        btnDeleteByMouse.IsEnabled = lzeEditovat
+        btnDeleteByMouse1.IsEnabled = lzeEditovat
 
         ' Only the result maps differ from period to period.
         If ViewMode = enViewMode.heatmap Or ViewMode = enViewMode.moistmap Or ViewMode = enViewMode.RhMap Then
@@ -568,13 +570,17 @@ Partial Public Class OutputWindow
         CameraCentreOfRotation += doprava * _delta
     End Sub
 
-    ''' <summary>Moves the camera and its centre of rotation up (negative: down) by _delta metres.</summary>
+    ''' <summary>
+    ''' Moves the camera and its centre of rotation down (negative: up) by _delta metres, the way the
+    ''' screen's y runs (as MoveHorizontal goes with its x): a drag passes minus the mouse's move,
+    ''' so the model follows the mouse.
+    ''' </summary>
     Public Sub MoveVertical(ByVal _delta As Double)
         Dim doprava As Vector3D = Vector3D.CrossProduct(Camera1.LookDirection, Camera1.UpDirection)
         Dim nahoru As Vector3D = Vector3D.CrossProduct(doprava, Camera1.LookDirection)
         nahoru.Normalize()
-        Camera1.Position += nahoru * _delta
-        CameraCentreOfRotation += nahoru * _delta
+        Camera1.Position -= nahoru * _delta
+        CameraCentreOfRotation -= nahoru * _delta
     End Sub
 
     ''' <summary>Orbits the camera about CameraCentreOfRotation round its up direction; _angle in radians.</summary>

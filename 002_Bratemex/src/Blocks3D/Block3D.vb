@@ -76,7 +76,8 @@ Public Class Block3D
     Private _steny As List(Of FaceOfBlock)
     Private _hrany As ModelVisual3D
     Private _zakladniSit As New WireFrame
-    Private _aktualniSit As New WireFrame
+    ''' <summary>The actual (calculation) meshes by period, kept as the colour maps are.</summary>
+    Private _aktualniSite As New Dictionary(Of enObdobi, WireFrame)
     Private _mv3dkonstrukce As New ModelVisual3D
     ''' <summary>Colour maps keyed by period and view (see KlicMapy).</summary>
     Private _mapy As New Dictionary(Of String, ModelVisual3D)
@@ -158,17 +159,21 @@ Public Class Block3D
     End Property
 
     ''' <summary>
-    ''' Refreshes the block's models. Colour maps and the actual mesh (results of the previous
+    ''' Refreshes the block's models. Colour maps and actual meshes (results of the previous
     ''' calculation) are always dropped; konstrukce rebuilds faces and edges from Min, Max and Matter;
-    ''' sit drops the basic mesh too, which CreateMV3dColorMaps(BasicMesh, sit) builds again.
+    ''' sit drops the basic mesh too unless it is shown, as not every caller builds it again
+    ''' (bShowBasicMesh builds it when it is switched on).
     ''' </summary>
     Public Sub RefreshVisualModels(konstrukce As Boolean, sit As Boolean)
         For Each mapa In _mapy.Values
             mapa.Content = Nothing
         Next
         _mapy.Clear()
-        _aktualniSit.Points = New Point3DCollection
-        If sit Then _zakladniSit.Points = New Point3DCollection
+        For Each sitObdobi In _aktualniSite.Values
+            sitObdobi.Points = New Point3DCollection
+        Next
+        _aktualniSite.Clear()
+        If sit AndAlso Not _bShowBasicMesh Then _zakladniSit.Points = New Point3DCollection
         If konstrukce Then
             VytvorSteny()
             VytvorHrany()
@@ -213,7 +218,8 @@ Public Class Block3D
                     body.Add(New Point3D(Min.X, y, z)) : body.Add(New Point3D(Max.X, y, z))
                 Next
             Next
-            Dim sitObdobi As WireFrame = If(obdobi = enObdobi.BasicMesh, _zakladniSit, _aktualniSit)
+            If obdobi <> enObdobi.BasicMesh AndAlso Not _aktualniSite.ContainsKey(obdobi) Then _aktualniSite.Add(obdobi, New WireFrame)
+            Dim sitObdobi As WireFrame = If(obdobi = enObdobi.BasicMesh, _zakladniSit, _aktualniSite(obdobi))
             sitObdobi.Color = WireframeColor
             sitObdobi.Points = body
             Return
@@ -284,31 +290,32 @@ Public Class Block3D
         End If
         _mv3dkonstrukce.Children.Add(_hrany)
         If _bShowBasicMesh Then _mv3dkonstrukce.Children.Add(_zakladniSit)
-        If _bShowActualMesh Then _mv3dkonstrukce.Children.Add(_aktualniSit)
+        ' The actual mesh of the period shown.
+        If _bShowActualMesh AndAlso _aktualniSite.ContainsKey(_obdobiZobrazeni) Then _mv3dkonstrukce.Children.Add(_aktualniSite(_obdobiZobrazeni))
         Return _mv3dkonstrukce
     End Function
 
-    ''' <summary>The box's six faces in the material's colour.</summary>
+    ''' <summary>
+    ''' The box's six faces in the material's colour. A refresh sets the faces anew rather than
+    ''' replacing them, so that a selected face stays the block's face.
+    ''' </summary>
     Private Sub VytvorSteny()
-        ' The new faces replace the old ones in a shown container too.
-        Dim zobrazeno As Boolean = _steny IsNot Nothing AndAlso _mv3dkonstrukce.Children.Contains(_steny(0))
-        If _steny IsNot Nothing Then
-            For Each stena In _steny
-                _mv3dkonstrukce.Children.Remove(stena)
-            Next
-        End If
-        _steny = New List(Of FaceOfBlock)
+        If _steny Is Nothing Then _steny = New List(Of FaceOfBlock)
         Dim barva As Color = Matter.color
-        _steny.Add(New FaceOfBlock(Min, New Point3D(Min.X, Max.Y, Max.Z), New Vector3D(-1, 0, 0), barva))
-        _steny.Add(New FaceOfBlock(New Point3D(Max.X, Min.Y, Min.Z), Max, New Vector3D(1, 0, 0), barva))
-        _steny.Add(New FaceOfBlock(Min, New Point3D(Max.X, Min.Y, Max.Z), New Vector3D(0, -1, 0), barva))
-        _steny.Add(New FaceOfBlock(New Point3D(Min.X, Max.Y, Min.Z), Max, New Vector3D(0, 1, 0), barva))
-        _steny.Add(New FaceOfBlock(Min, New Point3D(Max.X, Max.Y, Min.Z), New Vector3D(0, 0, -1), barva))
-        _steny.Add(New FaceOfBlock(New Point3D(Min.X, Min.Y, Max.Z), Max, New Vector3D(0, 0, 1), barva))
-        If zobrazeno Then
-            For n = 0 To _steny.Count - 1
-                _mv3dkonstrukce.Children.Insert(n, _steny(n))
-            Next
+        NastavStenu(0, Min, New Point3D(Min.X, Max.Y, Max.Z), New Vector3D(-1, 0, 0), barva)
+        NastavStenu(1, New Point3D(Max.X, Min.Y, Min.Z), Max, New Vector3D(1, 0, 0), barva)
+        NastavStenu(2, Min, New Point3D(Max.X, Min.Y, Max.Z), New Vector3D(0, -1, 0), barva)
+        NastavStenu(3, New Point3D(Min.X, Max.Y, Min.Z), Max, New Vector3D(0, 1, 0), barva)
+        NastavStenu(4, Min, New Point3D(Max.X, Max.Y, Min.Z), New Vector3D(0, 0, -1), barva)
+        NastavStenu(5, New Point3D(Min.X, Min.Y, Max.Z), Max, New Vector3D(0, 0, 1), barva)
+    End Sub
+
+    ''' <summary>Sets the face n anew, or makes it when the block has none yet.</summary>
+    Private Sub NastavStenu(n As Integer, a As Point3D, b As Point3D, normala As Vector3D, barva As Color)
+        If n < _steny.Count Then
+            _steny(n).Nastav(a, b, normala, barva)
+        Else
+            _steny.Add(New FaceOfBlock(a, b, normala, barva))
         End If
     End Sub
 
