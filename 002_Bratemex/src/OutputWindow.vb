@@ -124,7 +124,7 @@ Partial Public Class OutputWindow
                         Next
                         ' Rs is shown as 1 / hs, so hs = 25 gives Rs = 0.04 m2K/W. Rh is the
                         ' boundary's p over P_sat(T) as a percentage.
-                        info = My.Resources.str_Plocha & i & ". " & My.Resources.str_Okrajova_podminka & Boundary3DHit.BoundaryCondition.ID & My.Resources.str_obdobi & Blocks3D.CommonFunctions.ObdobiToString(obdobi) & ": θ = " & Boundary3DHit.BoundaryCondition.OkrajovaPodminka(obdobi).T & " °C, Rs = " & 1 / Boundary3DHit.BoundaryCondition.OkrajovaPodminka(obdobi).hs & " m2K/W, Rh = " & Math.Round(Boundary3DHit.BoundaryCondition.OkrajovaPodminka(obdobi).p / MyMath.P_sat(Boundary3DHit.BoundaryCondition.OkrajovaPodminka(obdobi).T) * 100, 1) & " %"
+                        info = My.Resources.str_Plocha & i & ". " & My.Resources.str_Okrajova_podminka & Boundary3DHit.BoundaryCondition.ID & ", " & Blocks3D.CommonFunctions.ObdobiToString(obdobi) & ": θ = " & Boundary3DHit.BoundaryCondition.OkrajovaPodminka(obdobi).T & " °C, Rs = " & 1 / Boundary3DHit.BoundaryCondition.OkrajovaPodminka(obdobi).hs & " m2K/W, Rh = " & Math.Round(Boundary3DHit.BoundaryCondition.OkrajovaPodminka(obdobi).p / MyMath.P_sat(Boundary3DHit.BoundaryCondition.OkrajovaPodminka(obdobi).T) * 100, 1) & " %"
                     Catch ex As Exception
                     End Try
                 Else

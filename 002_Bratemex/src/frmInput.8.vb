@@ -89,10 +89,10 @@ Partial Public Class frmInput
                         OutputWindow1.MeshBlock1.bVypocetDle730540 = False
                     End If
                     'Nastaveni barev do OutputWindow.color
-                    If bcd.ID = "Vnitřní" Then
+                    If bcd.ID = My.Resources.str_vnitrni Then
                         bcd.color = System.Windows.Media.Color.FromArgb(OutputWindow.alpha, MDIParent1.Oranzova.R, MDIParent1.Oranzova.G, MDIParent1.Oranzova.B)
                         klima.BackColor = MDIParent1.Oranzova
-                    ElseIf bcd.ID = "Vnější" Then
+                    ElseIf bcd.ID = My.Resources.str_venkovni Then
                         bcd.color = System.Windows.Media.Color.FromArgb(OutputWindow.alpha, MDIParent1.Modra.R, MDIParent1.Modra.G, MDIParent1.Modra.B)
                         klima.BackColor = MDIParent1.Modra
                     Else
