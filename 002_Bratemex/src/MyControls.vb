@@ -33,8 +33,7 @@ Namespace MyControls
                 If jenTecka Then
                     e.Handled = e.KeyChar <> "."c
                 Else
-                    Dim sep As String = CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
-                    If sep.Length = 1 Then e.KeyChar = sep(0)
+                    e.KeyChar = CarkaToDot(e.KeyChar)(0)
                 End If
                 Exit Sub
             End If

@@ -486,7 +486,7 @@ Partial Public Class OutputWindow
     End Sub
 
     Private Sub OutputWindow_Loaded(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles Me.Loaded
-        ' The arrows and Esc are read by timer1_Tick while the window is active.
+        ' Left/Right and Esc are read by timer1_Tick while the window is active.
         timerCaptureKeyDown.Interval = 100
         timerCaptureKeyDown.Start()
         ' The info line of a running calculation crosses the status canvas every 10 s.
@@ -507,7 +507,7 @@ Partial Public Class OutputWindow
     End Sub
 
     ''' <summary>
-    ''' Keys of the window (the arrows and Esc are read by timer1_Tick): F1 help, Ctrl+Z undo,
+    ''' Keys of the window (Left/Right and Esc are read by timer1_Tick): F1 help, Ctrl+Z undo,
     ''' Ctrl+Shift+Z or Ctrl+Y redo, Ctrl+Delete eraser, D temporary eraser, Up/Down camera up and
     ''' down, NumPad4/M and NumPad5/J horizontal orbit, Insert/PageUp and Delete/PageDown vertical
     ''' orbit.

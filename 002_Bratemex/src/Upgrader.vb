@@ -102,7 +102,7 @@ Public Class Upgrader
                 If File.Exists(path) Then File.Delete(path)
             Catch
             End Try
-            If bShowError Then gShowError(ex, My.Settings.LogFilePath, Settings.Emajl, "DownloadFile", False)
+            If bShowError Then gShowError(ex, Settings.LogFilePath, Settings.Emajl, "DownloadFile", False)
             Return False
         End Try
     End Function

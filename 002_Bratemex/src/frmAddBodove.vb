@@ -119,9 +119,9 @@ Public Class frmAddBodove
         ElseIf Me.txtWidth.GetText <= 0 Then
             Services.mboxEx(My.Resources.str_Zadejte_tloustku_vrstvy) : Me.txtWidth.Select() : Return False
         ElseIf Me.txtMostA.GetText <= 0 Or Me.txtRoztecA.GetText <= Me.txtMostA.GetText Then
-            Services.mboxEx(My.Resources.str_Rozmer_mostu_musi_byt_kladny) : Me.txtMostA.Select() : Return False
+            Services.mboxEx(My.Resources.str_Zadejte_pr_rez_most) : Me.txtMostA.Select() : Return False
         ElseIf Me.txtMostB.GetText <= 0 Or Me.txtRoztecB.GetText <= Me.txtMostB.GetText Then
-            Services.mboxEx(My.Resources.str_Rozmer_mostu_musi_byt_kladny) : Me.txtMostB.Select() : Return False
+            Services.mboxEx(My.Resources.str_Zadejte_pr_rez_most) : Me.txtMostB.Select() : Return False
         ElseIf frmAddKrokve.JeVzduchovaMezera(matrice) Then
             Services.mboxEx(My.Resources.str_Vzduchovou_mezeru_nelze_jako_izolaci) : Me.btnSelectMatrice.Select() : Return False
         End If

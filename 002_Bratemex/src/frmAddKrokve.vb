@@ -57,7 +57,6 @@ Public Class frmAddKrokve
             krokev = skupina.Children(0)
             izolace = skupina.Children(1)
             rbLate.Checked = skupina.typVrstvy = Blocks3D.enTypVrstvy.linMosty_late
-            rbKrokve.Checked = Not rbLate.Checked
             Dim osa As Integer = OsaRozteci()
             SirkaKrokve = Slozka(krokev.Max - krokev.Min, osa)
             RoztecKrokvi = Slozka(skupina.Max - skupina.Min, osa)
@@ -206,7 +205,7 @@ Public Class frmAddKrokve
         ElseIf SirkaKrokve <= 0 Then
             Services.mboxEx(My.Resources.str_Zadejte_sirku_linearnich_most) : Me.txtSirkaKrokve.Select() : Return False
         ElseIf RoztecKrokvi <= SirkaKrokve Then
-            Services.mboxEx(My.Resources.str_Osova_vzdalenost_krokvi_musi_byt) : Me.txtRoztecKrokvi.Select() : Return False
+            Services.mboxEx(My.Resources.str_Zadejte_roztec_linearnich_most) : Me.txtRoztecKrokvi.Select() : Return False
         ElseIf JeVzduchovaMezera(izolace.Matter) Then
             Services.mboxEx(My.Resources.str_Vzduchovou_mezeru_nelze_jako_izolaci) : Me.btnSelectIzolace.Select() : Return False
         End If

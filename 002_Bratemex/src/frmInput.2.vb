@@ -367,7 +367,7 @@ Partial Public Class frmInput
 
                 .btnAddBlock.IsEnabled = Not _IsCalculating
                 .btnAddBoundary.IsEnabled = Not _IsCalculating
-                .btnDeleteByMouse.IsEnabled = .gbEditace.IsEnabled ' with the editing tools: free 3D only (MouseModeOrViewModeChanged above)
+                .btnDeleteByMouse.IsEnabled = Not _IsCalculating AndAlso .MeshBlock1.typKce = enTypKonstrukce.free_3D ' an editing tool, as in OutputWindow.MouseModeOrViewModeChanged
                 .btnEditBlock.IsEnabled = Not _IsCalculating
                 .btnEditBoundary.IsEnabled = Not _IsCalculating
                 .btnMinus.IsEnabled = Not _IsCalculating

@@ -383,7 +383,7 @@ Partial Public Class frmInput
     ''' Example: wall, 50 mm, emissivities 0.9 give alfaN 1.25, alfaR 4.21 and lambda 0.273.
     ''' </summary>
     Public Sub lambdaEkvVzduchMezery(ByVal tl As Double, ByRef mat As Matter)
-        Dim alfaR As Double = 1 / (1 / mat.emisivity1 + 1 / mat.emisivity2 - 1) * 5.670367E-08 * 4 * (10 + 273.15) ^ 3
+        Dim alfaR As Double = 1 / (1 / mat.emisivity1 + 1 / mat.emisivity2 - 1) * MyMath.sigma * 4 * (10 + 273.15) ^ 3
         Dim alfaN As Double
         Select Case OutputWindow1.MeshBlock1.typKce
             Case enTypKonstrukce.wall

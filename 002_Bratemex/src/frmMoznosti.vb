@@ -47,7 +47,6 @@ Public Class frmMoznosti
         Dim heslo As String = txtMoznostiHeslo.Text.Trim()
 
         Try
-            If adresar = "" Then Throw New ArgumentException(adresar)
             Directory.CreateDirectory(adresar)
         Catch ex As Exception
             Services.mboxEx(My.Resources.str_Adresar_pro_ukladani_neni_platny)

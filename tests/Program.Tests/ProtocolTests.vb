@@ -1,6 +1,7 @@
 ' Tests of the protocol's styles (Styles.DefineStyles) on a MigraDoc document, rendered to PDF as
-' Tisk does: with the program's FontResolver, which must find a face for Arial on a machine that has
-' only DejaVu fonts; and of the period number Tisk reads back from ObdobiToString.
+' Tisk does: with the program's FontResolver, which must find a face for Arial where Arial is not
+' installed (Liberation Sans or DejaVu Sans stands in); and of the period number Tisk reads back from
+' ObdobiToString.
 Imports System.IO
 Imports Bratemex
 Imports MigraDoc.DocumentObjectModel

@@ -291,7 +291,7 @@ Public Class Block3D
         _mv3dkonstrukce.Children.Add(_hrany)
         If _bShowBasicMesh Then _mv3dkonstrukce.Children.Add(_zakladniSit)
         ' The actual mesh of the period shown.
-        If _bShowActualMesh AndAlso _aktualniSite.ContainsKey(_obdobiZobrazeni) Then _mv3dkonstrukce.Children.Add(_aktualniSite(_obdobiZobrazeni))
+        If bShowActualMesh AndAlso _aktualniSite.ContainsKey(_obdobiZobrazeni) Then _mv3dkonstrukce.Children.Add(_aktualniSite(_obdobiZobrazeni))
         Return _mv3dkonstrukce
     End Function
 

@@ -308,7 +308,7 @@ Partial Public Class MeshBlock3D
                         For j = jMin(obdobi2) To jMax(obdobi2)
                             For k = kMin(obdobi2) To kMax(obdobi2)
                                 Dim teplotaRelativni As Double = (uzly(obdobi2)(i, j, k).temperature - TMin) / (TMax - TMin)
-                                Dim barva = PseudoColor(teplotaRelativni, enViewMode.heatmap)
+                                Dim barva = TextureMapping.PseudoColor(teplotaRelativni, enViewMode.heatmap)
                                 ' Collection.Add throws on a duplicate key, so any earlier colour
                                 ' for this view mode is removed first.
                                 If uzly(obdobi2)(i, j, k).mapcolors.Contains(enViewMode.heatmap.ToString) Then uzly(obdobi2)(i, j, k).mapcolors.Remove(enViewMode.heatmap.ToString)
@@ -371,7 +371,7 @@ Partial Public Class MeshBlock3D
                                     End If
 
                                     If uzly(obdobi2)(i, j, k).mapcolors.Contains(enViewMode.moistmap.ToString) Then uzly(obdobi2)(i, j, k).mapcolors.Remove(enViewMode.moistmap.ToString)
-                                    uzly(obdobi2)(i, j, k).mapcolors.Add(PseudoColor(l, enViewMode.moistmap), enViewMode.moistmap.ToString)
+                                    uzly(obdobi2)(i, j, k).mapcolors.Add(TextureMapping.PseudoColor(l, enViewMode.moistmap), enViewMode.moistmap.ToString)
                                 Catch ex As Exception
                                     gShowError(ex, My.Settings.LogFilePath, My.Settings.Emajl, "")
                                 End Try
@@ -387,7 +387,7 @@ Partial Public Class MeshBlock3D
                                 ' the pressure was left uncapped.
                                 Dim rh As Double = uzly(obdobi2)(i, j, k).pressure / P_sat(uzly(obdobi2)(i, j, k).temperature)
                                 If uzly(obdobi2)(i, j, k).mapcolors.Contains(enViewMode.RhMap.ToString) Then uzly(obdobi2)(i, j, k).mapcolors.Remove(enViewMode.RhMap.ToString)
-                                uzly(obdobi2)(i, j, k).mapcolors.Add(PseudoColor(rh, enViewMode.RhMap), enViewMode.RhMap.ToString)
+                                uzly(obdobi2)(i, j, k).mapcolors.Add(TextureMapping.PseudoColor(rh, enViewMode.RhMap), enViewMode.RhMap.ToString)
                             Next
                         Next
                     Next

@@ -180,13 +180,5 @@ Partial Public Class MeshBlock3D
 
     End Sub
 
-    ''' <summary>
-    ''' The map scale's colour for a relative value k (0 to 1). It is TextureMapping's texture
-    ''' scale, so that GetMappingPosition finds a node's colour in the map's texture.
-    ''' </summary>
-    Public Shared Function PseudoColor(ByVal k As Double, ByVal _viewmode As enViewMode) As Color
-        Return TextureMapping.PseudoColor(k, _viewmode)
-    End Function
-
 End Class
 End Namespace

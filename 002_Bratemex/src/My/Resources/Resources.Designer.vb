@@ -1894,12 +1894,6 @@ Namespace My.Resources
             End Get
         End Property
 
-        Public ReadOnly Property str_Osova_vzdalenost_krokvi_musi_byt() As String
-            Get
-                Return ResourceManager.GetString("str_Osova_vzdalenost_krokvi_musi_byt", resourceCulture)
-            End Get
-        End Property
-
         Public ReadOnly Property str_Otacej() As String
             Get
                 Return ResourceManager.GetString("str_Otacej", resourceCulture)
@@ -2515,12 +2509,6 @@ Namespace My.Resources
         Public ReadOnly Property str_Rozmer_charakteristickeho_vyseku() As String
             Get
                 Return ResourceManager.GetString("str_Rozmer_charakteristickeho_vyseku", resourceCulture)
-            End Get
-        End Property
-
-        Public ReadOnly Property str_Rozmer_mostu_musi_byt_kladny() As String
-            Get
-                Return ResourceManager.GetString("str_Rozmer_mostu_musi_byt_kladny", resourceCulture)
             End Get
         End Property
 
