@@ -253,7 +253,7 @@ Public Class Block3DGroup
             If IsDistensible.y Then
                 newMax.Y = block3D.Min.Y + newThickness.Y
             Else
-                If AreEqual(aktualniTloustka.Y, newThickness.Y) = False Then
+                If AreEqual(aktualniTloustka.Y, newThickness.Y) = False AndAlso Not ErrorMessage.Contains(String.Format(My.Resources.Resources.str_Vysku_skupiny_ve_smeru_nelze_zmenit, Me.name)) Then
                     ErrorMessage &= String.Format( _
                                     My.Resources.Resources.str_Vysku_skupiny_ve_smeru_nelze_zmenit, Me.name)
                 End If
@@ -262,7 +262,7 @@ Public Class Block3DGroup
             If IsDistensible.z Then
                 newMax.Z = block3D.Min.Z + newThickness.Z
             Else
-                If AreEqual(aktualniTloustka.Z, newThickness.Z) = False Then
+                If AreEqual(aktualniTloustka.Z, newThickness.Z) = False AndAlso Not ErrorMessage.Contains(String.Format(My.Resources.Resources.str_Sirku_ve_smeru_nelze_zmenit, Me.name)) Then
                     ErrorMessage &= String.Format( _
                                     My.Resources.Resources.str_Sirku_ve_smeru_nelze_zmenit, Me.name)
                 End If
