@@ -172,7 +172,7 @@ Public Module CommonFunctions
 
     'rutina, ktera najde P Protinajici se bloky
     Public Function BlokySeProtinaji(ByVal newblock As Block3D, ByVal collOfBlock3D As Collection) As Boolean
-        ' True means some corner of newblock lies inside block1; newblock itself is skipped by
+        ' True means newblock overlaps block1 with a non-zero volume; newblock itself is skipped by
         ' reference. Once set, True is never cleared, and an empty collection gives False.
         For Each block1 As Block3D In collOfBlock3D
             If newblock Is block1 Then
@@ -216,6 +216,11 @@ Public Module CommonFunctions
   newblock.Max.Z > block1.Min.Z And newblock.Max.Z <= block1.Max.Z) _
   Then
                 BlokySeProtinaji = True
+            ElseIf (newblock.Min.X < block1.Max.X And newblock.Max.X > block1.Min.X And _
+  newblock.Min.Y < block1.Max.Y And newblock.Max.Y > block1.Min.Y And _
+  newblock.Min.Z < block1.Max.Z And newblock.Max.Z > block1.Min.Z) _
+  Then
+                BlokySeProtinaji = True
             End If
         Next
         Return BlokySeProtinaji
@@ -243,7 +248,7 @@ Public Module CommonFunctions
         If VisualHit.GetType Is type1 Then
             ListOfParentsOfType.Add(VisualHit)
         Else
-            ListOfParentsOfType.Add(ParentOfType(CType(VisualTreeHelper.GetParent(VisualHit), Visual3D), type1))
+            ListOfParentsOfType.Add(ParentOfType(VisualHit, type1))
         End If
     End Function
     Function ListOfParents(ByVal VisualHit As Visual3D) As List(Of Visual3D)
