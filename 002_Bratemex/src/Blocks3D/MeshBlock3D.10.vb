@@ -254,7 +254,12 @@ Partial Public Class MeshBlock3D
     Public Sub CreateBoundary(ByVal Min As Point3D, ByVal Max As Point3D, ByVal _Boundary3DGroup As Boundary3DGroup, ByVal _Boundary3D As Boundary3D)
 
         Dim boundaryBlock3DGroup As Block3DGroup
+        Dim isNewGroup As Boolean = False
+        Dim oldMin As Point3D
+        Dim oldMax As Point3D
         If _Boundary3D IsNot Nothing Then
+            oldMin = _Boundary3D.Min
+            oldMax = _Boundary3D.Max
             _Boundary3D.Min = Min
             _Boundary3D.Max = Max
 
@@ -267,6 +272,7 @@ Partial Public Class MeshBlock3D
 
         If boundaryBlock3DGroup Is Nothing Then
             boundaryBlock3DGroup = New Block3DGroup
+            isNewGroup = True
 
             For Each _b3dgroupOfBoundary As Boundary3DGroup In CType(Children(1), Block3DGroup).Children
                 ' Same ID but a different definition: the user is asked for a new ID. The
@@ -289,24 +295,30 @@ Partial Public Class MeshBlock3D
                 End If
             Next
 
-            _Boundary3DGroup.Children.Add(boundaryBlock3DGroup)
         Else
             If _Boundary3D IsNot Nothing Then
-                ' The block is taken out of its group here and added back below, once the overlap
-                ' test passes.
+                ' The block is taken out of its group here and added back below.
                 boundaryBlock3DGroup.Children.Remove(_Boundary3D)
             End If
 
         End If
 
         If _Boundary3D IsNot Nothing Then
-            ' An overlapping boundary is refused with an error message before it is added back.
+            ' An overlapping boundary is refused with an error message; an edited block keeps its
+            ' previous extent and group.
             If BlokySeProtinaji(_Boundary3D, collOfBoundary3D) Then
                 Services.mboxErr(My.Resources.Resources.str_Hranicni_podminky_se_protinaji)
+                If Not isNewGroup Then
+                    _Boundary3D.Min = oldMin
+                    _Boundary3D.Max = oldMax
+                    boundaryBlock3DGroup.Children.Add(_Boundary3D)
+                End If
 
                 Exit Sub
             End If
         End If
+
+        If isNewGroup Then _Boundary3DGroup.Children.Add(boundaryBlock3DGroup)
 
         If _Boundary3D IsNot Nothing Then boundaryBlock3DGroup.Children.Add(_Boundary3D)
 
