@@ -16,7 +16,7 @@ Partial Public Class MeshBlock3D
         Try
             For _j As Object = _block.jMin(obdobi) To _block.jMax(obdobi) Step 1
                 For _k As Object = _block.kMin(obdobi) To _block.kMax(obdobi) Step 1
-                    If (iMax(obdobi) - iMin(obdobi)) > 1 Then
+                    If (_block.iMax(obdobi) - _block.iMin(obdobi)) > 1 Then
                         'Centrální diference
                         For _l As Object = _block.iMin(obdobi) To _block.iMax(obdobi) Step 1
                             uzly(obdobi)(_l, _j, _k).gradientT.X = gradT(_l, _j, _k, uzly(obdobi)(_l, _j, _k).druhaDerivaceTeploty.x, enAxes.x)
