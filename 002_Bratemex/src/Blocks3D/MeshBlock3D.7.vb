@@ -175,8 +175,11 @@ Partial Public Class MeshBlock3D
         Static alfaN As Double
         Static alfaR As Double
         Static alfa As Double
+        Static lAirMezery(collOfVzduchMezer.Count) As Double
+        Static alfaMezery(collOfVzduchMezer.Count) As Double
         ' An air gap added after an earlier calculation needs its own slot.
         If teplotniGradienty.Length <= collOfVzduchMezer.Count Then ReDim Preserve teplotniGradienty(collOfVzduchMezer.Count)
+        If lAirMezery.Length <= collOfVzduchMezer.Count Then ReDim Preserve lAirMezery(collOfVzduchMezer.Count) : ReDim Preserve alfaMezery(collOfVzduchMezer.Count)
 
         For i = 1 To collOfVzduchMezer.Count
 
@@ -252,9 +255,13 @@ Partial Public Class MeshBlock3D
 
                 End If
 
+                lAirMezery(i) = lAir
+                alfaMezery(i) = alfaN + alfaR
+
             End If
 
-            alfa = alfaN + alfaR
+            lAir = lAirMezery(i)
+            alfa = alfaMezery(i)
             ' mju is 1 for gaps up to 0.01 wide and 0.01 / width above that, e.g. 0.2 for 0.05.
             Dim ld = Math.Min(0.01, lAir)
             Dim mju = ld / lAir
