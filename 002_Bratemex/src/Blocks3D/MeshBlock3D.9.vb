@@ -223,7 +223,7 @@ Partial Public Class MeshBlock3D
             Dim aObdobi As enObdobi
 
             ' začátek definice okrajových podmínek jednotlivých skupin stěn
-            reader.ReadToDescendant(enObdobi.Navrhove.ToString)
+            reader.Read()
             ' These flags are reset for each boundary group, so after loading they reflect only
             ' the last group read.
             bVypocetVNavrhovych = False
