@@ -53,7 +53,7 @@ Partial Public Class MeshBlock3D
                     y2 = uzly(obdobi)(i, j, k).Temperature
                     y3 = uzly(obdobi)(i, j + 1, k).Temperature
                 ElseIf j = jMax(obdobi) Then
-                    druhaderivaceTeploty = uzly(obdobi)(i, jMax(obdobi) - 1, k).druhaDerivaceTeploty.x
+                    druhaderivaceTeploty = uzly(obdobi)(i, jMax(obdobi) - 1, k).druhaDerivaceTeploty.y
                     Return uzly(obdobi)(i, jMax(obdobi) - 1, k).GradientT.Y
                 End If
             Case enAxes.z
@@ -68,7 +68,7 @@ Partial Public Class MeshBlock3D
                     y2 = uzly(obdobi)(i, j, k).Temperature
                     y3 = uzly(obdobi)(i, j, k + 1).Temperature
                 ElseIf k = kMax(obdobi) Then
-                    druhaderivaceTeploty = uzly(obdobi)(i, j, kMax(obdobi) - 1).druhaDerivaceTeploty.x
+                    druhaderivaceTeploty = uzly(obdobi)(i, j, kMax(obdobi) - 1).druhaDerivaceTeploty.z
                     Return uzly(obdobi)(i, j, kMax(obdobi) - 1).GradientT.Z
                 End If
         End Select
