@@ -301,6 +301,7 @@ Partial Public Class OutputWindow
                 Services.mboxErr(My.Resources.str_Doslo_chybe_zmeny_nelze_vratit)
             End If
         Catch ex As Exception
+            Services.mboxErr(My.Resources.str_Doslo_chybe_zmeny_nelze_vratit)
         End Try
         BackupAndRefresh(False, False)
         Return AktualniZaloha
@@ -315,6 +316,7 @@ Partial Public Class OutputWindow
                 Services.mboxErr(My.Resources.str_Doslo_chybe_zmeny_nelze_vratit)
             End If
         Catch ex As Exception
+            Services.mboxErr(My.Resources.str_Doslo_chybe_zmeny_nelze_vratit)
         End Try
         BackupAndRefresh(False, False)
         Return AktualniZaloha
