@@ -154,6 +154,7 @@ Partial Public Class OutputWindow
                 ' stepped over, but only one in a row.
                 If Not VisualObjectsList(CInt(index_SelectedVisual)) Is Nothing AndAlso VisualObjectsList(CInt(index_SelectedVisual)).GetType = GetType(ModelVisual3D) Then
                     index_SelectedVisual += 1I
+                    If index_SelectedVisual > VisualObjectsList.Count - 1 Then index_SelectedVisual = 0I
                 End If
 
                 Return
