@@ -37,7 +37,7 @@ Public Class TextureMapping
                     ' 16×16×16 colour cells fill 4096 = 64×64 pixels. Each row holds four runs of
                     ' 16 blue steps, one run per x. Example: y=2, x=5, px=15 gives column 31, row
                     ' 9.
-                    Dim ixX As Integer = x Mod 4 * 16 + px
+                    Dim ixX As Integer = (x Mod 4) * 16 + px
                     Dim ixY As Integer = y * 4 + x \ 4
                     ' Bgr24 stores blue first. Step 17 makes index 15 reach 255.
                     data(ixY * stride + ixX * 3 + 0) = px * 17
@@ -181,7 +181,7 @@ Public Class TextureMapping
             Dim y As Integer = color.G / 17
             Dim z As Integer = color.B / 17
 
-            Dim px As Integer = y Mod 4 * 16 + z
+            Dim px As Integer = (y Mod 4) * 16 + z
             Dim py As Integer = x * 4 + y \ 4
 
             Dim dx As Double = px
