@@ -56,7 +56,7 @@ Friend Class Tisk
     ''' </summary>
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         If disposing Then
-            bmp.Dispose()
+            If bmp IsNot Nothing Then bmp.Dispose()
         End If
     End Sub
 
@@ -493,7 +493,7 @@ Friend Class Tisk
                         '(=zaokrouhlení se provede na nulu). Pokud ano, pak je to chyba, která se na konci roku naakumuluje a následně poskytne chybný výsledek.
                         document.LastSection.AddParagraph(My.Resources.str_Na_konci_vypoctoveho_roku_je, "Normal")
                     Else
-                        document.LastSection.AddParagraph(String.Format(My.Resources.str_Akumulovana_nevyparena_vlhkost_na, "Normal")) 'čímž by došlo k jeho kumulaci v rámci dalších let.
+                        document.LastSection.AddParagraph(My.Resources.str_Akumulovana_nevyparena_vlhkost_na, "Normal") 'čímž by došlo k jeho kumulaci v rámci dalších let.
                         document.LastSection.AddParagraph(String.Format("Ma,an = {0:0.000} " & text, .Vlhkost_kg(Input.posledniMesicVypoctu13788) / .S), "Vysledek")
                         document.LastSection.AddParagraph(My.Resources.str_Na_konci_vypoctoveho_roku_je1, "NormalRed")
                     End If
@@ -852,8 +852,9 @@ Friend Class Tisk
                             cell.AddParagraph("Mev,j" & vbCrLf & "(kg)")
                         End If
 
-                        ' The bmp field is reassigned here, so Dispose only releases the most
-                        ' recently drawn chart.
+                        ' The ISO 13788 chart's bitmap is already saved, so it is released before
+                        ' the field takes this one.
+                        If bmp IsNot Nothing Then bmp.Dispose()
                         bmp = New Bitmap(Input.ChartVlhkost730540.Width, Input.ChartVlhkost730540.Height)
                         Input.ChartVlhkost730540.DrawToBitmap(bmp, New System.Drawing.Rectangle(0, 0, Input.ChartVlhkost730540.Width, Input.ChartVlhkost730540.Height))
                         bmp.Save(My.Settings.WorkingDir & "\Chart730540.bmp")
@@ -1059,7 +1060,7 @@ Friend Class Tisk
 
                             cell = row.Cells(4)
                             paragraph = cell.AddParagraph
-                            paragraph.AddText(RoundTXT(Input.RhMaxNaVnitrnichPovrsich(0).Max, 2))
+                            paragraph.AddText(RoundTXT(Input.RhMaxNaVnitrnichPovrsich(0)(i), 2))
                         End If
                     Next
 
@@ -1634,9 +1635,9 @@ Friend Class Tisk
         Input.OutputWindow1.ViewMode = _viewMode
         Input.OutputWindow1.ResetView()
         Dim pngbeTmp As PngBitmapEncoder = ObjektToBitmap(Input.OutputWindow1.Viewport1)
-        Dim fs As New FileStream(file, FileMode.OpenOrCreate)
-        pngbeTmp.Save(fs)
-        fs.Dispose()
+        Using fs As New FileStream(file, FileMode.Create)
+            pngbeTmp.Save(fs)
+        End Using
 
         Return ObjektToBitmap(Input.OutputWindow1.Viewport1)
     End Function
