@@ -42,7 +42,7 @@ Public Class Upgrader
             Dim req As WebRequest = WebRequest.
               Create(New Uri(Settings.SetupUri))
             Dim resp As WebResponse = req.GetResponse()
-            Dim dateLast As Date = resp.Headers("Last-Modified")
+            Dim dateLast As Date = Date.Parse(resp.Headers("Last-Modified"), Globalization.CultureInfo.InvariantCulture)
             resp.Close()
             If File.GetLastWriteTime(Application.ExecutablePath).CompareTo(dateLast.AddDays(-7)) < 0 Then
                 Try
