@@ -5,7 +5,13 @@ Friend Class frmAddBoundary
     Private editace As Boolean
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         ' Sizes are typed in millimetres and stored in metres, e.g. 12.5 mm becomes 0.0125.
-        Dim objectRectSize As New System.Windows.Media.Media3D.Vector3D(CType(Me.txtThicknessX.Text, Double) / 1000, CType(Me.txtHeightY.Text, Double) / 1000, CType(Me.txtWidthZ.Text, Double) / 1000)
+        Dim objectRectSize As System.Windows.Media.Media3D.Vector3D
+        Try
+            objectRectSize = New System.Windows.Media.Media3D.Vector3D(CType(Me.txtThicknessX.Text, Double) / 1000, CType(Me.txtHeightY.Text, Double) / 1000, CType(Me.txtWidthZ.Text, Double) / 1000)
+        Catch ex As InvalidCastException
+            mboxEx(My.Resources.str_Jeden_ze_tri_rozmer_musi_byt_nulovy_dva)
+            Exit Sub
+        End Try
         ' The region must be a face. One size has to be effectively zero (below 1e-7 m) and the
         ' other two over 0.1 mm.
         If Me.cbBoundaryConditions.SelectedItem Is Nothing Then
