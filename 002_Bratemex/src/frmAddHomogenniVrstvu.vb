@@ -372,6 +372,7 @@ Public Class frmAddHomogenniVrstvu
 
             End With
         End If
+        frm1.Dispose()
     End Sub
 
     Private Sub txtWidth_TextChanged(sender As Object, e As EventArgs) Handles txtWidth.TextChanged
