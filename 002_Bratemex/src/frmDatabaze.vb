@@ -41,6 +41,7 @@ Public Class frmDatabaze
             Me.PovrchyTableAdapter1.Fill(Me.RealDataSet.Povrchy)
             Return My.Resources.Resources.str_Zmeny_byly_ulozeny_do_databaze
         Catch ex As System.Exception
+            Services.gShowError(ex, My.Settings.LogFilePath, My.Settings.Emajl, "", False)
             Return My.Resources.Resources.str_Ulozeni_zmen_se_nezdarilo
         End Try
     End Function

@@ -90,11 +90,15 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub FrmDatabaze_Uloz_ReportsAFailedSave()
-        Using f As New frmDatabaze
+        Using boxes As New MessageBoxCloser, settings As New SettingsScope, f As New frmDatabaze
+            SettingsScope.S.LogFilePath = Path.Combine(folder, "log.txt")
             f.Show()
             Sql("DROP TABLE [Materiál]")
             f.dgwOstMaterialy.Rows(1).Cells("colOstatniLambdaNavrhova").Value = 0.777
             Assert.Equal(Bratemex.My.Resources.Resources.str_Ulozeni_zmen_se_nezdarilo, f.Uloz())
+            ' the closing form drops the returned text, so the error is shown and logged
+            Assert.NotEmpty(boxes.Texts)
+            Assert.True(File.Exists(SettingsScope.S.LogFilePath))
         End Using
     End Sub
 
