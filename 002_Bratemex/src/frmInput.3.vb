@@ -25,7 +25,7 @@ Partial Public Class frmInput
 
 
         ' The cell value is read late-bound as Object. A row without a Block3DGroup in this column
-        ' throws here, and the caller's empty Catch swallows it with no message.
+        ' throws here, and the caller's Catch reports it through gShowError.
         Select Case dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolBlock3DGroupVrstva.Name).Value.typVrstvy
             Case enTypVrstvy.homogenni 'pokud je homogenni, tak pudu do klasickeho formulare vrstva homogenni
                 Dim frm = New frmAddHomogenniVrstvu(OutputWindow1.MeshBlock1, dgwcolBlock3DGroupVrstva.Name, dgwSkladbaKce.Rows, e.RowIndex, dgwcolMaterial.Name, dgwcolVrstvaThickness.Name)
@@ -87,6 +87,7 @@ Partial Public Class frmInput
                     dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaRho.Name).Value = frm.txtRho.GetText
                     dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvacp.Name).Value = frm.txtcp.GetText
                 End If
+                frm.Dispose()
             ' Rafters and battens share one dialog. Lambda and mju here are equivalent values for
             ' the mixed layer, so the cells are grayed as computed.
             Case enTypVrstvy.linMosty_krokve, enTypVrstvy.linMosty_late 'krokve, nebo late
@@ -121,6 +122,7 @@ Partial Public Class frmInput
 
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaThickness.Name).Value = frm.txtWidth.Text
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolMaterial.Name).Value = frm.txtVrstvaName.Text
+                frm.Dispose()
 
             Case enTypVrstvy.bodoveMosty
                 Dim frm = New frmAddBodove(OutputWindow1.MeshBlock1, dgwcolBlock3DGroupVrstva.Name, dgwSkladbaKce.Rows, e.RowIndex, dgwcolMaterial.Name, dgwcolVrstvaThickness.Name)
@@ -148,6 +150,7 @@ Partial Public Class frmInput
 
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaThickness.Name).Value = frm.txtWidth.Text
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolMaterial.Name).Value = frm.lblVrstvaName.Text
+                frm.Dispose()
             Case enTypVrstvy.hmozdinky_kvazihomogenni 'kvazihomogenni hmozdinky
                 ' The dialog receives OdhadR() as it stands before this edit. The estimate
                 ' therefore still reflects the layer's previous values.
@@ -169,6 +172,7 @@ Partial Public Class frmInput
                 ' and mju 1 give Sd = 0.12.
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaR.Name).Value = CDbl(frm.txtWidth.Text) / 1000 / frm.txtEkvivalLambda.GetText
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaSd.Name).Value = CDbl(frm.txtWidth.Text) / 1000 * frm.txtMjuIz.GetText
+                frm.Dispose()
             ' For all other layer types only thickness and name come back from the dialog. The
             ' thermal and vapour cells keep whatever they held before.
             Case Else 'vsechny ostatni MATERIALy
@@ -180,6 +184,7 @@ Partial Public Class frmInput
                 frm.ShowDialog()
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaThickness.Name).Value = frm.txtWidth.Text
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolMaterial.Name).Value = frm.txtVrstvaName.Text
+                frm.Dispose()
         End Select
         dgwRowShowPictures(dgwSkladbaKce.Rows.Count - 1)
         ' The mesh is rebuilt from the grid rows, so every cell the row needs must be written
@@ -192,7 +197,7 @@ Partial Public Class frmInput
     ''' <summary>
     ''' Routes a click by column name: the icon columns edit, delete or move a layer, and data
     ''' columns only explain why they cannot be typed into. Any exception from this handler or from
-    ''' the edit dialogs ends in the empty Catch at the bottom and is not shown.
+    ''' the edit dialogs ends in the Catch at the bottom, which reports it through gShowError.
     ''' </summary>
     Private Sub dgwSkladbaKce_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgwSkladbaKce.CellClick
         Try
@@ -204,8 +209,6 @@ Partial Public Class frmInput
                 Case dgwcolDelete.Name
                     If mboxq(My.Resources.str_Opravdu_si_prejete_odstranit_tuto, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                         Try
-                            ' Only this removal has its own Try, so only errors here are reported
-                            ' through gShowError.
                             dgwSkladbaKce.Rows.Remove(dgwSkladbaKce.Rows(e.RowIndex))
                             ' The model is built from the rows; without a rebuild the deleted layer would stay in it.
                             CreateMeshFromDgwRows()
@@ -276,7 +279,7 @@ Partial Public Class frmInput
                     End If
             End Select
         Catch ex As Exception
-
+            gShowError(ex, My.Settings.LogFilePath, My.Settings.Emajl, "", False)
         End Try
     End Sub
     Private Sub dgwSkladbaKce_CellDoubleClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgwSkladbaKce.CellDoubleClick
