@@ -253,6 +253,11 @@ Partial Public Class frmInput
             bUlohaJeVypoctena = False
             IsCalculating = False
             Me.Cursor = Cursors.Arrow
+        ElseIf e.Error IsNot Nothing Then
+            mboxEx(e.Error.Message)
+            bUlohaJeVypoctena = False
+            IsCalculating = False
+            Me.Cursor = Cursors.Arrow
         ElseIf e.Cancelled = True Then
             mboxEx(My.Resources.str_Litujeme_ale_vypocet_nekonverguje)
             bUlohaJeVypoctena = False
