@@ -149,8 +149,6 @@ Partial Public Class frmInput
                         fRsicr(jakeObdobi) = 1 - (237.3 + 2.1 * Tsi) / (Tsi - .TePrum(jakeObdobi)) * 1 / (1.1 - 17.269 / Math.Log(bdOkrajDef.BoundaryCondition.OkrajovaPodminka(jakeObdobi).p / P_sat(Tsi) / (bdCon.Rhsicr / 100)))
                         Tsicr(jakeObdobi) = fRsicr(jakeObdobi) * (Tsi - .TePrum(jakeObdobi)) + .TePrum(jakeObdobi)
 
-                        If jakeObdobi = Blocks3D.enObdobi.Navrhove Then fRsi = Single.MaxValue
-
                         ' The loop scans this boundary's index box in the current period's mesh. A
                         ' node counts when any of its three axis boundaries carries this
                         ' definition's ID.
@@ -378,7 +376,7 @@ Partial Public Class frmInput
                     OutputWindow1.MeshBlock1.bVypocetDle730540 = False
                     bUlohaJeVypoctena = False
                     IsCalculating = False
-                    GoTo UlohaVypocetnaCheck
+                    Exit Sub
                 End If
 
                 ' The last period ends the task even when moisture remains.
