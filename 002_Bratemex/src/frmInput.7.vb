@@ -71,6 +71,7 @@ Partial Public Class frmInput
             seriesMev.SetCustomProperty("DrawingStyle", "Cylinder")
 
             ChartISO13788.Series.Clear()
+            ChartISO13788.ChartAreas("ChartArea1").AxisX.CustomLabels.Clear()
             ChartISO13788.Series.Add(seriesMac)
             ChartISO13788.Series.Add(seriesMc)
             ChartISO13788.Series.Add(seriesMev)
@@ -148,6 +149,8 @@ Partial Public Class frmInput
             seriesMev.SetCustomProperty("DrawingStyle", "Cylinder")
 
             ChartVlhkost730540.Series.Clear()
+            ChartVlhkost730540.ChartAreas("ChartArea1").AxisX.CustomLabels.Clear()
+            ChartVlhkost730540.Series.Add(seriesMac)
             ChartVlhkost730540.Series.Add(seriesMc)
             ChartVlhkost730540.Series.Add(seriesMev)
             ChartVlhkost730540.ResetAutoValues()
