@@ -36,7 +36,7 @@ Partial Public Class frmInput
             bcZadatVnjeSizajpos = False : bcZadatNjeSizajneg = True
             ucKlima1.rbIsExternal.Checked = True
         End If
-        ucKlima1.rbIsInternal.Checked = False
+        If bcZadatNjeSizajneg Or Not bcZadatVnjeSizajpos Then ucKlima1.rbIsInternal.Checked = False
         ucKlima1.txtRhsicr.Text = "-"
 
         ' A disabled outdoor form means it is still loading. The user is told to wait and nothing
@@ -95,6 +95,7 @@ Partial Public Class frmInput
         Catch ex As Exception
             rcs = 0
         End Try
+        Rs = frmKlimaVenkovni1.txtTextPrum.GetText
 
         ' The outdoor fill uses a fixed indoor temperature of 20, since the indoor dialog has not
         ' run yet.
