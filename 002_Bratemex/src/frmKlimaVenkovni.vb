@@ -157,14 +157,14 @@ Partial Public Class frmKlimaVenkovni
     End Function
 
     Private Sub txtTeplotaVenkovni_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTeplotaVenkovni.Enter
-        txtTeplotaVenkovni.Text = Te_n()
+        If txtTeplotaVenkovni.Text = "" Then txtTeplotaVenkovni.Text = Te_n()
     End Sub
 
     Private Sub cboOblast_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbOblast.MouseEnter, cbExterier.MouseEnter, txtm_n_m.MouseEnter, txtTeplotaVenkovni.MouseEnter, Label5.MouseEnter, txtDelkaOtopObd.MouseEnter, txtPerioda.MouseEnter, txtTextPrum.MouseEnter, txtcRoZemina.MouseEnter, txtPlochaKce.MouseEnter, txtObvodKce.MouseEnter, txtCelkW.MouseEnter, txtLambdaZemina.MouseEnter, Label4.MouseEnter, Label3.MouseEnter, Label2.MouseEnter, Label1.MouseEnter
         StatusBarPanel1.Text = ToolTip1.GetToolTip(sender)
     End Sub
 
-    Private Sub cboOblast_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbOblast.MouseLeave, cbExterier.MouseLeave, txtm_n_m.MouseLeave, txtTeplotaVenkovni.MouseLeave, Label5.MouseLeave, txtDelkaOtopObd.MouseLeave, txtTextPrum.MouseLeave, txtcRoZemina.MouseLeave, txtLambdaZemina.MouseLeave, Label4.MouseLeave, Label3.MouseLeave, Label2.MouseLeave, Label1.MouseLeave
+    Private Sub cboOblast_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbOblast.MouseLeave, cbExterier.MouseLeave, txtm_n_m.MouseLeave, txtTeplotaVenkovni.MouseLeave, Label5.MouseLeave, txtDelkaOtopObd.MouseLeave, txtPerioda.MouseLeave, txtTextPrum.MouseLeave, txtcRoZemina.MouseLeave, txtPlochaKce.MouseLeave, txtObvodKce.MouseLeave, txtCelkW.MouseLeave, txtLambdaZemina.MouseLeave, Label4.MouseLeave, Label3.MouseLeave, Label2.MouseLeave, Label1.MouseLeave
         StatusBarPanel1.Text = ""
     End Sub
 
@@ -428,10 +428,10 @@ Partial Public Class frmKlimaVenkovni
             gShowError(ex, My.Settings.LogFilePath, My.Settings.Emajl, "", False)
         End Try
 
-        cbLokalita.SelectedIndex = 0
+        If cbLokalita.Items.Count > 0 Then cbLokalita.SelectedIndex = 0
         ' Selects the second of the three heating-season columns. This needs Klima to have put at
         ' least two items into cbTem.
-        cbTem.SelectedIndex = 1
+        If cbTem.Items.Count > 1 Then cbTem.SelectedIndex = 1
 
     End Sub
 
@@ -515,6 +515,7 @@ Partial Public Class frmKlimaVenkovni
 
                 Next
 
+                objReaderLok.Close()
                 Return CollOblasti1
 
             Catch ex As Exception

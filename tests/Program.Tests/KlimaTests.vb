@@ -21,7 +21,7 @@ Public Class KlimaTests
     ''' <summary>
     ''' Liberec (Česká republika) takes its region, altitude, design temperature and heating season
     ''' from the localities file; the design temperature is the file's -18, not the region formula's
-    ''' -17 for 357 m. An altitude typed by hand, 300 m, gives floor(a + b * 2) with the region's a
+    ''' -17 for 357 m, and it stays when the field is entered. An altitude typed by hand, 300 m, gives floor(a + b * 2) with the region's a
     ''' and b from the regions file: -17 in region C, -13 in region A. After a change of country to
     ''' Slovenská republika the region list holds that country's regions only, and Oblasť III gives -15.
     ''' </summary>
@@ -44,6 +44,9 @@ Public Class KlimaTests
                 Assert.Equal("-18", f.txtTeplotaVenkovni.Text)
                 Assert.Equal(2.9, CDbl(f.txtTextPrum.Text))
                 Assert.Equal("237", f.txtDelkaOtopObd.Text)
+                ' focusing the field keeps the file's value
+                GetType(Control).GetMethod("OnEnter", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.txtTeplotaVenkovni, {EventArgs.Empty})
+                Assert.Equal("-18", f.txtTeplotaVenkovni.Text)
 
                 f.txtm_n_m.Text = "300"
                 Assert.Equal("-17", f.txtTeplotaVenkovni.Text)
