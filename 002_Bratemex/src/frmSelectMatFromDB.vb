@@ -54,8 +54,8 @@ Public Class frmSelectMatFromDB
             Dim itemObvivelInsulation As Matter
             ' One Matter variable is filled for every row of every section below. Any field a
             ' section does not assign keeps the value left by the previous row or section. For
-            ' example, foils keep the last insulation's λ and µ, and the first air gap keeps the
-            ' last coating's R.
+            ' example, foils keep the last insulation's λ and µ, while each construction material
+            ' starts from a new Matter.
             itemObvivelInsulation = New Matter(1)
             '
             Dim tnObvivelInsulation As New MyControls.TreeNode("Obvivel Insulation")
@@ -214,6 +214,7 @@ Public Class frmSelectMatFromDB
 
             ' Ostatni materialy - Nodes add items
             For i = 0 To frmDB.dgwOstMaterialy.Rows.Count - 1
+                itemObvivelInsulation = New Matter(1)
                 ValueOfS = frmDB.dgwOstMaterialy.Rows(i).Cells(frmDB.colOstatniMat.Name).Value
                 itemObvivelInsulation.Name = ValueOfS
                 ' For construction materials the design value is the λ stored on the matter. Index
@@ -368,6 +369,7 @@ Public Class frmSelectMatFromDB
         ' The dialog result is ignored. On cancel FileName is empty, File.Exists returns False,
         ' and nothing is added.
         Dim strFilePath = OfdExistConstruction.FileName
+        OfdExistConstruction.Dispose()
         AddMattAndGroupsFromProject(strFilePath, tnMeterialsFromProject, tnNonMeterialsFromProject)
 
     End Sub
