@@ -352,11 +352,11 @@ Public Class ucKlima
                         Case frmKlimaVenkovni.enVenkovniKlima.VetranaVzduchVrstva
                             Select Case typKonstrukce
                                 Case Blocks3D.enTypKonstrukce.tilted_roof, Blocks3D.enTypKonstrukce.roof
-                                    MesicniTeNavrhove(5) = 0.1
+                                    MesicniTeNavrhove(3) = 0.1
                                 Case Blocks3D.enTypKonstrukce.wall
-                                    MesicniTeNavrhove(5) = 0.13
+                                    MesicniTeNavrhove(3) = 0.13
                                 Case Blocks3D.enTypKonstrukce.floor
-                                    MesicniTeNavrhove(5) = 0.17
+                                    MesicniTeNavrhove(3) = 0.17
                             End Select
 
                         Case frmKlimaVenkovni.enVenkovniKlima.PodstresniProstorPodNetesnou
@@ -428,12 +428,12 @@ Public Class ucKlima
         ' block.
         Try
             dgw730540.Rows.Clear()
+            ' theta_e_bt starts as Te_n rounded to 0.1 in every culture and is replaced only in
+            ' the ground cases below. It later becomes the exterior temperature of the design row
+            ' and of the surface table.
+            theta_e_bt = Round(Te_n, 1)
             ' Výpočet hodnot pro kapitolu návrhová řada.
             If Thread.CurrentThread.CurrentUICulture.Name = "cs-CZ" Then
-                ' theta_e_bt starts as Te_n rounded to 0.1 and is replaced only in the ground
-                ' cases below. It later becomes the exterior temperature of the design row and of
-                ' the surface table.
-                theta_e_bt = Round(Te_n, 1)
                 For i = 1 To 10
 
                     If Te_n >= -15 Then

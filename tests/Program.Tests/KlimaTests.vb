@@ -64,4 +64,28 @@ Public Class KlimaTests
             Control.CheckForIllegalCrossThreadCalls = kontrola
         End Try
     End Sub
+    ''' <summary>
+    ''' The exterior side of a wall behind a ventilated air layer, as the wizard fills it: every
+    ''' month takes the layer's Rse 0.13, and the design row the design temperature in English too.
+    ''' </summary>
+    <Fact>
+    Public Sub UcKlima_ExteriorBehindAVentilatedLayer_TakesItsRse_AndTheDesignTemperatureInEnglish()
+        Dim ui = Threading.Thread.CurrentThread.CurrentUICulture
+        Try
+            Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("en-US")
+            Using boxes As New MessageBoxCloser, uc As New ucKlima
+                Dim prumTe As Double
+                uc.rbIsExternal.Checked = True
+                uc.FillVnejsiAndVnitrni(False, 300, -15, frmKlimaVenkovni.enVenkovniKlima.VetranaVzduchVrstva, 20, 50, 3, Bratemex.Blocks3D.enTypKonstrukce.wall, prumTe, 0, "")
+                Assert.Equal(12, uc.dgw13788.Rows.Count)
+                For Each r As DataGridViewRow In uc.dgw13788.Rows
+                    Assert.Equal(0.13, CDbl(r.Cells("dgwcolVrstvaRs13788").Value))
+                Next
+                Assert.Equal(-15.0, CDbl(uc.dgwNavrhove.Rows(0).Cells("dgwcolTeNavrhove").Value))
+                Assert.Empty(boxes.Texts)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentUICulture = ui
+        End Try
+    End Sub
 End Class
