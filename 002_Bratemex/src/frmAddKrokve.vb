@@ -143,8 +143,9 @@ Public Class frmAddKrokve
         Dim frm1 As New frmSelectMatFromDB(MDIParent1, Meshblock1.backupDirectory & "\new", Not b3DBlok, b3DBlok)
         frm1.StartPosition = FormStartPosition.CenterParent
         frm1.ShowDialog()
-        If frm1.DialogResult <> DialogResult.OK Then Return Nothing
+        If frm1.DialogResult <> DialogResult.OK Then frm1.Dispose() : Return Nothing
         Dim vybrano As Object = frm1.TreeView1.MySelectedNode.Values(1)(0)
+        frm1.Dispose()
         If TypeOf vybrano IsNot Matter Then Return vybrano
         Dim m As Matter = vybrano
         m.color = System.Windows.Media.Color.FromArgb(OutputWindow.alpha, m.color.R, m.color.G, m.color.B)
