@@ -13,8 +13,8 @@ Partial Public Class frmInput
     ''' </summary>
     Private Sub btnKlimaPruvodce_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKlimaPruvodce.Click, btnklimaPruvodce2.Click, pbAddStandardKlima.Click
         Dim ucKlima1 As New ucKlima
-        Dim bcZadatVnjeSizajpos, bcZadatNjeSizajneg As Boolean
-        Dim Rs As Double
+        Dim bcZadatVnitrni, bcZadatVnejsi As Boolean
+        Dim prum_text As Double
 
         ' The sender must sit directly on a TabPage, or the cast throws. If the page holds several
         ' ucKlima controls, the last one found is used.
@@ -26,17 +26,17 @@ Partial Public Class frmInput
         ' For the combined path both dialogs run, and the outdoor values always go into
         ' UcKlimaVnejsi, whichever page the click came from.
         If ucKlima1.Name = UcKlimaVnitrni.Name Or ucKlima1.Name = UcKlimaVnejsi.Name Or sender.name = pbAddStandardKlima.Name Then
-            bcZadatVnjeSizajpos = True : bcZadatNjeSizajneg = True
+            bcZadatVnitrni = True : bcZadatVnejsi = True
             ucKlima1 = UcKlimaVnejsi
             ucKlima1.rbIsExternal.Checked = True
         ElseIf sender.name = "btnVnitrni" Then
-            bcZadatVnjeSizajpos = True : bcZadatNjeSizajneg = False
+            bcZadatVnitrni = True : bcZadatVnejsi = False
             ucKlima1.rbIsInternal.Checked = True
         ElseIf sender.name = "btnVnejsi" Then
-            bcZadatVnjeSizajpos = False : bcZadatNjeSizajneg = True
+            bcZadatVnitrni = False : bcZadatVnejsi = True
             ucKlima1.rbIsExternal.Checked = True
         End If
-        If bcZadatNjeSizajneg Or Not bcZadatVnjeSizajpos Then ucKlima1.rbIsInternal.Checked = False
+        If bcZadatVnejsi Or Not bcZadatVnitrni Then ucKlima1.rbIsInternal.Checked = False
         ucKlima1.txtRhsicr.Text = "-"
 
         ' A disabled outdoor form means it is still loading. The user is told to wait and nothing
@@ -74,10 +74,10 @@ Partial Public Class frmInput
             frmKlimaVenkovni1.cbtypKce.Enabled = False
             frmKlimaVenkovni1.cbtypKce.SelectedValue = OutputWindow1.MeshBlock1.typKce
         End If
-        frmKlimaVenkovni1.gbProstrediNaVenkovniStrane.Visible = bcZadatNjeSizajneg
+        frmKlimaVenkovni1.gbProstrediNaVenkovniStrane.Visible = bcZadatVnejsi
         ' The outdoor dialog also opens when no location is set yet. Cancel leaves the model
         ' untouched.
-        If bcZadatNjeSizajneg = True Or frmKlimaVenkovni1.cbLokalita.Text = "" Then
+        If bcZadatVnejsi = True Or frmKlimaVenkovni1.cbLokalita.Text = "" Then
             If frmKlimaVenkovni1.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then Exit Sub
         End If
 
@@ -95,11 +95,11 @@ Partial Public Class frmInput
         Catch ex As Exception
             rcs = 0
         End Try
-        Rs = frmKlimaVenkovni1.txtTextPrum.GetText
+        prum_text = frmKlimaVenkovni1.txtTextPrum.GetText
 
         ' The outdoor fill uses a fixed indoor temperature of 20, since the indoor dialog has not
         ' run yet.
-        If bcZadatNjeSizajneg Then ucKlima1.FillVnejsiAndVnitrni(False, frmKlimaVenkovni1.txtm_n_m.Text, frmKlimaVenkovni1.txtTeplotaVenkovni.Text, frmKlimaVenkovni1.cbExterier.SelectedValue, 20, frmKlimaVnitrni1.txtVlhkostVnitrni.Text, frmKlimaVnitrni1.cboVlhkostniTrida.SelectedValue, typKce, Rs, rcs, "")
+        If bcZadatVnejsi Then ucKlima1.FillVnejsiAndVnitrni(False, frmKlimaVenkovni1.txtm_n_m.Text, frmKlimaVenkovni1.txtTeplotaVenkovni.Text, frmKlimaVenkovni1.cbExterier.SelectedValue, 20, frmKlimaVnitrni1.txtVlhkostVnitrni.Text, frmKlimaVnitrni1.cboVlhkostniTrida.SelectedValue, typKce, prum_text, rcs, "")
 
         ' Dialog values are copied back to the summary boxes only on the combined path.
         If ucKlima1.Name = UcKlimaVnitrni.Name Or ucKlima1.Name = UcKlimaVnejsi.Name Or sender.name = pbAddStandardKlima.Name Then
@@ -107,7 +107,7 @@ Partial Public Class frmInput
             txtLokalita.Text = frmKlimaVenkovni1.cbLokalita.Text
             txtEko_Tem.Text = frmKlimaVenkovni1.cbTem.Text
             txtEkot_DelkaOtop.Text = frmKlimaVenkovni1.txtDelkaOtopObd.Text
-            txtEkot_Ext.Text = MyMath.RoundTXT(Rs, 1)
+            txtEkot_Ext.Text = MyMath.RoundTXT(prum_text, 1)
             txtExterier.Text = frmKlimaVenkovni1.cbExterier.Text
             txtmnm.Text = frmKlimaVenkovni1.txtm_n_m.Text
             txtOblast.Text = frmKlimaVenkovni1.cbOblast.Text
@@ -140,7 +140,7 @@ Partial Public Class frmInput
             .nadmVyska = txtmnm.GetText
         End With
         ' The outdoor-only path rebuilds the conditions here and skips the indoor dialog.
-        If bcZadatVnjeSizajpos = False Then
+        If bcZadatVnitrni = False Then
             CreateConditionDefinitionFromDGWs()
             Exit Sub
         Else
@@ -181,7 +181,7 @@ Partial Public Class frmInput
                     ' On the combined path the indoor values go into UcKlimaVnitrni.
                     If ucKlima1.Name = UcKlimaVnitrni.Name Or ucKlima1.Name = UcKlimaVnejsi.Name Then ucKlima1 = UcKlimaVnitrni
                     ucKlima1.rbIsInternal.Checked = True
-                    ucKlima1.FillVnejsiAndVnitrni(True, frmKlimaVenkovni1.txtm_n_m.Text, frmKlimaVenkovni1.txtTeplotaVenkovni.Text, frmKlimaVenkovni1.cbExterier.SelectedValue, frmKlimaVnitrni1.txtTiVzduch.Text, frmKlimaVnitrni1.txtVlhkostVnitrni.Text, frmKlimaVnitrni1.cboVlhkostniTrida.SelectedValue, typKce, Rs, rcs, txtStavebniKonstrukce.Text)
+                    ucKlima1.FillVnejsiAndVnitrni(True, frmKlimaVenkovni1.txtm_n_m.Text, frmKlimaVenkovni1.txtTeplotaVenkovni.Text, frmKlimaVenkovni1.cbExterier.SelectedValue, frmKlimaVnitrni1.txtTiVzduch.Text, frmKlimaVnitrni1.txtVlhkostVnitrni.Text, frmKlimaVnitrni1.cboVlhkostniTrida.SelectedValue, typKce, prum_text, rcs, txtStavebniKonstrukce.Text)
 
                     ' The critical surface humidity is 80 for a building structure and 100 for an
                     ' opening fill. Any other text keeps the "-" set earlier.
