@@ -307,7 +307,7 @@ Partial Public Class MeshBlock3D
                                         ksiArrayMAX(f) = Double.MaxValue
                                         ksiArrayMIN(f) = Double.MinValue
                                     Next
-                                    Dim prvekSekanySIsAGTO = False
+                                    Dim prvekSekanyNasycenim = False
                                     For l = 0 To pocetElementu
                                         ' The samples l = 0..pocetElementu interpolate
                                         ' temperature, pressure and position linearly. l = 0
@@ -323,7 +323,7 @@ Partial Public Class MeshBlock3D
                                         Dim pActual As Double = (pminPom - pmaxPom) / pocetElementu * l + pmaxPom
                                         Dim xActual As Double = (xminPom - xmaxPom) / pocetElementu * l + xmaxPom
                                         If pActual >= pSatActual Then
-                                            prvekSekanySIsAGTO = True
+                                            prvekSekanyNasycenim = True
                                             If l = 0 Then
                                                 imaxPom = 0
                                             ElseIf l = pocetElementu Then
@@ -334,7 +334,7 @@ Partial Public Class MeshBlock3D
                                             End If
                                         End If
                                     Next
-                                    If prvekSekanySIsAGTO Then
+                                    If prvekSekanyNasycenim Then
                                         Dim lastSmaller As Double
                                         Dim firstBigger As Double
                                         lastSmaller = Math.Min(imaxPom, MinPole(ksiArrayMAX, imaxPom, Double.NegativeInfinity))
@@ -392,7 +392,7 @@ Partial Public Class MeshBlock3D
                                         ksiArrayMAX(f) = Double.MaxValue
                                         ksiArrayMIN(f) = Double.MinValue
                                     Next
-                                    Dim prvekSekanySIsAGTO = False
+                                    Dim prvekSekanyNasycenim = False
                                     For l = 0 To pocetElementu
                                         Dim tActual As Double = (tminPom - tmaxPom) / pocetElementu * l + tmaxPom
                                         Dim pSatActual As Double
@@ -400,7 +400,7 @@ Partial Public Class MeshBlock3D
                                         Dim pActual As Double = (pminPom - pmaxPom) / pocetElementu * l + pmaxPom
                                         Dim xActual As Double = (xminPom - xmaxPom) / pocetElementu * l + xmaxPom
                                         If pActual >= pSatActual Then
-                                            prvekSekanySIsAGTO = True
+                                            prvekSekanyNasycenim = True
                                             If l = 0 Then
                                                 imaxPom = 0
                                             ElseIf l = pocetElementu Then
@@ -411,7 +411,7 @@ Partial Public Class MeshBlock3D
                                             End If
                                         End If
                                     Next
-                                    If prvekSekanySIsAGTO Then
+                                    If prvekSekanyNasycenim Then
                                         Dim lastSmaller As Double
                                         Dim firstBigger As Double
                                         lastSmaller = Math.Min(imaxPom, MinPole(ksiArrayMAX, imaxPom, Double.NegativeInfinity))
@@ -463,7 +463,7 @@ Partial Public Class MeshBlock3D
                                         ksiArrayMAX(f) = Double.MaxValue
                                         ksiArrayMIN(f) = Double.MinValue
                                     Next
-                                    Dim prvekSekanySIsAGTO = False
+                                    Dim prvekSekanyNasycenim = False
                                     For l = 0 To pocetElementu
                                         Dim tActual As Double = (tminPom - tmaxPom) / pocetElementu * l + tmaxPom
                                         Dim pSatActual As Double
@@ -471,7 +471,7 @@ Partial Public Class MeshBlock3D
                                         Dim pActual As Double = (pminPom - pmaxPom) / pocetElementu * l + pmaxPom
                                         Dim xActual As Double = (xminPom - xmaxPom) / pocetElementu * l + xmaxPom
                                         If pActual >= pSatActual Then
-                                            prvekSekanySIsAGTO = True
+                                            prvekSekanyNasycenim = True
                                             If l = 0 Then
                                                 imaxPom = 0
                                             ElseIf l = pocetElementu Then
@@ -482,7 +482,7 @@ Partial Public Class MeshBlock3D
                                             End If
                                         End If
                                     Next
-                                    If prvekSekanySIsAGTO Then
+                                    If prvekSekanyNasycenim Then
                                         Dim lastSmaller As Double
                                         Dim firstBigger As Double
                                         lastSmaller = Math.Min(imaxPom, MinPole(ksiArrayMAX, imaxPom, Double.NegativeInfinity))
