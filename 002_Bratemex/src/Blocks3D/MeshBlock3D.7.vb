@@ -331,45 +331,45 @@ Partial Public Class MeshBlock3D
 
                             Try
 
-                                Dim JupiterFactor As Double = 0
-                                Dim SupFactor As Double = 0
+                                Dim Jmenovatel As Double = 0
+                                Dim Citatel As Double = 0
 
                                 If i < iMax(obdobi) Then
                                     ' The conductance of the link from i to i+1 is stored on the
                                     ' lower node, so the i-1 link below reads node i-1's value.
                                     ' The same holds for y and z.
-                                    SupFactor += uzly(obdobi)(i, j, k).HeatConductivity.x * uzly(obdobi)(i + 1, j, k).temperature
-                                    JupiterFactor += uzly(obdobi)(i, j, k).HeatConductivity.x
+                                    Citatel += uzly(obdobi)(i, j, k).HeatConductivity.x * uzly(obdobi)(i + 1, j, k).temperature
+                                    Jmenovatel += uzly(obdobi)(i, j, k).HeatConductivity.x
 
                                 End If
 
                                 If i > iMin(obdobi) Then
-                                    SupFactor += uzly(obdobi)(i - 1, j, k).HeatConductivity.x * uzly(obdobi)(i - 1, j, k).temperature
-                                    JupiterFactor += uzly(obdobi)(i - 1, j, k).HeatConductivity.x
+                                    Citatel += uzly(obdobi)(i - 1, j, k).HeatConductivity.x * uzly(obdobi)(i - 1, j, k).temperature
+                                    Jmenovatel += uzly(obdobi)(i - 1, j, k).HeatConductivity.x
 
                                 End If
 
                                 If j < jMax(obdobi) Then
-                                    SupFactor += uzly(obdobi)(i, j, k).HeatConductivity.y * uzly(obdobi)(i, j + 1, k).temperature
-                                    JupiterFactor += uzly(obdobi)(i, j, k).HeatConductivity.y
+                                    Citatel += uzly(obdobi)(i, j, k).HeatConductivity.y * uzly(obdobi)(i, j + 1, k).temperature
+                                    Jmenovatel += uzly(obdobi)(i, j, k).HeatConductivity.y
 
                                 End If
 
                                 If j > jMin(obdobi) Then
-                                    SupFactor += uzly(obdobi)(i, j - 1, k).HeatConductivity.y * uzly(obdobi)(i, j - 1, k).temperature
-                                    JupiterFactor += uzly(obdobi)(i, j - 1, k).HeatConductivity.y
+                                    Citatel += uzly(obdobi)(i, j - 1, k).HeatConductivity.y * uzly(obdobi)(i, j - 1, k).temperature
+                                    Jmenovatel += uzly(obdobi)(i, j - 1, k).HeatConductivity.y
 
                                 End If
 
                                 If k < kMax(obdobi) Then
-                                    SupFactor += uzly(obdobi)(i, j, k).HeatConductivity.z * uzly(obdobi)(i, j, k + 1).temperature
-                                    JupiterFactor += uzly(obdobi)(i, j, k).HeatConductivity.z
+                                    Citatel += uzly(obdobi)(i, j, k).HeatConductivity.z * uzly(obdobi)(i, j, k + 1).temperature
+                                    Jmenovatel += uzly(obdobi)(i, j, k).HeatConductivity.z
 
                                 End If
 
                                 If k > kMin(obdobi) Then
-                                    SupFactor += uzly(obdobi)(i, j, k - 1).HeatConductivity.z * uzly(obdobi)(i, j, k - 1).temperature
-                                    JupiterFactor += uzly(obdobi)(i, j, k - 1).HeatConductivity.z
+                                    Citatel += uzly(obdobi)(i, j, k - 1).HeatConductivity.z * uzly(obdobi)(i, j, k - 1).temperature
+                                    Jmenovatel += uzly(obdobi)(i, j, k - 1).HeatConductivity.z
 
                                 End If
 
@@ -377,22 +377,22 @@ Partial Public Class MeshBlock3D
                                 ' A boundary temperature enters the numerator only when
                                 ' IsTeDefinition is set, while its conductance always enters the
                                 ' denominator.
-                                If uzly(obdobi)(i, j, k).Boundary.x.IsTeDefinition Then SupFactor += uzly(obdobi)(i, j, k).HeatConductivity.Boundary.x * uzly(obdobi)(i, j, k).Boundary.x.OkrajovaPodminka(obdobi).T
-                                If uzly(obdobi)(i, j, k).Boundary.y.IsTeDefinition Then SupFactor += uzly(obdobi)(i, j, k).HeatConductivity.Boundary.y * uzly(obdobi)(i, j, k).Boundary.y.OkrajovaPodminka(obdobi).T
-                                If uzly(obdobi)(i, j, k).Boundary.z.IsTeDefinition Then SupFactor += uzly(obdobi)(i, j, k).HeatConductivity.Boundary.z * uzly(obdobi)(i, j, k).Boundary.z.OkrajovaPodminka(obdobi).T
+                                If uzly(obdobi)(i, j, k).Boundary.x.IsTeDefinition Then Citatel += uzly(obdobi)(i, j, k).HeatConductivity.Boundary.x * uzly(obdobi)(i, j, k).Boundary.x.OkrajovaPodminka(obdobi).T
+                                If uzly(obdobi)(i, j, k).Boundary.y.IsTeDefinition Then Citatel += uzly(obdobi)(i, j, k).HeatConductivity.Boundary.y * uzly(obdobi)(i, j, k).Boundary.y.OkrajovaPodminka(obdobi).T
+                                If uzly(obdobi)(i, j, k).Boundary.z.IsTeDefinition Then Citatel += uzly(obdobi)(i, j, k).HeatConductivity.Boundary.z * uzly(obdobi)(i, j, k).Boundary.z.OkrajovaPodminka(obdobi).T
 
 
-                                JupiterFactor += uzly(obdobi)(i, j, k).HeatConductivity.Boundary.x + uzly(obdobi)(i, j, k).HeatConductivity.Boundary.y + uzly(obdobi)(i, j, k).HeatConductivity.Boundary.z
+                                Jmenovatel += uzly(obdobi)(i, j, k).HeatConductivity.Boundary.x + uzly(obdobi)(i, j, k).HeatConductivity.Boundary.y + uzly(obdobi)(i, j, k).HeatConductivity.Boundary.z
 
                                 ' This guards a node with no conductance against division by zero;
-                                ' SupFactor is then left undivided.
-                                If Math.Abs(JupiterFactor) > 1.0E-21 Then SupFactor = SupFactor / JupiterFactor
+                                ' Citatel is then left undivided.
+                                If Math.Abs(Jmenovatel) > 1.0E-21 Then Citatel = Citatel / Jmenovatel
 
                                 ' The relaxation factor is jittered by up to about ±0.1 around
                                 ' RelaxCoef, so iteration counts and last digits may differ
                                 ' between runs.
                                 Dim RelaxationFactor = RelaxCoef + MyMath.Rnd.Next(-10, 10) / 100
-                                Dim DeltaChangeOfTemperature = SupFactor - uzly(obdobi)(i, j, k).temperature
+                                Dim DeltaChangeOfTemperature = Citatel - uzly(obdobi)(i, j, k).temperature
                                 ' The update is in place, so later nodes in the same sweep already
                                 ' use this value.
                                 uzly(obdobi)(i, j, k).temperature += RelaxationFactor * DeltaChangeOfTemperature
