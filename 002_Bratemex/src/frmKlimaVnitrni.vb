@@ -59,12 +59,12 @@ Public Class frmKlimaVnitrni
         ' The default is the third humidity class, value 3.
         cboVlhkostniTrida.SelectedIndex = 2
 
-        Dim typCao As New System.Collections.ArrayList
-        typCao.Add(New MyControls.ComboBox.comboTextValuePairs(My.Resources.str_vodorovne, Blocks3D.enTypKonstrukce.wall))
-        typCao.Add(New MyControls.ComboBox.comboTextValuePairs(My.Resources.str_kolmo_vzh_ru, Blocks3D.enTypKonstrukce.roof))
-        typCao.Add(New MyControls.ComboBox.comboTextValuePairs(My.Resources.str_sikmo_vzh_ru, Blocks3D.enTypKonstrukce.tilted_roof))
-        typCao.Add(New MyControls.ComboBox.comboTextValuePairs(My.Resources.str_shora_dol, Blocks3D.enTypKonstrukce.floor))
-        cbtypKce.DataSource = typCao
+        Dim alTypKce As New System.Collections.ArrayList
+        alTypKce.Add(New MyControls.ComboBox.comboTextValuePairs(My.Resources.str_vodorovne, Blocks3D.enTypKonstrukce.wall))
+        alTypKce.Add(New MyControls.ComboBox.comboTextValuePairs(My.Resources.str_kolmo_vzh_ru, Blocks3D.enTypKonstrukce.roof))
+        alTypKce.Add(New MyControls.ComboBox.comboTextValuePairs(My.Resources.str_sikmo_vzh_ru, Blocks3D.enTypKonstrukce.tilted_roof))
+        alTypKce.Add(New MyControls.ComboBox.comboTextValuePairs(My.Resources.str_shora_dol, Blocks3D.enTypKonstrukce.floor))
+        cbtypKce.DataSource = alTypKce
         cbtypKce.DisplayMember = "TextToDisplay"
         cbtypKce.ValueMember = "Value"
         ' No direction is preselected, so the prompt text shows and the user must pick one before
