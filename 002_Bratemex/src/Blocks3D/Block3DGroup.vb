@@ -30,10 +30,10 @@ Public Class Block3DGroup
 
         Dim typeOfSubVisual As Type
         For Each visual In Me.Children
-            Dim ccc = TryCast(visual, Block3D)
+            Dim blok = TryCast(visual, Block3D)
             ' Assigned before the recursive call below, so nested groups pass the same mesh block
             ' down to their children.
-            ccc.MyMeshBlock = Me.MyMeshBlock
+            blok.MyMeshBlock = Me.MyMeshBlock
             typeOfSubVisual = visual.GetType
             ' Exact type tests: a subclass of Block3D or Boundary3D matches none of these branches
             ' and is left out of the lists.
