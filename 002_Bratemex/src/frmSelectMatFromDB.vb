@@ -35,7 +35,7 @@ Public Class frmSelectMatFromDB
         ' AfterSelect reads the array's length. Index 0 is the matter, 1 is the declared or
         ' characteristic λ, 2 is the design λ, 3 is True for catalogue insulations, and 4 is the
         ' insulation type. Items with a single element hide the λ group.
-        Dim PriceWithKlapka(3) As Object
+        Dim hodnotyUzlu(3) As Object
         Dim lambdaC, lambdaN As Double
         Dim i As Integer
 
@@ -111,10 +111,10 @@ Public Class frmSelectMatFromDB
                 strTyp = CStr(frmDB.dgwObvivelInsulationIzolace.Rows(i).Cells(frmDB.colTypIzolace.Name).Value)
                 ' True at index 3 makes AfterSelect label the two values as declared and design.
                 ' The type at index 4 is shown under the material name.
-                PriceWithKlapka = {itemObvivelInsulation, lambdaC, lambdaN, True, strTyp}
+                hodnotyUzlu = {itemObvivelInsulation, lambdaC, lambdaN, True, strTyp}
                 Dim tnZateznaIzolace = New MyControls.TreeNode(CStr(ValueOfS))
                 tnZateznaIzolace.ToolTipText = strTyp & ", λ = " & CStr(itemObvivelInsulation.lambda) & "  µ = " & CStr(itemObvivelInsulation.mju)
-                tnZateznaIzolace.Values.Add(PriceWithKlapka, CStr(ValueOfS), Nothing, Nothing)
+                tnZateznaIzolace.Values.Add(hodnotyUzlu, CStr(ValueOfS), Nothing, Nothing)
                 tnZateznaIzolace.Key.Add("MELBEREN-Izolace_No. " & MDIParent1.databaze.dgwObvivelInsulationIzolace.Rows(i).Cells(MDIParent1.databaze.colIDObvivelInsulation.Name).Value, CStr(ValueOfS))
 
 
@@ -162,10 +162,10 @@ Public Class frmSelectMatFromDB
                 itemObvivelInsulation.ID = "Folie" & frmDB.dgwFolieLDS.Rows(i).Cells(frmDB.dgwcolFolieLDSID.Name).Value
                 ' A single-element array means no λ choice is offered for foils. They are
                 ' described by R and Sd instead.
-                PriceWithKlapka = {itemObvivelInsulation}
+                hodnotyUzlu = {itemObvivelInsulation}
                 Dim tnConcrete = New MyControls.TreeNode(CStr(ValueOfS))
                 tnConcrete.ToolTipText = "R = " & CStr(itemObvivelInsulation.R) & "  Sd = " & CStr(itemObvivelInsulation.Sd)
-                tnConcrete.Values.Add(PriceWithKlapka, CStr(ValueOfS), Nothing, Nothing)
+                tnConcrete.Values.Add(hodnotyUzlu, CStr(ValueOfS), Nothing, Nothing)
                 tnConcrete.Key.Add(My.Resources.str_Folie & MDIParent1.databaze.dgwFolieLDS.Rows(i).Cells(MDIParent1.databaze.dgwcolFolieLDSID.Name).Value, CStr(ValueOfS))
                 Try
                     tnFoilsType.Nodes.Add(tnConcrete)
@@ -192,10 +192,10 @@ Public Class frmSelectMatFromDB
                 End Try
                 itemObvivelInsulation.color = System.Windows.Media.Color.FromArgb(OutputWindow.alpha, itemObvivelInsulation.color.R, itemObvivelInsulation.color.G, itemObvivelInsulation.color.B)
                 itemObvivelInsulation.ID = "Folie" & frmDB.dgwNatery.Rows(i).Cells(frmDB.dgwcolNateryID.Name).Value
-                PriceWithKlapka = {itemObvivelInsulation}
+                hodnotyUzlu = {itemObvivelInsulation}
                 Dim tnConcrete = New MyControls.TreeNode(CStr(ValueOfS))
                 tnConcrete.ToolTipText = "R = " & CStr(itemObvivelInsulation.R) & "  Sd = " & CStr(itemObvivelInsulation.Sd)
-                tnConcrete.Values.Add(PriceWithKlapka, CStr(ValueOfS), Nothing, Nothing)
+                tnConcrete.Values.Add(hodnotyUzlu, CStr(ValueOfS), Nothing, Nothing)
                 tnConcrete.Key.Add(My.Resources.str_Folie & MDIParent1.databaze.dgwNatery.Rows(i).Cells(MDIParent1.databaze.dgwcolNateryID.Name).Value, CStr(ValueOfS))
                 Try
                     tnFoilsType.Nodes.Add(tnConcrete)
@@ -232,10 +232,10 @@ Public Class frmSelectMatFromDB
                 End Try
                 itemObvivelInsulation.color = System.Windows.Media.Color.FromArgb(OutputWindow.alpha, itemObvivelInsulation.color.R, itemObvivelInsulation.color.G, itemObvivelInsulation.color.B)
                 itemObvivelInsulation.ID = CStr(frmDB.dgwOstMaterialy.Rows(i).Cells(frmDB.colOstatniID.Name).Value)
-                PriceWithKlapka = {itemObvivelInsulation, lambdaC, lambdaN, False}
+                hodnotyUzlu = {itemObvivelInsulation, lambdaC, lambdaN, False}
                 Dim tnConcrete = New MyControls.TreeNode(CStr(ValueOfS))
                 tnConcrete.ToolTipText = "λ = " & CStr(itemObvivelInsulation.lambda) & "  µ = " & CStr(itemObvivelInsulation.mju)
-                tnConcrete.Values.Add(PriceWithKlapka, CStr(ValueOfS), Nothing, Nothing)
+                tnConcrete.Values.Add(hodnotyUzlu, CStr(ValueOfS), Nothing, Nothing)
                 tnConcrete.Key.Add(MDIParent1.databaze.dgwOstMaterialy.Rows(i).Cells(MDIParent1.databaze.colOstatniID.Name).Value, CStr(ValueOfS))
                 Try
                     TreeView1.Nodes(tnConstructMatterType.Name).Nodes.Add(tnConcrete) ' "Ostatní materiály"
@@ -256,14 +256,14 @@ Public Class frmSelectMatFromDB
             itemObvivelInsulation.ID = (enTypVrstvy.vzduchMezeraLambdaKonst).ToString
             itemObvivelInsulation.color = System.Windows.Media.Colors.DeepSkyBlue
             itemObvivelInsulation.color = System.Windows.Media.Color.FromArgb(OutputWindow.alpha, itemObvivelInsulation.color.R, itemObvivelInsulation.color.G, itemObvivelInsulation.color.B)
-            PriceWithKlapka = {itemObvivelInsulation}
+            hodnotyUzlu = {itemObvivelInsulation}
             ' Name is set explicitly to the display text. Only the Values array is used to carry
             ' the item.
             Dim tnAirGap1 = New MyControls.TreeNode()
             tnAirGap1.Name = CStr(ValueOfS)
             tnAirGap1.Text = CStr(ValueOfS)
             tnAirGap1.ToolTipText = My.Resources.str_Vyberte_tuto_moznost_pokud_chcete
-            tnAirGap1.Values.Add(PriceWithKlapka, Nothing, Nothing, Nothing)
+            tnAirGap1.Values.Add(hodnotyUzlu, Nothing, Nothing, Nothing)
             Try
 
                 TreeView1.Nodes(tnSpace.Name).Nodes.Add(tnAirGap1)
@@ -281,12 +281,12 @@ Public Class frmSelectMatFromDB
             itemObvivelInsulation.color = System.Windows.Media.Colors.DeepSkyBlue
             itemObvivelInsulation.color = System.Windows.Media.Color.FromArgb(OutputWindow.alpha, itemObvivelInsulation.color.R, itemObvivelInsulation.color.G, itemObvivelInsulation.color.B)
 
-            PriceWithKlapka = {itemObvivelInsulation}
+            hodnotyUzlu = {itemObvivelInsulation}
             Dim tnAirGap = New MyControls.TreeNode()
             tnAirGap.Name = CStr(ValueOfS)
             tnAirGap.Text = CStr(ValueOfS)
             tnAirGap.ToolTipText = My.Resources.str_Hodnota_soucinitele_prestupu_tepla
-            tnAirGap.Values.Add(PriceWithKlapka, Nothing, Nothing, Nothing)
+            tnAirGap.Values.Add(hodnotyUzlu, Nothing, Nothing, Nothing)
             Try
 
                 TreeView1.Nodes(tnSpace.Name).Nodes.Add(tnAirGap)
@@ -419,20 +419,20 @@ Public Class frmSelectMatFromDB
     ''' </summary>
     Private Sub AddNode(ByVal _group As Object, ByVal _node As MyControls.TreeNode)
         Dim ValueOfS As Object
-        Dim PriceWithKlapka(3) As Object
+        Dim hodnotyUzlu(3) As Object
         Dim tnZateznaIzolace = New MyControls.TreeNode
         If TypeOf (_group) Is Block3DGroup Then
             ValueOfS = _group.name
             tnZateznaIzolace = New MyControls.TreeNode(CStr(ValueOfS))
-            PriceWithKlapka = {_group}
+            hodnotyUzlu = {_group}
         ElseIf TypeOf (_group) Is Block3D Then
             ValueOfS = _group.matter.name
             tnZateznaIzolace = New MyControls.TreeNode(CStr(ValueOfS))
-            PriceWithKlapka = {_group.matter}
+            hodnotyUzlu = {_group.matter}
             tnZateznaIzolace.ToolTipText &= "λ = " & _group.Matter.lambda & "  µ = " & _group.Matter.mju
         End If
 
-        tnZateznaIzolace.Values.Add(PriceWithKlapka, Nothing, Nothing, Nothing)
+        tnZateznaIzolace.Values.Add(hodnotyUzlu, Nothing, Nothing, Nothing)
 
         Try
 
