@@ -243,17 +243,17 @@ Class frmAdd3DBlock
         With meshblock1
             ' Offers the grid coordinates of meshblock1 in millimetres, from max down to min, as
             ' choices for both min and max.
-            For i As Integer = .iMax(24) To .iMin(24) Step -1
-                cbXmin.Items.Add(1000 * .X(24)(i))
-                cbXmax.Items.Add(1000 * .X(24)(i))
+            For i As Integer = .iMax(enObdobi.BasicMesh) To .iMin(enObdobi.BasicMesh) Step -1
+                cbXmin.Items.Add(1000 * .X(enObdobi.BasicMesh)(i))
+                cbXmax.Items.Add(1000 * .X(enObdobi.BasicMesh)(i))
             Next
-            For j As Integer = .jMax(24) To .jMin(24) Step -1
-                cbYMin.Items.Add(1000 * .Y(24)(j))
-                cbymax.Items.Add(1000 * .Y(24)(j))
+            For j As Integer = .jMax(enObdobi.BasicMesh) To .jMin(enObdobi.BasicMesh) Step -1
+                cbYMin.Items.Add(1000 * .Y(enObdobi.BasicMesh)(j))
+                cbymax.Items.Add(1000 * .Y(enObdobi.BasicMesh)(j))
             Next
-            For k As Integer = .kMax(24) To .kMin(24) Step -1
-                cbZMin.Items.Add(1000 * .Z(24)(k))
-                cbZmax.Items.Add(1000 * .Z(24)(k))
+            For k As Integer = .kMax(enObdobi.BasicMesh) To .kMin(enObdobi.BasicMesh) Step -1
+                cbZMin.Items.Add(1000 * .Z(enObdobi.BasicMesh)(k))
+                cbZmax.Items.Add(1000 * .Z(enObdobi.BasicMesh)(k))
             Next
         End With
 

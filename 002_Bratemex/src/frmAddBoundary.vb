@@ -76,17 +76,17 @@ Friend Class frmAddBoundary
         With meshBlock1
             ' Grid coordinates are listed from max down to min and converted from metres to
             ' millimetres.
-            For i As Integer = .iMax(24) To .iMin(24) Step -1
-                Me.cbXmin.Items.Add(1000 * .X(24)(i))
-                Me.cbXmax.Items.Add(1000 * .X(24)(i))
+            For i As Integer = .iMax(Bratemex.Blocks3D.enObdobi.BasicMesh) To .iMin(Bratemex.Blocks3D.enObdobi.BasicMesh) Step -1
+                Me.cbXmin.Items.Add(1000 * .X(Bratemex.Blocks3D.enObdobi.BasicMesh)(i))
+                Me.cbXmax.Items.Add(1000 * .X(Bratemex.Blocks3D.enObdobi.BasicMesh)(i))
             Next
-            For j As Integer = .jMax(24) To .jMin(24) Step -1
-                Me.cbYMin.Items.Add(1000 * .Y(24)(j))
-                Me.cbymax.Items.Add(1000 * .Y(24)(j))
+            For j As Integer = .jMax(Bratemex.Blocks3D.enObdobi.BasicMesh) To .jMin(Bratemex.Blocks3D.enObdobi.BasicMesh) Step -1
+                Me.cbYMin.Items.Add(1000 * .Y(Bratemex.Blocks3D.enObdobi.BasicMesh)(j))
+                Me.cbymax.Items.Add(1000 * .Y(Bratemex.Blocks3D.enObdobi.BasicMesh)(j))
             Next
-            For k As Integer = .kMax(24) To .kMin(24) Step -1
-                Me.cbZMin.Items.Add(1000 * .Z(24)(k))
-                Me.cbZmax.Items.Add(1000 * .Z(24)(k))
+            For k As Integer = .kMax(Bratemex.Blocks3D.enObdobi.BasicMesh) To .kMin(Bratemex.Blocks3D.enObdobi.BasicMesh) Step -1
+                Me.cbZMin.Items.Add(1000 * .Z(Bratemex.Blocks3D.enObdobi.BasicMesh)(k))
+                Me.cbZmax.Items.Add(1000 * .Z(Bratemex.Blocks3D.enObdobi.BasicMesh)(k))
             Next
         End With
 

@@ -121,13 +121,13 @@ Public Module CommonFunctions
                 'Za predpokladu, ze v rovine kolma na pricny pohled na strechu by predekly bloiky byly jen po jednom.
                 'V takovem pripade jsou pak moznosti pro deformaci omezeny. Coz se deje jen v pripade krajniho vazniku v priciem pohledu.
                 'Tento problem je resen nasledujicim zpusobem: Pokud je predekl tvaru [1 1 1], potom je moziny kompletni posun:(x, y, z, xRot, yRot, zRot)  
-                If .iMin(24) <> block.iMin(24) Then pseudovektor.x = False
-                If .jMin(24) <> block.jMin(24) Then pseudovektor.y = False
-                If .kMin(24) <> block.kMin(24) Then pseudovektor.z = False
+                If .iMin(enObdobi.BasicMesh) <> block.iMin(enObdobi.BasicMesh) Then pseudovektor.x = False
+                If .jMin(enObdobi.BasicMesh) <> block.jMin(enObdobi.BasicMesh) Then pseudovektor.y = False
+                If .kMin(enObdobi.BasicMesh) <> block.kMin(enObdobi.BasicMesh) Then pseudovektor.z = False
 
-                If .iMax(24) <> block.iMax(24) Then pseudovektor.x = False
-                If .jMax(24) <> block.jMax(24) Then pseudovektor.y = False
-                If .kMax(24) <> block.kMax(24) Then pseudovektor.z = False
+                If .iMax(enObdobi.BasicMesh) <> block.iMax(enObdobi.BasicMesh) Then pseudovektor.x = False
+                If .jMax(enObdobi.BasicMesh) <> block.jMax(enObdobi.BasicMesh) Then pseudovektor.y = False
+                If .kMax(enObdobi.BasicMesh) <> block.kMax(enObdobi.BasicMesh) Then pseudovektor.z = False
             End With
         Next i
         block.IsDistensible = pseudovektor

@@ -67,7 +67,7 @@ Namespace Blocks3D
                     X(obdobi)(n + 1) = X(obdobi)(n) + dX(obdobi)(n)
                     For j = jMin(obdobi) To jMax(obdobi)
                         For k = kMin(obdobi) To kMax(obdobi)
-                            uzly(obdobi)(n + 1, j, k) = New Uzel3D(X(obdobi)(n + 1), Y(obdobi)(j), Z(obdobi)(k), 24)
+                            uzly(obdobi)(n + 1, j, k) = New Uzel3D(X(obdobi)(n + 1), Y(obdobi)(j), Z(obdobi)(k), pocetObdobiCelkem)
                             ' Linear interpolation between layers n and n+2, which are the old
                             ' neighbours. Layer n gets weight 1-f.
                             uzly(obdobi)(n + 1, j, k).temperature = uzly(obdobi)(n, j, k).temperature * (1 - fractiondX) + _
@@ -106,7 +106,7 @@ Namespace Blocks3D
                     Y(obdobi)(n + 1) = Y(obdobi)(n) + dY(obdobi)(n)
                     For i = iMin(obdobi) To iMax(obdobi)
                         For k = kMin(obdobi) To kMax(obdobi)
-                            uzly(obdobi)(i, n + 1, k) = New Uzel3D(X(obdobi)(i), Y(obdobi)(n + 1), Z(obdobi)(k), 24)
+                            uzly(obdobi)(i, n + 1, k) = New Uzel3D(X(obdobi)(i), Y(obdobi)(n + 1), Z(obdobi)(k), pocetObdobiCelkem)
                             uzly(obdobi)(i, n + 1, k).temperature = uzly(obdobi)(i, n, k).temperature * (1 - fractiondX) + _
                                                            uzly(obdobi)(i, n + 2, k).temperature * fractiondX
                             uzly(obdobi)(i, n + 1, k).pressure = Math.Min(uzly(obdobi)(i, n, k).pressure * (1 - fractiondX) + _
@@ -141,7 +141,7 @@ Namespace Blocks3D
                     Z(obdobi)(n + 1) = Z(obdobi)(n) + dZ(obdobi)(n)
                     For i = iMin(obdobi) To iMax(obdobi)
                         For j = jMin(obdobi) To jMax(obdobi)
-                            uzly(obdobi)(i, j, n + 1) = New Uzel3D(X(obdobi)(i), Y(obdobi)(j), Z(obdobi)(n + 1), 24)
+                            uzly(obdobi)(i, j, n + 1) = New Uzel3D(X(obdobi)(i), Y(obdobi)(j), Z(obdobi)(n + 1), pocetObdobiCelkem)
                             uzly(obdobi)(i, j, n + 1).temperature = uzly(obdobi)(i, j, n).temperature * (1 - fractiondX) + _
                                                            uzly(obdobi)(i, j, n + 2).temperature * fractiondX
                             uzly(obdobi)(i, j, n + 1).pressure = Math.Min(uzly(obdobi)(i, j, n).pressure * (1 - fractiondX) + _

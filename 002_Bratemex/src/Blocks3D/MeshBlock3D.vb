@@ -208,27 +208,27 @@ Namespace Blocks3D
             ' With nothing to mesh, the method returns before any array in slot 24 is allocated.
             If Not b > 0 Then Return
 
-            iMin(24) = 0
-            jMin(24) = 0
-            kMin(24) = 0
-            iMax(24) = b * 2 - 1
-            jMax(24) = b * 2 - 1
-            kMax(24) = b * 2 - 1
-            X(24) = New Double(iMax(24)) {}
-            Y(24) = New Double(jMax(24)) {}
-            Z(24) = New Double(kMax(24)) {}
+            iMin(enObdobi.BasicMesh) = 0
+            jMin(enObdobi.BasicMesh) = 0
+            kMin(enObdobi.BasicMesh) = 0
+            iMax(enObdobi.BasicMesh) = b * 2 - 1
+            jMax(enObdobi.BasicMesh) = b * 2 - 1
+            kMax(enObdobi.BasicMesh) = b * 2 - 1
+            X(enObdobi.BasicMesh) = New Double(iMax(enObdobi.BasicMesh)) {}
+            Y(enObdobi.BasicMesh) = New Double(jMax(enObdobi.BasicMesh)) {}
+            Z(enObdobi.BasicMesh) = New Double(kMax(enObdobi.BasicMesh)) {}
 
             Dim i As Integer
             Dim pMin, pMax As Point3D
             For i = 1 To collOfBlock3D.Count
                 pMin = collOfBlock3D(i).Min
                 pMax = collOfBlock3D(i).Max
-                X(24)(a) = pMin.X
-                X(24)(a + 1) = pMax.X
-                Y(24)(a) = pMin.Y
-                Y(24)(a + 1) = pMax.Y
-                Z(24)(a) = pMin.Z
-                Z(24)(a + 1) = pMax.Z
+                X(enObdobi.BasicMesh)(a) = pMin.X
+                X(enObdobi.BasicMesh)(a + 1) = pMax.X
+                Y(enObdobi.BasicMesh)(a) = pMin.Y
+                Y(enObdobi.BasicMesh)(a + 1) = pMax.Y
+                Z(enObdobi.BasicMesh)(a) = pMin.Z
+                Z(enObdobi.BasicMesh)(a + 1) = pMax.Z
                 a = a + 2
             Next
 
@@ -237,50 +237,50 @@ Namespace Blocks3D
             For ib = 1 To collOfBoundary3D.Count
                 bMin = collOfBoundary3D(ib).Min
                 bMax = collOfBoundary3D(ib).Max
-                X(24)(a) = bMin.X
-                X(24)(a + 1) = bMax.X
-                Y(24)(a) = bMin.Y
-                Y(24)(a + 1) = bMax.Y
-                Z(24)(a) = bMin.Z
-                Z(24)(a + 1) = bMax.Z
+                X(enObdobi.BasicMesh)(a) = bMin.X
+                X(enObdobi.BasicMesh)(a + 1) = bMax.X
+                Y(enObdobi.BasicMesh)(a) = bMin.Y
+                Y(enObdobi.BasicMesh)(a + 1) = bMax.Y
+                Z(enObdobi.BasicMesh)(a) = bMin.Z
+                Z(enObdobi.BasicMesh)(a + 1) = bMax.Z
                 a = a + 2
             Next
 
-            SortArray(X(24), True)
-            SortArray(Y(24), True)
-            SortArray(Z(24), True)
+            SortArray(X(enObdobi.BasicMesh), True)
+            SortArray(Y(enObdobi.BasicMesh), True)
+            SortArray(Z(enObdobi.BasicMesh), True)
 
             ' The bounds are taken from the sorted arrays rather than kept at 2b - 1, so any
             ' length change made by SortArray carries through to the spacings and nodes.
-            iMax(24) = X(24).Length - 1
-            jMax(24) = Y(24).Length - 1
-            kMax(24) = Z(24).Length - 1
+            iMax(enObdobi.BasicMesh) = X(enObdobi.BasicMesh).Length - 1
+            jMax(enObdobi.BasicMesh) = Y(enObdobi.BasicMesh).Length - 1
+            kMax(enObdobi.BasicMesh) = Z(enObdobi.BasicMesh).Length - 1
 
             ' n coordinates give n - 1 spacings. For example, X = {0, 0.3, 0.5} gives dX = {0.3,
             ' 0.2}.
-            dX(24) = New Double(iMax(24) - 1) {}
-            dY(24) = New Double(jMax(24) - 1) {}
-            dZ(24) = New Double(kMax(24) - 1) {}
+            dX(enObdobi.BasicMesh) = New Double(iMax(enObdobi.BasicMesh) - 1) {}
+            dY(enObdobi.BasicMesh) = New Double(jMax(enObdobi.BasicMesh) - 1) {}
+            dZ(enObdobi.BasicMesh) = New Double(kMax(enObdobi.BasicMesh) - 1) {}
 
-            For a = 0 To iMax(24) - 1
-                dX(24)(a) = X(24)(a + 1) - X(24)(a)
+            For a = 0 To iMax(enObdobi.BasicMesh) - 1
+                dX(enObdobi.BasicMesh)(a) = X(enObdobi.BasicMesh)(a + 1) - X(enObdobi.BasicMesh)(a)
             Next
             Dim jj As Integer
-            For jj = 0 To jMax(24) - 1
-                dY(24)(jj) = Y(24)(jj + 1) - Y(24)(jj)
+            For jj = 0 To jMax(enObdobi.BasicMesh) - 1
+                dY(enObdobi.BasicMesh)(jj) = Y(enObdobi.BasicMesh)(jj + 1) - Y(enObdobi.BasicMesh)(jj)
             Next
             Dim kk As Integer
-            For kk = 0 To kMax(24) - 1
-                dZ(24)(kk) = Z(24)(kk + 1) - Z(24)(kk)
+            For kk = 0 To kMax(enObdobi.BasicMesh) - 1
+                dZ(enObdobi.BasicMesh)(kk) = Z(enObdobi.BasicMesh)(kk + 1) - Z(enObdobi.BasicMesh)(kk)
             Next
 
             ' VB bounds are upper indices, so there is one node at every coordinate intersection:
             ' (iMax+1)(jMax+1)(kMax+1) nodes.
-            uzly(24) = New Uzel3D(iMax(24), jMax(24), kMax(24)) {}
-            For a = iMin(24) To iMax(24)
-                For j As Integer = jMin(24) To jMax(24)
-                    For k As Integer = kMin(24) To kMax(24)
-                        uzly(24)(a, j, k) = New Uzel3D(X(24)(a), Y(24)(j), Z(24)(k), 24)
+            uzly(enObdobi.BasicMesh) = New Uzel3D(iMax(enObdobi.BasicMesh), jMax(enObdobi.BasicMesh), kMax(enObdobi.BasicMesh)) {}
+            For a = iMin(enObdobi.BasicMesh) To iMax(enObdobi.BasicMesh)
+                For j As Integer = jMin(enObdobi.BasicMesh) To jMax(enObdobi.BasicMesh)
+                    For k As Integer = kMin(enObdobi.BasicMesh) To kMax(enObdobi.BasicMesh)
+                        uzly(enObdobi.BasicMesh)(a, j, k) = New Uzel3D(X(enObdobi.BasicMesh)(a), Y(enObdobi.BasicMesh)(j), Z(enObdobi.BasicMesh)(k), pocetObdobiCelkem)
                     Next
                 Next
             Next
