@@ -39,8 +39,8 @@ Partial Public Module MyMath
             s = D * D + A * A
         Loop
         s = Math.Sqrt(-2.0 * Math.Log(s) / s)
-        Value1 = CType(D * s, Double)
-        Value2 = CType(A * s, Double)
+        Value1 = D * s
+        Value2 = A * s
     End Sub
 
     ''' <summary>
