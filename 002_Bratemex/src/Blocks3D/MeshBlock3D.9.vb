@@ -357,13 +357,13 @@ Partial Public Class MeshBlock3D
 
     Private Sub WriteConditionTree(ByVal _boundary As Boundary3DGroup, ByVal writer As XmlTextWriter)
         Dim iObdobi As enObdobi
-        For iObdobi = CType(enObdobi.Navrhove, enObdobi) To enObdobi.posledniObdobi
+        For iObdobi = enObdobi.Navrhove To enObdobi.posledniObdobi
             ' Lookup goes through the collection by ID, so the group's condition must be stored
             ' there under that ID.
             If iObdobi >= collOfBoundaryDefinitions.Item(_boundary.BoundaryCondition.ID).okrajovaPodminka.length Then Exit For
             ' Period U is always written. Other periods are written only when they have at least
             ' one day.
-            If iObdobi = CType(enObdobi.U, enObdobi) Or (collOfBoundaryDefinitions.Item(_boundary.BoundaryCondition.ID).okrajovaPodminka(iObdobi).dnivobdobi > 0) Then
+            If iObdobi = enObdobi.U Or (collOfBoundaryDefinitions.Item(_boundary.BoundaryCondition.ID).okrajovaPodminka(iObdobi).dnivobdobi > 0) Then
                 writer.WriteStartElement(iObdobi.ToString)
                 writer.WriteAttributeString("days", collOfBoundaryDefinitions.Item(_boundary.BoundaryCondition.ID).okrajovaPodminka(iObdobi).dnivobdobi)
                 writer.WriteAttributeString("Te", collOfBoundaryDefinitions.Item(_boundary.BoundaryCondition.ID).okrajovaPodminka(iObdobi).T)
