@@ -451,7 +451,7 @@ Partial Public Class MeshBlock3D
                         ' when the vapour deviation drops below its limit, or once the flag is
                         ' set. The flag is never cleared, so every later pass also takes this
                         ' branch.
-                        If CBool(testPrvu >= nejtestPrvu) Or deviation < MinMaxChangeOfVapourFlow Or testVlhkostiZahuscovatSit = True Then
+                        If testPrvu >= nejtestPrvu Or deviation < MinMaxChangeOfVapourFlow Or testVlhkostiZahuscovatSit = True Then
                             If ZahustiSitAdaptivneKdyzRhGT100() = False Then
                                 Exit Do
                             End If
