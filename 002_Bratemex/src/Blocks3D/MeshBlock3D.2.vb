@@ -122,8 +122,7 @@ Partial Public Class MeshBlock3D : Inherits Block3DGroup : Implements IDisposabl
 
                 Dim Poc3 As Integer = Me.collOfBoundary3D.Count
                 For j As Integer = 1 To Poc3
-                    Dim boundary1 = collOfBoundary3D(j)
-                    Dim xboundary = TryCast(boundary1, Boundary3D)
+                    Dim xboundary = TryCast(collOfBoundary3D(j), Boundary3D)
 
                     '-----Definice indexů uvnitr Boundary-----
                     For x_index = iMin(obdobi1) To iMax(obdobi1)
