@@ -139,7 +139,7 @@ Partial Public Class MeshBlock3D
             For i = iMin(obdobiTo) To iMax(obdobiTo)
                 For j = jMin(obdobiTo) To jMax(obdobiTo)
                     For k = kMin(obdobiTo) To kMax(obdobiTo)
-                        uzly(obdobiTo)(i, j, k) = New Uzel3D(X(obdobiTo)(i), Y(obdobiTo)(j), Z(obdobiTo)(k), 24)
+                        uzly(obdobiTo)(i, j, k) = New Uzel3D(X(obdobiTo)(i), Y(obdobiTo)(j), Z(obdobiTo)(k), pocetObdobiCelkem)
                     Next
                 Next
             Next
