@@ -132,7 +132,7 @@ Partial Public Class MeshBlock3D
                     ' same step that ZahustiSitAdaptivneKdyzRhGT100 divides R by. Exit Select
                     ' still reaches the size update and returns True. Other obdobi values skip
                     ' this check.
-                    If (obdobi >= 1 And obdobi <= 12) Then
+                    If (obdobi >= enObdobi.January And obdobi <= enObdobi.December) Then
                         If uzly(obdobi)(iMaxChange, jMaxChange, kMaxChange).R.x < 0.25 Then Exit Select
                     End If
                     Dim axis As enAxes = enAxes.x
@@ -178,7 +178,7 @@ Partial Public Class MeshBlock3D
 
 
                 Case enAxes.y
-                    If (obdobi >= 1 And obdobi <= 12) Then
+                    If (obdobi >= enObdobi.January And obdobi <= enObdobi.December) Then
                         If uzly(obdobi)(iMaxChange, jMaxChange, kMaxChange).R.y < 0.25 Then Exit Select
                     End If
 
@@ -211,7 +211,7 @@ Partial Public Class MeshBlock3D
 
 
                 Case enAxes.z
-                    If (obdobi >= 1 And obdobi <= 12) Then
+                    If (obdobi >= enObdobi.January And obdobi <= enObdobi.December) Then
                         If uzly(obdobi)(iMaxChange, jMaxChange, kMaxChange).R.z < 0.25 Then Exit Select
                     End If
 
