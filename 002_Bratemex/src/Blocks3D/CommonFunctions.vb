@@ -15,11 +15,11 @@ Public Module CommonFunctions
             Return My.Resources.str_Navrhove
         ElseIf _obdobi = enObdobi.U Then
             Return My.Resources.str_Vypocet
-        ElseIf CInt(_obdobi) >= 1 And CInt(_obdobi) <= 12 Then
+        ElseIf CInt(_obdobi) >= enObdobi.January And CInt(_obdobi) <= enObdobi.December Then
             Return MyMath.MesicName(CInt(_obdobi), 1, System.Threading.Thread.CurrentThread.CurrentUICulture.Name)
-        ElseIf CInt(_obdobi) > 12 Then
+        ElseIf CInt(_obdobi) > enObdobi.December Then
             ' Periods from 13 up are numbered from zero: 13 gives suffix "0", 15 gives "2".
-            Return My.Resources.str_obdobi & CStr(CInt(_obdobi) - 13)
+            Return My.Resources.str_obdobi & CStr(CInt(_obdobi) - enObdobi.U)
         Else
             ' Any other value below 1 has no name.
             Return Nothing
