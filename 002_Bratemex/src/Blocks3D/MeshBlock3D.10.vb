@@ -274,7 +274,7 @@ Partial Public Class MeshBlock3D
             boundaryBlock3DGroup = New Block3DGroup
             isNewGroup = True
 
-            For Each _b3dgroupOfBoundary As Boundary3DGroup In CType(Children(1), Block3DGroup).Children
+            For Each _b3dgroupOfBoundary As Boundary3DGroup In CType(Children(enChild.BoundaryGroups), Block3DGroup).Children
                 ' Same ID but a different definition: the user is asked for a new ID. The
                 ' definition is a Structure, so the edited copy must be assigned back to the
                 ' group.
@@ -325,7 +325,7 @@ Partial Public Class MeshBlock3D
         ' Adding a group that is already a child throws. The empty Catch lets a reused existing
         ' group pass through.
         Try
-            CType(Children(1), Block3DGroup).Children.Add(_Boundary3DGroup)
+            CType(Children(enChild.BoundaryGroups), Block3DGroup).Children.Add(_Boundary3DGroup)
         Catch ex As Exception
 
         End Try

@@ -75,7 +75,7 @@ Partial Public Class MeshBlock3D
         TypZeminy = reader("TypZeminy")
         StavebniKonstrukce = reader("StavebniKonstrukce")
 
-        Children(1) = ReadBlock3DGroupOfBoundary3DGroups(reader)
+        Children(enChild.BoundaryGroups) = ReadBlock3DGroupOfBoundary3DGroups(reader)
 
         reader.Close()
         ' A file counts as loaded only if it yields at least one Block3D or Boundary3D. The
