@@ -63,10 +63,9 @@ Partial Public Class frmInput
                     ' The thickness is entered in millimetres and converted to metres, e.g. 40 mm
                     ' gives 0.04 m.
                     Dim d = CDbl(frm.txtWidth.Text) / 1000
-                    Dim tl = d
                     ' The values written below are read back from the same Matter object after
                     ' this call, so the call must come before them.
-                    lambdaEkvVzduchMezery(tl, blNew3D.Matter)
+                    lambdaEkvVzduchMezery(d, blNew3D.Matter)
 
                     ' Unlike the ordinary homogeneous case, rho and cp for an air gap also come
                     ' from the computed Matter rather than from the dialog.
