@@ -220,8 +220,8 @@ Partial Public Class frmInput
                     'nastaveno pro to, abych delal jeste o jeden radek vyssi (-1)
                     If e.RowIndex - 1 >= 0 Then 'pokud je komu vymenit pozici
                         'pokud kliknu na posun nahoru, pak udelam presunuti
-                        Dim cellA As DataGridViewRow = CType(dgwSkladbaKce.Rows(e.RowIndex), DataGridViewRow)
-                        Dim cellB As DataGridViewRow = CType(dgwSkladbaKce.Rows(e.RowIndex - 1), DataGridViewRow)
+                        Dim cellA As DataGridViewRow = dgwSkladbaKce.Rows(e.RowIndex)
+                        Dim cellB As DataGridViewRow = dgwSkladbaKce.Rows(e.RowIndex - 1)
                         ' The higher index is removed first so that the lower index still points
                         ' at the right row. E.g. swapping rows 1 and 2 removes 2, then 1, then
                         ' inserts A at 1 and B at 2.
@@ -246,8 +246,8 @@ Partial Public Class frmInput
                 Case dgwcolDown.Name
                     'nastaveno pro to, abych delal jeste o jeden radek nizsi (+1)
                     If e.RowIndex + 1 <= dgwSkladbaKce.Rows.Count - 1 Then 'pokud je komu vymenit pozici
-                        Dim cellA As DataGridViewRow = CType(dgwSkladbaKce.Rows(e.RowIndex), DataGridViewRow)
-                        Dim cellB As DataGridViewRow = CType(dgwSkladbaKce.Rows(e.RowIndex + 1), DataGridViewRow)
+                        Dim cellA As DataGridViewRow = dgwSkladbaKce.Rows(e.RowIndex)
+                        Dim cellB As DataGridViewRow = dgwSkladbaKce.Rows(e.RowIndex + 1)
                         ' As in the move up, the higher index (e.RowIndex + 1) is removed first so
                         ' the lower one stays valid.
                         dgwSkladbaKce.Rows.Remove(dgwSkladbaKce.Rows(e.RowIndex + 1))
