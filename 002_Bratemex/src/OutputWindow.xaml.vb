@@ -164,7 +164,7 @@ Partial Public Class OutputWindow
                 Dim _3DVisual As Object = New Object
                 ' The whole block is taken, whichever of its faces was hit. There is no Return in
                 ' this branch, so after the removal the click goes on to the info readout below.
-                _3DVisual = CType(Block3DHit, Block3D) ' na celý blok, nezáleží na tom, k které stěně byla myš nahlášena
+                _3DVisual = Block3DHit ' na celý blok, nezáleží na tom, k které stěně byla myš nahlášena
 
                 ' Microsoft.VisualBasic.Collection is 1-based, so the parent sits at index 1 and
                 ' the block at index 2.
@@ -193,7 +193,7 @@ Partial Public Class OutputWindow
 
                 Select Case ViewMode
                     Case enViewMode.konstrukce
-                        _3DVisual = CType(Block3DHit, Block3D) ' na celý blok, nezáleží na tom, k které stěně byla myš nahlášena
+                        _3DVisual = Block3DHit ' na celý blok, nezáleží na tom, k které stěně byla myš nahlášena
 
 
                         Try
@@ -215,7 +215,7 @@ Partial Public Class OutputWindow
                         End Try
 
                     Case enViewMode.boundary
-                        _3DVisual = CType(Boundary3DHit, Boundary3D)
+                        _3DVisual = Boundary3DHit
 
                         Try
                             Dim _Parent = TryCast(Media.VisualTreeHelper.GetParent(CType(_3DVisual, DependencyObject)), ModelVisual3D)
@@ -430,7 +430,7 @@ Partial Public Class OutputWindow
             Viewport1Canvas.Children.Add(TextBlocUIElement)
 
             '.........  vymazání pomocných ukazatelů ....................
-            mesBl1 = CType(Nothing, MeshBlock3D)
+            mesBl1 = Nothing
         End If
     End Sub
 
@@ -502,7 +502,7 @@ Partial Public Class OutputWindow
         mDown = False
         Mouse.Capture(Nothing)
         ' The info text from the mouse-down is removed when the button is released.
-        Viewport1Canvas.Children.Remove(CType(TextBlocUIElement, UIElement))
+        Viewport1Canvas.Children.Remove(TextBlocUIElement)
         thBod.Visibility = Windows.Visibility.Hidden
     End Sub
 
