@@ -22,8 +22,7 @@ Partial Public Class frmInput
 
     Private Sub Vystupy()
 
-        Dim Popis As String = Me.Text
-        Dim message = New frmMessage(Popis, My.Resources.str_Vypocet_byl_uspesne_dokoncen_Nyni_se, Nothing)
+        Dim message = New frmMessage(Me.Text, My.Resources.str_Vypocet_byl_uspesne_dokoncen_Nyni_se, Nothing)
         message.Show()
         ' Update paints the message at once. The loops below keep the UI thread busy until the
         ' message is closed at the end of this method.
