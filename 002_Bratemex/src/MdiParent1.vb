@@ -193,8 +193,7 @@ Public Class MDIParent1
         OpenFileDialog.FilterIndex = 1
 
         If OpenFileDialog.ShowDialog(Me) = DialogResult.OK Then
-            Dim filename As String = OpenFileDialog.FileName
-            OpenFile(filename)
+            OpenFile(OpenFileDialog.FileName)
         End If
     End Sub
 
