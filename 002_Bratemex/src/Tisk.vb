@@ -270,7 +270,7 @@ Friend Class Tisk
                 If .IsCharakteristickyVysek.Length > 0 AndAlso .collOfBoundaryDefinitions.Count = 2 Then
                     ' The ± term is the relative error (convergence test entry 13 plus
                     ' discretisation) times U. With U = 0.25 and 0.02 + 0.02 it reads ± 0.010.
-                    statement = String.Format("= ({0:0.000}  ± {1:0.000})", Input.U, (.TestKonvergenceHeat(13) + .TestDiskreditaceHeat) * Input.U)
+                    statement = String.Format("= ({0:0.000}  ± {1:0.000})", Input.U, (.TestKonvergenceHeat(enObdobi.U) + .TestDiskreditaceHeat) * Input.U)
                     '## součinitel prostupu tepla dle ISO
                     paragraph = document.LastSection.AddParagraph("", "Vysledek")
                     formattedText = paragraph.AddFormattedText("U ")
@@ -402,7 +402,7 @@ Friend Class Tisk
                         formattedText.Subscript = True
                         ' Each linear transmittance carries the same relative uncertainty as U,
                         ' scaled by its own value.
-                        paragraph.AddText(String.Format(" = ({0:0.000}  ± {1:0.000})", Input.L2D.x, (.TestKonvergenceHeat(13) + .TestDiskreditaceHeat) * Input.L2D.x))
+                        paragraph.AddText(String.Format(" = ({0:0.000}  ± {1:0.000})", Input.L2D.x, (.TestKonvergenceHeat(enObdobi.U) + .TestDiskreditaceHeat) * Input.L2D.x))
                         paragraph.AddText(" Wm")
                         formattedText = paragraph.AddFormattedText("-1")
                         formattedText.Superscript = True
@@ -418,7 +418,7 @@ Friend Class Tisk
                         paragraph = document.LastSection.AddParagraph("L", "Vysledek")
                         formattedText = paragraph.AddFormattedText("2D,y")
                         formattedText.Subscript = True
-                        paragraph.AddText(String.Format(" = ({0:0.000}  ± {1:0.000})", Input.L2D.y, (.TestKonvergenceHeat(13) + .TestDiskreditaceHeat) * Input.L2D.y))
+                        paragraph.AddText(String.Format(" = ({0:0.000}  ± {1:0.000})", Input.L2D.y, (.TestKonvergenceHeat(enObdobi.U) + .TestDiskreditaceHeat) * Input.L2D.y))
                         paragraph.AddText(" Wm")
                         formattedText = paragraph.AddFormattedText("-1")
                         formattedText.Superscript = True
@@ -434,7 +434,7 @@ Friend Class Tisk
                         paragraph = document.LastSection.AddParagraph("L", "Vysledek")
                         formattedText = paragraph.AddFormattedText("2D,z")
                         formattedText.Subscript = True
-                        paragraph.AddText(String.Format(" = ({0:0.000}  ± {1:0.000})", Input.L2D.z, (.TestKonvergenceHeat(13) + .TestDiskreditaceHeat) * Input.L2D.z))
+                        paragraph.AddText(String.Format(" = ({0:0.000}  ± {1:0.000})", Input.L2D.z, (.TestKonvergenceHeat(enObdobi.U) + .TestDiskreditaceHeat) * Input.L2D.z))
                         paragraph.AddText(" Wm")
                         formattedText = paragraph.AddFormattedText("-1")
                         formattedText.Superscript = True
@@ -465,8 +465,8 @@ Friend Class Tisk
             document.LastSection.AddParagraph(My.Resources.str_Bilance_vlhkosti_dle_CSN_EN_ISO, "Heading4")
             If .bVypocetDle13788 Then
                 '## kondenzace a souč. prostupu tepla
-                Dim sum_KodenzacePer1m1K As Double = Sum(.KondenzaceV_Obdobi_kg, 1, 12, 0, Double.MaxValue) / .S 'změna na kg/(1m1K)
-                Dim sum_PotencOdparuPer1m1K As Double = Sum(.PotencialOdparuV_obdobi_kg, 1, 12, 0, Double.MaxValue) / .S
+                Dim sum_KodenzacePer1m1K As Double = Sum(.KondenzaceV_Obdobi_kg, enObdobi.January, enObdobi.December, 0, Double.MaxValue) / .S 'změna na kg/(1m1K)
+                Dim sum_PotencOdparuPer1m1K As Double = Sum(.PotencialOdparuV_obdobi_kg, enObdobi.January, enObdobi.December, 0, Double.MaxValue) / .S
 
                 ' The unit label follows the same rule as the division by S: per m² per year with
                 ' a characteristic section, per year otherwise. The class field text carries this
@@ -505,7 +505,7 @@ Friend Class Tisk
                     bIsTsiOK = True
                     ' The check stops at the first month whose coldest internal surface is below
                     ' the allowed minimum.
-                    For im As Integer = 1 To 12
+                    For im As Integer = enObdobi.January To enObdobi.December
                         If Input.Tsi_MinTeplotaNaVnitrnichPovrsich(im).Min < Input.Tsimin(im) Then bIsTsiOK = False : Exit For
                     Next
                     If bIsTsiOK Then
@@ -518,7 +518,7 @@ Friend Class Tisk
 
                     ' Reset before taking the maximum over the twelve monthly minimum factors.
                     Max_fRsi = Single.MinValue
-                    For im As Integer = 1 To 12
+                    For im As Integer = enObdobi.January To enObdobi.December
                         Max_fRsi = Math.Max(Max_fRsi, Input.fRsimin(im))
                     Next
 
@@ -740,7 +740,7 @@ Friend Class Tisk
                 section.Add(table)
 
                 '### image
-                If Sum(.KondenzaceV_Obdobi_kg, 1, 12, Double.MinValue, Double.MaxValue) > 0.0005 Then 'vystup grafickeho vyjadreni bilance vlhkosti - vypis pouze pokud se v nejakem z mesicu vyskytne zkondenzovana vlhkost
+                If Sum(.KondenzaceV_Obdobi_kg, enObdobi.January, enObdobi.December, Double.MinValue, Double.MaxValue) > 0.0005 Then 'vystup grafickeho vyjadreni bilance vlhkosti - vypis pouze pokud se v nejakem z mesicu vyskytne zkondenzovana vlhkost
                     paragraph = document.LastSection.AddParagraph()
                     paragraph.Format.Alignment = ParagraphAlignment.Center
                     image = paragraph.AddImage(My.Settings.WorkingDir & "\ChartISO13788.bmp")
@@ -766,8 +766,8 @@ Friend Class Tisk
                 If .bVypocetDle730540 Then
 
                     '## kondenzace a souč. prostupu tepla
-                    Dim sum_Mca As Double = Sum(.KondenzaceV_Obdobi_kg, 14, 23, 0, Double.MaxValue) / .S
-                    Dim sum_Mevan As Double = Sum(.PotencialOdparuV_obdobi_kg, 14, 23, 0, Double.MaxValue) / .S
+                    Dim sum_Mca As Double = Sum(.KondenzaceV_Obdobi_kg, enObdobi.obdobi1, enObdobi.obdobi10, 0, Double.MaxValue) / .S
+                    Dim sum_Mevan As Double = Sum(.PotencialOdparuV_obdobi_kg, enObdobi.obdobi1, enObdobi.obdobi10, 0, Double.MaxValue) / .S
 
                     Dim text As String
                     If .IsCharakteristickyVysek.Length > 0 Then
@@ -787,7 +787,7 @@ Friend Class Tisk
 
                     ' The period table is built only when some condensation occurs in periods 14
                     ' to 23.
-                    If Sum(.KondenzaceV_Obdobi_kg, 14, 23, 0, Double.MaxValue) > 0 Then
+                    If Sum(.KondenzaceV_Obdobi_kg, enObdobi.obdobi1, enObdobi.obdobi10, 0, Double.MaxValue) > 0 Then
                         '############ tabulka
                         table = New Table
                         table.KeepTogether = True
