@@ -203,8 +203,8 @@ Partial Public Class frmInput
 
             ' These totals use the fixed bounds 14 to 23, not the loop's range up to
             ' posledniObdobi730540. Changing the number of periods does not move them.
-            Dim c_ = MyMath.Sum(mb1.KondenzaceV_Obdobi_kg, 14, 23, 0, Double.MaxValue) / mb1.S
-            Dim e_ = MyMath.Sum(mb1.PotencialOdparuV_obdobi_kg, 14, 23, 0, Double.MaxValue) / mb1.S
+            Dim c_ = MyMath.Sum(mb1.KondenzaceV_Obdobi_kg, enObdobi.obdobi1, enObdobi.obdobi10, 0, Double.MaxValue) / mb1.S
+            Dim e_ = MyMath.Sum(mb1.PotencialOdparuV_obdobi_kg, enObdobi.obdobi1, enObdobi.obdobi10, 0, Double.MaxValue) / mb1.S
 
             seriesMc.Points.Add(CDbl(MyMath.RoundTXT(c_, 3)))
             seriesMev.Points.Add(CDbl(MyMath.RoundTXT(e_, 3)))
