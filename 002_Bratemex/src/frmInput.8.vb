@@ -46,7 +46,7 @@ Partial Public Class frmInput
                     'Sd v [m]
                     bcd.OkrajovaPodminka(0).Sd = klima.dgwNavrhove.Rows(0).Cells(5).Value
                     'Kopie do ostatnich obdobi
-                    For obd = enObdobi.January To 12
+                    For obd = enObdobi.January To enObdobi.December
                         bcd.OkrajovaPodminka(obd).dniVObdobi = CShort(DnuVMesici(obd))
                         bcd.OkrajovaPodminka(obd).T = klima.dgw13788.Rows(obd - 1).Cells(2).Value
                         'alfa ve [W/m2K]
@@ -181,7 +181,7 @@ Partial Public Class frmInput
 
             'tab Normova data T, alfa, relativni vlhkost, difuzni odpor
             'tab minimalni teploty 12 obdobi
-            For obd = 1 To 12
+            For obd = enObdobi.January To enObdobi.December
                 klima.dgw13788.Rows(obd - 1).Cells(2).Value = bcd.OkrajovaPodminka(obd).T
                 'alfa ve [W/m2K]
                 klima.dgw13788.Rows(obd - 1).Cells(3).Value = Math.Round(CSng(1 / bcd.OkrajovaPodminka(obd).hs), 3)
