@@ -63,10 +63,9 @@ Partial Public Class frmInput
                     ' The thickness is entered in millimetres and converted to metres, e.g. 40 mm
                     ' gives 0.04 m.
                     Dim d = CDbl(frm.txtWidth.Text) / 1000
-                    Dim tl = d
                     ' The values written below are read back from the same Matter object after
                     ' this call, so the call must come before them.
-                    lambdaEkvVzduchMezery(tl, blNew3D.Matter)
+                    lambdaEkvVzduchMezery(d, blNew3D.Matter)
 
                     ' Unlike the ordinary homogeneous case, rho and cp for an air gap also come
                     ' from the computed Matter rather than from the dialog.
@@ -221,8 +220,8 @@ Partial Public Class frmInput
                     'nastaveno pro to, abych delal jeste o jeden radek vyssi (-1)
                     If e.RowIndex - 1 >= 0 Then 'pokud je komu vymenit pozici
                         'pokud kliknu na posun nahoru, pak udelam presunuti
-                        Dim cellA As DataGridViewRow = CType(dgwSkladbaKce.Rows(e.RowIndex), DataGridViewRow)
-                        Dim cellB As DataGridViewRow = CType(dgwSkladbaKce.Rows(e.RowIndex - 1), DataGridViewRow)
+                        Dim cellA As DataGridViewRow = dgwSkladbaKce.Rows(e.RowIndex)
+                        Dim cellB As DataGridViewRow = dgwSkladbaKce.Rows(e.RowIndex - 1)
                         ' The higher index is removed first so that the lower index still points
                         ' at the right row. E.g. swapping rows 1 and 2 removes 2, then 1, then
                         ' inserts A at 1 and B at 2.
@@ -247,8 +246,8 @@ Partial Public Class frmInput
                 Case dgwcolDown.Name
                     'nastaveno pro to, abych delal jeste o jeden radek nizsi (+1)
                     If e.RowIndex + 1 <= dgwSkladbaKce.Rows.Count - 1 Then 'pokud je komu vymenit pozici
-                        Dim cellA As DataGridViewRow = CType(dgwSkladbaKce.Rows(e.RowIndex), DataGridViewRow)
-                        Dim cellB As DataGridViewRow = CType(dgwSkladbaKce.Rows(e.RowIndex + 1), DataGridViewRow)
+                        Dim cellA As DataGridViewRow = dgwSkladbaKce.Rows(e.RowIndex)
+                        Dim cellB As DataGridViewRow = dgwSkladbaKce.Rows(e.RowIndex + 1)
                         ' As in the move up, the higher index (e.RowIndex + 1) is removed first so
                         ' the lower one stays valid.
                         dgwSkladbaKce.Rows.Remove(dgwSkladbaKce.Rows(e.RowIndex + 1))

@@ -22,8 +22,7 @@ Partial Public Class frmInput
 
     Private Sub Vystupy()
 
-        Dim Popis As String = Me.Text
-        Dim message = New frmMessage(Popis, My.Resources.str_Vypocet_byl_uspesne_dokoncen_Nyni_se, Nothing)
+        Dim message = New frmMessage(Me.Text, My.Resources.str_Vypocet_byl_uspesne_dokoncen_Nyni_se, Nothing)
         message.Show()
         ' Update paints the message at once. The loops below keep the UI thread busy until the
         ' message is closed at the end of this method.
@@ -204,8 +203,8 @@ Partial Public Class frmInput
 
             ' These totals use the fixed bounds 14 to 23, not the loop's range up to
             ' posledniObdobi730540. Changing the number of periods does not move them.
-            Dim c_ = MyMath.Sum(mb1.KondenzaceV_Obdobi_kg, 14, 23, 0, Double.MaxValue) / mb1.S
-            Dim e_ = MyMath.Sum(mb1.PotencialOdparuV_obdobi_kg, 14, 23, 0, Double.MaxValue) / mb1.S
+            Dim c_ = MyMath.Sum(mb1.KondenzaceV_Obdobi_kg, enObdobi.obdobi1, enObdobi.obdobi10, 0, Double.MaxValue) / mb1.S
+            Dim e_ = MyMath.Sum(mb1.PotencialOdparuV_obdobi_kg, enObdobi.obdobi1, enObdobi.obdobi10, 0, Double.MaxValue) / mb1.S
 
             seriesMc.Points.Add(CDbl(MyMath.RoundTXT(c_, 3)))
             seriesMev.Points.Add(CDbl(MyMath.RoundTXT(e_, 3)))
