@@ -252,7 +252,7 @@ Partial Public Class MeshBlock3D
         Dim jMaxDeviationNode As Integer
         Dim kMaxDeviationNode As Integer
         Dim deviation As Double
-        Dim obdobiOfMaxDeviation As enAxes
+        Dim normalMaxDeviation As enAxes
         Try
             stopwatch1.Reset()
             stopwatch1.Start()
@@ -305,11 +305,11 @@ Partial Public Class MeshBlock3D
             For testPrvu1 = 1 To 40
 
 
-                CalculateChangeOfHeatFlow(deviation, obdobiOfMaxDeviation, iMaxDeviationNode, jMaxDeviationNode, kMaxDeviationNode)
+                CalculateChangeOfHeatFlow(deviation, normalMaxDeviation, iMaxDeviationNode, jMaxDeviationNode, kMaxDeviationNode)
                 If deviation < MinMaxChangeOfHeatFlow Then
                     Exit For
                 Else
-                    Me.ZahustiSitAdaptivne(obdobiOfMaxDeviation, iMaxDeviationNode, jMaxDeviationNode, kMaxDeviationNode)
+                    Me.ZahustiSitAdaptivne(normalMaxDeviation, iMaxDeviationNode, jMaxDeviationNode, kMaxDeviationNode)
                     Me.haVzduchMezery(False)
                     Me.CalculateBulkHeatConductivity()
 
@@ -388,7 +388,7 @@ Partial Public Class MeshBlock3D
         Dim jMaxDeviationNode As Integer
         Dim kMaxDeviationNode As Integer
         Dim deviation As Double
-        Dim obdobiOfMaxDeviation As enAxes
+        Dim normalMaxDeviation As enAxes
         Try
             worker = _worker
             e = _e
@@ -445,7 +445,7 @@ Partial Public Class MeshBlock3D
                     ' the branch chosen below.
                     Do
                         testPrvu = testPrvu + 1
-                        CalculateChangeOfVapourFlow(deviation, obdobiOfMaxDeviation, iMaxDeviationNode, jMaxDeviationNode, kMaxDeviationNode)
+                        CalculateChangeOfVapourFlow(deviation, normalMaxDeviation, iMaxDeviationNode, jMaxDeviationNode, kMaxDeviationNode)
 
                         ' The switch away from flow-based refinement happens after the tenth pass,
                         ' when the vapour deviation drops below its limit, or once the flag is
@@ -456,7 +456,7 @@ Partial Public Class MeshBlock3D
                                 Exit Do
                             End If
                         Else
-                            Me.ZahustiSitAdaptivne(obdobiOfMaxDeviation, iMaxDeviationNode, jMaxDeviationNode, kMaxDeviationNode)
+                            Me.ZahustiSitAdaptivne(normalMaxDeviation, iMaxDeviationNode, jMaxDeviationNode, kMaxDeviationNode)
 
                         End If
 
