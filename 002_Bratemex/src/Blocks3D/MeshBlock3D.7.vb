@@ -441,10 +441,10 @@ Partial Public Class MeshBlock3D
                                 End If
 
                             Catch ex As Exception
-                                Dim his As String = ""
-                                Dim where As String = ""
+                                Dim kde As String = ""
+                                Dim uzivatel As String = ""
                                 Dim method As String = "CalculateEqTemp"
-                                Services.gShowError(ex, his, where, method, False)
+                                Services.gShowError(ex, kde, uzivatel, method, False)
                             End Try
 
                         Next 'k
@@ -500,10 +500,10 @@ Partial Public Class MeshBlock3D
                 iterationStep += 1
 
             Catch ex As Exception
-                Dim his As String = ""
-                Dim where As String = ""
+                Dim kde As String = ""
+                Dim uzivatel As String = ""
                 Dim method As String = "CalculateEqTemp"
-                Services.gShowError(ex, his, where, method, False)
+                Services.gShowError(ex, kde, uzivatel, method, False)
             End Try
 
         Loop 'iterace
