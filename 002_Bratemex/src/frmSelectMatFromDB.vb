@@ -324,7 +324,7 @@ Public Class frmSelectMatFromDB
                     ToolTip1.SetToolTip(txtLambdaNavrhova, My.Resources.str_navrhova_hodnota_dle_CSN_priloha)
                 End If
                 txtLambdaCharakteristicke.Text = Me.TreeView1.MySelectedNode.Values(1)(1)
-                ' A zero value is shown as blank, or as "-" for the design value at 434.
+                ' A zero value is shown as blank, or as "-" for the design value below.
                 ' ChangeSelectedLambda writes the box text back into the matter, so this
                 ' placeholder text reaches that conversion when its option is chosen.
                 If txtLambdaCharakteristicke.Text = "0" Then txtLambdaCharakteristicke.Text = ""

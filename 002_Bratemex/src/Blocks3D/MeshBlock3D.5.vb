@@ -224,7 +224,7 @@ Partial Public Class MeshBlock3D
                             End If
                             ' As in the vapour method, a boundary term on the lower face applies
                             ' only when the lower neighbour's S.X is smaller. The upper-face case
-                            ' is at 196, and equal values add none.
+                            ' (S.X larger) follows below, and equal values add none.
                             If uzly(obdobi)(i - 1, j, k).S.X < uzly(obdobi)(i, j, k).S.X Then
                                 deltaTemp2 += -uzly(obdobi)(i, j, k).HeatConductivity.Boundary.x * (uzly(obdobi)(i, j, k).temperature - uzly(obdobi)(i, j, k).Boundary.x.OkrajovaPodminka(obdobi).T) / uzly(obdobi)(i, j, k).SBoundary.X
                             End If
