@@ -1,4 +1,4 @@
-' Tests of the MyMath module (001_Bratemex/src): first one test per job of the library, then the
+' Tests of the MyMath module (MyMath): first one test per job of the library, then the
 ' rules and branches its comments state. One class, so the tests sharing MyMath.Rnd and the thread
 ' culture never run in parallel.
 Imports System.Globalization
