@@ -152,7 +152,7 @@ Partial Public Class frmInput
             YT(1, 0) = YT(0, 1)
             ' The parallel result is dropped when it differs from the ISO result by less than 1 h
             ' of lag and less than 15 % in modulus.
-            If perioda / 2 / Math.PI / 3600 * (Y_ISO(0, 1).psirad - YT(0, 1).psirad) < 1 And Math.Abs(Y_ISO(0, 1).Modul - YT(0, 1).Modul) / Y_ISO(0, 1).Modul < (0.15) Then VypoctenParalelniTok = False
+            If Math.Abs(perioda / 2 / Math.PI / 3600 * (Y_ISO(0, 1).psirad - YT(0, 1).psirad)) < 1 And Math.Abs(Y_ISO(0, 1).Modul - YT(0, 1).Modul) / Y_ISO(0, 1).Modul < (0.15) Then VypoctenParalelniTok = False
         End If
 
         '_____________ Konec náhrady za ERROR1
