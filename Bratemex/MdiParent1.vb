@@ -412,8 +412,13 @@ Public Class MDIParent1
             NotifyIcon1.Dispose()
             My.Settings.PendingUpgrade = upgrade.PendingUpgrade
 
-            If IO.Directory.Exists(My.Application.LocalUserAppDataPath & "\BackUps") Then _
-                IO.Directory.Delete(My.Application.LocalUserAppDataPath & "\BackUps", True)
+            ' A backups folder that cannot be deleted (a file in it is locked) stays, and the
+            ' projects are still saved.
+            Try
+                If IO.Directory.Exists(My.Application.LocalUserAppDataPath & "\BackUps") Then _
+                    IO.Directory.Delete(My.Application.LocalUserAppDataPath & "\BackUps", True)
+            Catch ex As Exception
+            End Try
             UlozitVse()
         Catch ex As Exception
         End Try
