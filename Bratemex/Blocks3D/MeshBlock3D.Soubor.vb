@@ -40,6 +40,11 @@ Partial Public Class MeshBlock3D
         Dim reader As XmlReader = XmlReader.Create(xmlPath, settings)
 
         reader.MoveToContent()
+        ' A file whose root says so holds its numbers in the invariant culture (WriteXml). Older
+        ' files hold them in the culture of the system that saved them and are read in the current
+        ' one, as before.
+        Dim kultura As Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
+        If reader("culture") = "invariant" Then System.Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
 
         name = reader("name")
         typKce = CInt(reader("structure.type"))
@@ -78,6 +83,7 @@ Partial Public Class MeshBlock3D
         Children(enChild.BoundaryGroups) = ReadBlock3DGroupOfBoundary3DGroups(reader)
 
         reader.Close()
+        System.Threading.Thread.CurrentThread.CurrentCulture = kultura
         ' A file counts as loaded only if it yields at least one Block3D or Boundary3D. The
         ' children have already been replaced even when this returns False.
         If CountTotalofChildOfType(Me, GetType(Block3D), New Collection) < 1 AndAlso _
@@ -335,23 +341,32 @@ Partial Public Class MeshBlock3D
         Return bSuccess
     End Function
     Public Function WriteXml(ByVal xmlPath As String) As Boolean
-        Dim writer As New XmlTextWriter(xmlPath, System.Text.Encoding.UTF8)
-        writer.Formatting = Formatting.Indented
-        writer.Indentation = 4
+        ' Numbers are written in the invariant culture (0.25), and the root says so, so a project
+        ' saved under one system culture reads the same under another (ReadXml).
+        Dim kultura As Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
+        System.Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        Try
+            Dim writer As New XmlTextWriter(xmlPath, System.Text.Encoding.UTF8)
+            writer.Formatting = Formatting.Indented
+            writer.Indentation = 4
 
-        writer.WriteStartDocument()
-        writer.WriteComment(My.Resources.str_Software & Application.CompanyName & "-" & Application.ProductName & " " & Version.ToString & "'")
-        writer.WriteStartElement("MeshBlock3D")
+            writer.WriteStartDocument()
+            writer.WriteComment(My.Resources.str_Software & Application.CompanyName & "-" & Application.ProductName & " " & Version.ToString & "'")
+            writer.WriteStartElement("MeshBlock3D")
 
-        writer.WriteAttributeString("name", name)
-        writer.WriteAttributeString("structure.type", CStr(typKce))
-        writer.WriteAttributeString("comment", Poznamka)
-        WriteBlockTree(Me, writer)
+            writer.WriteAttributeString("name", name)
+            writer.WriteAttributeString("structure.type", CStr(typKce))
+            writer.WriteAttributeString("comment", Poznamka)
+            writer.WriteAttributeString("culture", "invariant")
+            WriteBlockTree(Me, writer)
 
-        writer.WriteWhitespace(vbLf)
-        writer.WriteFullEndElement()
+            writer.WriteWhitespace(vbLf)
+            writer.WriteFullEndElement()
 
-        writer.Close()
+            writer.Close()
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = kultura
+        End Try
         Return True
     End Function
 
