@@ -11,6 +11,10 @@ Partial Public Class frmInput
     ''' mesh and clearing bUlohaJeVypoctena, so every edit forces a new calculation.
     ''' </summary>
     Private Sub EditDgwSkladbaKce(e As DataGridViewCellEventArgs)
+        ' A cancelled dialog leaves the row as it was, so the colour and tooltip that its value
+        ' cells share are kept to be put back (ZrusitUpravuRadku).
+        Dim puvodniBarva As Color = dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaR.Name).Style.ForeColor
+        Dim puvodniTip As String = dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaR.Name).ToolTipText
         'na zacatku vse povolime editovat, pokud se nesetkame s vypocitavanymi hodnotami
         dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaLambda0.Name).Style.ForeColor = Color.Black
         ' All four cells are reset to black with no tooltip first, so only the branches below that
@@ -37,6 +41,7 @@ Partial Public Class frmInput
                 frm.txtWidth.Text = dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaThickness.Name).Value
                 frm.Visible = False
                 frm.ShowDialog()
+                If frm.DialogResult <> DialogResult.OK Then frm.Dispose() : ZrusitUpravuRadku(e.RowIndex, puvodniBarva, puvodniTip) : Exit Sub
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaThickness.Name).Value = frm.txtWidth.Text
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolMaterial.Name).Value = TryCast(dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolBlock3DGroupVrstva.Name).Value, Blocks3D.Block3DGroup).collOfBlock3D.Item(1).matter.name
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolMaterial.Name).Value = frm.txtVrstvaName.Text 'pokud je homogenni, tak je vrstva stejne jmen jako material!
@@ -96,6 +101,7 @@ Partial Public Class frmInput
                 frm.txtWidth.Text = dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaThickness.Name).Value
                 frm.Visible = False
                 frm.ShowDialog()
+                If frm.DialogResult <> DialogResult.OK Then frm.Dispose() : ZrusitUpravuRadku(e.RowIndex, puvodniBarva, puvodniTip) : Exit Sub
 
                 'pokud se nacita z frmu krokve, nebo laty
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaLambda0.Name).Style.ForeColor = Color.LightGray
@@ -130,6 +136,7 @@ Partial Public Class frmInput
                 frm.txtWidth.Text = dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaThickness.Name).Value
                 frm.Visible = False
                 frm.ShowDialog()
+                If frm.DialogResult <> DialogResult.OK Then frm.Dispose() : ZrusitUpravuRadku(e.RowIndex, puvodniBarva, puvodniTip) : Exit Sub
 
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaLambda0.Name).Style.ForeColor = Color.LightGray
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaR.Name).Style.ForeColor = Color.LightGray
@@ -159,6 +166,7 @@ Partial Public Class frmInput
                 frm.txtWidth.Text = dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaThickness.Name).Value
                 frm.Visible = False
                 frm.ShowDialog()
+                If frm.DialogResult <> DialogResult.OK Then frm.Dispose() : ZrusitUpravuRadku(e.RowIndex, puvodniBarva, puvodniTip) : Exit Sub
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaThickness.Name).Value = frm.txtWidth.Text
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolMaterial.Name).Value = frm.txtVrstvaName.Text
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaLambda0.Name).Value = frm.txtEkvivalLambda.GetText
@@ -181,6 +189,7 @@ Partial Public Class frmInput
                 frm.txtWidth.Text = dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaThickness.Name).Value
                 frm.Visible = False
                 frm.ShowDialog()
+                If frm.DialogResult <> DialogResult.OK Then frm.Dispose() : ZrusitUpravuRadku(e.RowIndex, puvodniBarva, puvodniTip) : Exit Sub
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolVrstvaThickness.Name).Value = frm.txtWidth.Text
                 dgwSkladbaKce.Rows(e.RowIndex).Cells(dgwcolMaterial.Name).Value = frm.txtVrstvaName.Text
                 frm.Dispose()
@@ -192,6 +201,17 @@ Partial Public Class frmInput
         bUlohaJeVypoctena = False
 
 
+    End Sub
+
+    ''' <summary>
+    ''' Ends an edit whose dialog was cancelled: the row keeps its values and the model stays as it
+    ''' was, and the four value cells get back the colour and tooltip that EditDgwSkladbaKce cleared.
+    ''' </summary>
+    Private Sub ZrusitUpravuRadku(rowIndex As Integer, barva As Color, tip As String)
+        For Each sloupec In {dgwcolVrstvaLambda0.Name, dgwcolVrstvaR.Name, dgwcolVrstvaMju.Name, dgwcolVrstvaSd.Name}
+            dgwSkladbaKce.Rows(rowIndex).Cells(sloupec).Style.ForeColor = barva
+            dgwSkladbaKce.Rows(rowIndex).Cells(sloupec).ToolTipText = tip
+        Next
     End Sub
     ''' <summary>
     ''' Routes a click by column name: the icon columns edit, delete or move a layer, and data
