@@ -403,8 +403,10 @@ Partial Public Class frmKlimaVenkovni
     End Sub
 
     Private Sub fillCollLokality()
-        ' The loader runs on a worker thread and writes to cbLokalita, cbOblast and cbTem
-        ' directly. That only works while the cross-thread check is switched off.
+        ' A loader thread hands the work to the UI thread, which owns cbLokalita, cbOblast and
+        ' cbTem: loaders started by quick changes of country then run one after another, and none
+        ' meets the user's typing. Each fills both lists afresh from the current country.
+        If Me.InvokeRequired Then Me.Invoke(New MethodInvoker(AddressOf fillCollLokality)) : Exit Sub
         Control.CheckForIllegalCrossThreadCalls = False
         Control.CheckForIllegalCrossThreadCalls = False
         cbLokalita.Text = My.Resources.str_Cekejte
@@ -413,6 +415,7 @@ Partial Public Class frmKlimaVenkovni
         CollLokality = Klima()
         Dim record As String()
         Try
+            cbLokalita.Items.Clear()
             For Each record In CollLokality
                 If record(0) <> "" Then cbLokalita.Items.Add(record(0))
 

@@ -65,6 +65,44 @@ Public Class KlimaTests
         End Try
     End Sub
     ''' <summary>
+    ''' Two loaders at once, as two quick changes of country start them on their threads, while the
+    ''' wizard is shown: the lists end with the country's localities, regions and heating-season
+    ''' columns once each.
+    ''' </summary>
+    <Fact>
+    Public Sub Wizard_LoadersOfQuickCountryChanges_FillTheListsOnce()
+        Dim kontrola = Control.CheckForIllegalCrossThreadCalls
+        Try
+            Using boxes As New MessageBoxCloser, f As New frmKlimaVenkovni
+                f.Show()
+                Dim t = GetType(frmKlimaVenkovni), flags = BindingFlags.Instance Or BindingFlags.NonPublic
+                t.GetField("langDir", flags).SetValue(f, AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & "\Česká republika")
+                Dim chyby As New Concurrent.ConcurrentBag(Of Exception)
+                Dim nacitani As Threading.ThreadStart = Sub()
+                                                           Try
+                                                               t.GetMethod("fillCollLokality", flags).Invoke(f, Nothing)
+                                                           Catch ex As Exception
+                                                               chyby.Add(ex)
+                                                           End Try
+                                                       End Sub
+                Dim vlakna = {New Threading.Thread(nacitani), New Threading.Thread(nacitani)}
+                For Each v In vlakna : v.Start() : Next
+                Do While vlakna.Any(Function(v) v.IsAlive)
+                    Application.DoEvents()
+                Loop
+                Assert.Empty(chyby)
+                Dim lokality = f.cbLokalita.Items.Cast(Of Object).ToArray()
+                Assert.Contains("Liberec", lokality)
+                Assert.Equal(lokality.Distinct().Count(), lokality.Length)
+                Assert.Equal(New Object() {"Oblast A", "Oblast B", "Oblast C"}, f.cbOblast.Items.Cast(Of Object).ToArray())
+                Assert.Equal(New Object() {"12", "13", "15"}, f.cbTem.Items.Cast(Of Object).ToArray())
+                Assert.Empty(boxes.Texts)
+            End Using
+        Finally
+            Control.CheckForIllegalCrossThreadCalls = kontrola
+        End Try
+    End Sub
+    ''' <summary>
     ''' The exterior side of a wall behind a ventilated air layer, as the wizard fills it: every
     ''' month takes the layer's Rse 0.13, and the design row the design temperature in English too.
     ''' </summary>
