@@ -8,7 +8,8 @@ Partial Public Class frmInput
     ''' <summary>
     ''' Opens the dialog that matches the layer type of the Block3DGroup kept in the row's hidden
     ''' column, then writes the dialog's results back into the same row. It ends by rebuilding the
-    ''' mesh and clearing bUlohaJeVypoctena, so every edit forces a new calculation.
+    ''' mesh and clearing bUlohaJeVypoctena, so every confirmed edit forces a new calculation; a
+    ''' cancelled dialog changes nothing.
     ''' </summary>
     Private Sub EditDgwSkladbaKce(e As DataGridViewCellEventArgs)
         ' A cancelled dialog leaves the row as it was, so the colour and tooltip that its value
